@@ -1,0 +1,4 @@
+Partial Public Class frmMDIPrincipal
+    Inherits System.Windows.Forms.Form
+
+End Class

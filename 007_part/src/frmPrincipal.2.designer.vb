@@ -1,0 +1,57 @@
+Partial Class frmPrincipal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuViModo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViMoFondoOscuro As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViMoFondoClaro As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuVisualizacion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViGuion01 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuViCursores As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuViValores As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAdqPropiedades As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAdqGrabaciones As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHerramientas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHerMotorAnalisis As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHerMotorAccess As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAdqGraba As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAdqNavAtrasX As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAdqInicia As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAdqDispositivoTest As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAdqGuion01 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuAdqPara As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAdqGuion02 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuAdqNavDelanteX As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAdqNavAtras As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAdqNavDelante As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdtbNavAtras As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdtbNavDelante As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdtbNavAtrasX As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdtbAquisicionInicia As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdtbVisualizaCursores As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdtbVisualizaValores As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdtbGuion3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdtbNavDelanteX As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdtbAquisicionPara As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuAydGuion01 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuAydBorrarLicencia As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAydAcercaDe As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAyuda As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdtbAquisicionPropiedades As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdtbGuion2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdtbGuion1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBarraHerramientas As System.Windows.Forms.ToolStrip
+    Friend WithEvents cmdtbSalida As System.Windows.Forms.ToolStripButton
+    Friend WithEvents dlgAbrirFichero As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents dlgGrabaBuffer As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents mnuArcGuion02 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuArcSalir As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArcGuardaConfiguracion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArcImprimir As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArcGuion01 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuAdqDispositivoSerie As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAdqDispositivoGrabacion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAdquisicion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAdqDispositivoActual As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmrUSBDRVRapidosMuestra As System.Windows.Forms.Timer
+    Friend WithEvents mnuPrincipal As System.Windows.Forms.MenuStrip
+End Class
