@@ -22,7 +22,7 @@ Public Class clsGeneradorFuncionesLineal
 		MyBase.New(clsError, clsImagenes, clsGeneradorFunciones.enuTipo.gLineal)
 
 	End Sub
-    Public Overrides Sub subPropiedades(ByRef clsError As V10_LibControlesVB.clsError)
+    Public Overrides Sub subPropiedades(ByRef clsError As clsError)
         Dim frmPropiedades As frmGeneradorFuncionesLinealPropiedades = New frmGeneradorFuncionesLinealPropiedades(clsError, proImagenes)
 
 		frmPropiedades.prot0 = _sngt0
