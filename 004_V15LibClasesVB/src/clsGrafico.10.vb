@@ -8,20 +8,7 @@ Imports System.Drawing
 Partial Public Class clsGrafico
 
 
-    ''' <summary>
-    ''' Writing stores a path for the free drawing at the given depth. Depths from the capacity
-    ''' upward are ignored without error. Example: with a capacity of 4, depths 0 to 3 are stored
-    ''' and 4 is dropped.
-    ''' </summary>
-    Public WriteOnly Property proDibujoLibreAlmacen(ByVal shtProfundidad As Short) As System.Drawing.Drawing2D.GraphicsPath
-        Set(ByVal Value As System.Drawing.Drawing2D.GraphicsPath)
-
-            If shtProfundidad > _shtDibujoLibreProfundidad - 1 Then Exit Property
-
-            _gpDibujoLibre(shtProfundidad) = Value
-
-        End Set
-    End Property
+    ' // proDibujoLibreAlmacen (lectura y escritura) está en clsGrafico.9.vb
 
 
 #Region "EVENTOS-------------------------------------------------------------------------------------------------------------"
@@ -429,20 +416,20 @@ TerminaProc:
                     , _intZoomAproximacionPunto2EjeY, sngPunto2Y, dtmPunto2Y, False)
 
             'En el caso de que el eje de Y esté invertido se establece la posición de las fechas en función de sus valores reales
-            If _clsEjesY(_shtEjesXZoomId).proUnidadesOrdenInverso Then
+            If _clsEjesY(_shtEjesYZoomId).proUnidadesOrdenInverso Then
 
-                _clsEjesY(_shtEjesXZoomId).proUnidadesUnidadInicialFecha = dtmPunto1Y
+                _clsEjesY(_shtEjesYZoomId).proUnidadesUnidadInicialFecha = dtmPunto1Y
 
                 ' The day count is inclusive. Example: a range from day 1 to day 3 gives a
                 ' difference of 2, so 3 days are shown.
-                _clsEjesY(_shtEjesXZoomId).proUnidadesNumero = DateDiff(DateInterval.Day, dtmPunto1Y _
+                _clsEjesY(_shtEjesYZoomId).proUnidadesNumero = DateDiff(DateInterval.Day, dtmPunto1Y _
                         , dtmPunto2Y, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1
 
             Else
 
-                _clsEjesY(_shtEjesXZoomId).proUnidadesUnidadInicialFecha = dtmPunto2Y
+                _clsEjesY(_shtEjesYZoomId).proUnidadesUnidadInicialFecha = dtmPunto2Y
 
-                _clsEjesY(_shtEjesXZoomId).proUnidadesNumero = DateDiff(DateInterval.Day, dtmPunto2Y _
+                _clsEjesY(_shtEjesYZoomId).proUnidadesNumero = DateDiff(DateInterval.Day, dtmPunto2Y _
                         , dtmPunto1Y, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1
 
             End If
@@ -709,11 +696,11 @@ TerminaProc:
 
                 Select Case _clsEjesX(shtEjesXId).proEscalaTipo
 
-                    Case clsGraficoEje.enuEscalaTipo.gEscalaFechas
+                    Case clsGraficoEje.enuEscalaTipo.gFechaCorta
 
                         _strCursorValorX = _dtmCursorX.ToString("dd/MM/yy HH:mm:ss") & " " & _clsEjesX(shtEjesXId).proTitulo
 
-                    Case clsGraficoEje.enuEscalaTipo.gEscalaFechasDias
+                    Case clsGraficoEje.enuEscalaTipo.gFechaLarga
 
                         _strCursorValorX = _dtmCursorX.ToString("dd/MM/yyyy HH:mm:ss") & " " & _clsEjesX(shtEjesXId).proTitulo
 
@@ -727,11 +714,11 @@ TerminaProc:
 
                 Select Case _clsEjesY(shtEjesYId).proEscalaTipo
 
-                    Case clsGraficoEje.enuEscalaTipo.gEscalaFechas
+                    Case clsGraficoEje.enuEscalaTipo.gFechaCorta
 
                         _strCursorValorY = _dtmCursorY.ToString("dd/MM/yy HH:mm:ss") & " " & _clsEjesY(shtEjesYId).proTitulo
 
-                    Case clsGraficoEje.enuEscalaTipo.gEscalaFechasDias
+                    Case clsGraficoEje.enuEscalaTipo.gFechaLarga
 
                         _strCursorValorY = _dtmCursorY.ToString("dd/MM/yyyy HH:mm:ss") & " " & _clsEjesY(shtEjesYId).proTitulo
 

@@ -411,19 +411,19 @@ Partial Public Class clsGrafico
             ' Dynamic and static types share one layout, actogram and matrix plot share another,
             ' and double and triple plot share a third.
             Select Case _enuTipo
-                Case enuTipo.gDinamicoContinuo
+                Case enuTipo.gDinamico
                     subComposicionDinamicoEstatico(clsError)
-                Case enuTipo.gDinamicoDesplazamiento
+                Case enuTipo.gDinamicoRapido
                     subComposicionDinamicoEstatico(clsError)
                 Case enuTipo.gEstatico
                     subComposicionDinamicoEstatico(clsError)
-                Case enuTipo.gActograma
+                Case enuTipo.gActogramaEstatico
                     subComposicionActograma(clsError)
-                Case enuTipo.gTrazadoMatricial
+                Case enuTipo.gActogramaDinamico
                     subComposicionActograma(clsError)
-                Case enuTipo.gDoublePlot
+                Case enuTipo.gDoublePlotEstatico
                     subComposicionDoublePlot(clsError)
-                Case enuTipo.gTriplePlot
+                Case enuTipo.gDoublePlotDinamico
                     subComposicionDoublePlot(clsError)
             End Select
 

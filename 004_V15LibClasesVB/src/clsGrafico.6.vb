@@ -102,40 +102,40 @@ Partial Public Class clsGrafico
         ' them. The legend and free drawings are still painted.
         Select Case _enuTipo
 
-            Case clsGrafico.enuTipo.gTendencia
+            Case clsGrafico.enuTipo.gEstatico
 
                 subMarcoPintaDinamicoEstatico(clsError, grpGrafico, sngPosicionX, sngPosicionY, sngLargo, sngAncho, sngPintadoZonaTrazosPosicionX, _
                                                sngPintadoZonaTrazosPosicionY, sngPintadoZonaTrazosAncho, sngPintadoZonaTrazosLargo)
 
-            Case clsGrafico.enuTipo.gTracker
+            Case clsGrafico.enuTipo.gDinamico
 
                 subMarcoPintaDinamicoEstatico(clsError, grpGrafico, sngPosicionX, sngPosicionY, sngLargo, sngAncho, sngPintadoZonaTrazosPosicionX, _
                                                sngPintadoZonaTrazosPosicionY, sngPintadoZonaTrazosAncho, sngPintadoZonaTrazosLargo)
 
-            Case clsGrafico.enuTipo.gTotalizada
+            Case clsGrafico.enuTipo.gDinamicoRapido
 
                 subMarcoPintaDinamicoEstatico(clsError, grpGrafico, sngPosicionX, sngPosicionY, sngLargo, sngAncho, sngPintadoZonaTrazosPosicionX, _
                                                sngPintadoZonaTrazosPosicionY, sngPintadoZonaTrazosAncho, sngPintadoZonaTrazosLargo)
 
             ' Actogram and actography share one painter, and so do double plot and MSPO.
-            Case clsGrafico.enuTipo.gActograma
+            Case clsGrafico.enuTipo.gActogramaEstatico
 
                 subMarcoPintaActogramaDinamicoEstatico(clsError, grpGrafico, sngPosicionX, sngPosicionY, sngLargo, sngAncho, sngPintadoZonaTrazosPosicionX, _
                                                sngPintadoZonaTrazosPosicionY, sngPintadoZonaTrazosAncho, sngPintadoZonaTrazosLargo)
 
-            Case clsGrafico.enuTipo.gActografia
+            Case clsGrafico.enuTipo.gActogramaDinamico
 
                 subMarcoPintaActogramaDinamicoEstatico(clsError, grpGrafico, sngPosicionX, sngPosicionY, sngLargo, sngAncho, sngPintadoZonaTrazosPosicionX, _
                                                sngPintadoZonaTrazosPosicionY, sngPintadoZonaTrazosAncho, sngPintadoZonaTrazosLargo)
 
 
-            Case clsGrafico.enuTipo.gDoublePlot
+            Case clsGrafico.enuTipo.gDoublePlotEstatico
 
                 subMarcoPintaDoublePlotDinamicoEstatico(clsError, grpGrafico, sngPosicionX, sngPosicionY, sngLargo, sngAncho, sngPintadoZonaTrazosPosicionX, _
                                                sngPintadoZonaTrazosPosicionY, sngPintadoZonaTrazosAncho, sngPintadoZonaTrazosLargo)
 
 
-            Case clsGrafico.enuTipo.gMSPO
+            Case clsGrafico.enuTipo.gDoublePlotDinamico
 
                 subMarcoPintaDoublePlotDinamicoEstatico(clsError, grpGrafico, sngPosicionX, sngPosicionY, sngLargo, sngAncho, sngPintadoZonaTrazosPosicionX, _
                                                sngPintadoZonaTrazosPosicionY, sngPintadoZonaTrazosAncho, sngPintadoZonaTrazosLargo)

@@ -29,7 +29,7 @@ Partial Public Class clsGrafico
                 ' Según el tipo de cursor
                 Select Case _enuCursorTipo
                     ' Pintado de un cursor de cruceta
-                    Case clsGrafico.enuCursoresPintado.gCruceta ' Pintado Cruceta
+                    Case clsGrafico.enuCursoresPintado.gGridOff ' Pintado Cruceta
                         'Visualizamos el cursor
                         e.DrawLine(_pCursorPintaColor, _intCursorPixelX, _intCursorPixelY - 8, _intCursorPixelX, _intCursorPixelY + 8)
                         ' Together with the previous line, this draws a cross reaching 8 pixels
@@ -37,14 +37,14 @@ Partial Public Class clsGrafico
                         e.DrawLine(_pCursorPintaColor, _intCursorPixelX - 8, _intCursorPixelY, _intCursorPixelX + 8, _intCursorPixelY)
 
                         ' Pintado de un cursor de MIRA
-                    Case clsGrafico.enuCursoresPintado.gMira ' Pintado Mira
+                    Case clsGrafico.enuCursoresPintado.gGridContinuo ' Pintado Mira
                         ' The sight lines span the whole trace zone: the vertical one through its
                         ' full height and the horizontal one across its full length.
                         e.DrawLine(_pCursorPintaColor, _intCursorPixelX, _sngPintadoZonaTrazosPosicionY, _intCursorPixelX, _sngPintadoZonaTrazosPosicionY + _sngPintadoZonaTrazosAncho)
                         e.DrawLine(_pCursorPintaColor, _sngPintadoZonaTrazosPosicionX, _intCursorPixelY, _sngPintadoZonaTrazosPosicionX + _sngPintadoZonaTrazosLargo, _intCursorPixelY)
 
                         ' Pintado de un cursor de MIRA con trazos
-                    Case clsGrafico.enuCursoresPintado.gMiraTrazos ' Pintado Mira a trazos
+                    Case clsGrafico.enuCursoresPintado.gGridDiscontinuo ' Pintado Mira a trazos
                         ' Pongo el dash que va a tener el cursor
                         Dim fFigura() As Single = {8.0F, 8.0F}
                         ' The dashes are 8 on and 8 off, in units of the pen width.
@@ -245,16 +245,16 @@ Partial Public Class clsGrafico
 
             'Almaceno las coordenadas X e Y
             Select Case _enuDatosInstantaneosPosicion
-                Case clsGrafico.enuDatosInstantaneosPosicion.gDerechaArriba
+                Case clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorDerecha
                     sngDatosInstantaneosPosicionX = _sngPintadoZonaTrazosPosicionX + _sngPintadoZonaTrazosLargo - _sngDatosInstantaneosLargoMaximo
                     sngDatosInstantaneosPosicionY = _sngPintadoZonaTrazosPosicionY
-                Case clsGrafico.enuDatosInstantaneosPosicion.gIzquierdaArriba
+                Case clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorIzquierda
                     sngDatosInstantaneosPosicionX = _sngPintadoZonaTrazosPosicionX
                     sngDatosInstantaneosPosicionY = _sngPintadoZonaTrazosPosicionY
-                Case clsGrafico.enuDatosInstantaneosPosicion.gIzquierdaAbajo
+                Case clsGrafico.enuDatosInstantaneosPosicion.gEsquinaInferiorIzquierda
                     sngDatosInstantaneosPosicionX = _sngPintadoZonaTrazosPosicionX
                     sngDatosInstantaneosPosicionY = _sngPintadoZonaTrazosPosicionY + _sngPintadoZonaTrazosAncho - _sngDatosInstantaneosAnchoMaximo
-                Case clsGrafico.enuDatosInstantaneosPosicion.gDerechaAbajo
+                Case clsGrafico.enuDatosInstantaneosPosicion.gEsquinaInferiorDerecha
                     sngDatosInstantaneosPosicionX = _sngPintadoZonaTrazosPosicionX + _sngPintadoZonaTrazosLargo - _sngDatosInstantaneosLargoMaximo
                     sngDatosInstantaneosPosicionY = _sngPintadoZonaTrazosPosicionY + _sngPintadoZonaTrazosAncho - _sngDatosInstantaneosAnchoMaximo
             End Select
@@ -386,16 +386,16 @@ Partial Public Class clsGrafico
 
             'Almaceno las coordenadas X e Y
             Select Case _enuLeyendaPosicion
-                Case clsGrafico.enuDatosInstantaneosPosicion.gDerechaArriba
+                Case clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorDerecha
                     sngLeyendaPosicionX = _sngPintadoZonaTrazosPosicionX + _sngPintadoZonaTrazosLargo - _sngLeyendaLargoMaximo
                     sngLeyendaPosicionY = _sngPintadoZonaTrazosPosicionY
-                Case clsGrafico.enuDatosInstantaneosPosicion.gIzquierdaArriba
+                Case clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorIzquierda
                     sngLeyendaPosicionX = _sngPintadoZonaTrazosPosicionX
                     sngLeyendaPosicionY = _sngPintadoZonaTrazosPosicionY
-                Case clsGrafico.enuDatosInstantaneosPosicion.gIzquierdaAbajo
+                Case clsGrafico.enuDatosInstantaneosPosicion.gEsquinaInferiorIzquierda
                     sngLeyendaPosicionX = _sngPintadoZonaTrazosPosicionX
                     sngLeyendaPosicionY = _sngPintadoZonaTrazosPosicionY + _sngPintadoZonaTrazosAncho - _sngLeyendaAnchoMaximo
-                Case clsGrafico.enuDatosInstantaneosPosicion.gDerechaAbajo
+                Case clsGrafico.enuDatosInstantaneosPosicion.gEsquinaInferiorDerecha
                     sngLeyendaPosicionX = _sngPintadoZonaTrazosPosicionX + _sngPintadoZonaTrazosLargo - _sngLeyendaLargoMaximo
                     sngLeyendaPosicionY = _sngPintadoZonaTrazosPosicionY + _sngPintadoZonaTrazosAncho - _sngLeyendaAnchoMaximo
             End Select

@@ -182,9 +182,9 @@ Partial Public Class clsGrafico
             Else
                 ' No Case Else, so an unknown group leaves shtId at 0.
                 Select Case enuGrupoEjes
-                    Case enuGrupoEjes.X
+                    Case enuGrupoEjes.gEjesX
                         shtId = _clsTrazo(shtNumeroTrazo).proEjeXId
-                    Case enuGrupoEjes.Y
+                    Case enuGrupoEjes.gEjesY
                         shtId = _clsTrazo(shtNumeroTrazo).proEjeYId
                 End Select
             End If
@@ -196,14 +196,14 @@ Partial Public Class clsGrafico
             If shtNumeroTrazo > _shtTrazosContador - 1 Or shtNumeroTrazo < 0 Then
             Else
                 Select Case enuGrupoEjes
-                    Case enuGrupoEjes.X
+                    Case enuGrupoEjes.gEjesX
                         _clsTrazo(shtNumeroTrazo).proEjeXId = Value
                         ' The setter stores the id and also caches the axis object on the trace,
                         ' so the two must stay in step. Value must index an existing X axis. The
                         ' id is written before the lookup, so a Value outside _clsEjesX throws
                         ' after proEjeXId has already changed.
                         _clsTrazo(shtNumeroTrazo).proEjeX = _clsEjesX(Value)
-                    Case enuGrupoEjes.Y
+                    Case enuGrupoEjes.gEjesY
                         _clsTrazo(shtNumeroTrazo).proEjeYId = Value
                         ' Same rule for Y: Value must index an existing entry of _clsEjesY, and
                         ' the id is written before the lookup that can throw.
@@ -381,9 +381,9 @@ Partial Public Class clsGrafico
             Dim blnVisible As Boolean
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     blnVisible = _clsEjesX(shtId).proVisible
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     blnVisible = _clsEjesY(shtId).proVisible
             End Select
 
@@ -392,9 +392,9 @@ Partial Public Class clsGrafico
         Set(ByVal value As Boolean)
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     _clsEjesX(shtId).proVisible = value
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     _clsEjesY(shtId).proVisible = value
             End Select
 
@@ -409,9 +409,9 @@ Partial Public Class clsGrafico
             Dim shtSalida As Short
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     shtSalida = CShort(_clsEjesX.Length)
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     shtSalida = CShort(_clsEjesY.Length)
             End Select
 
@@ -438,7 +438,7 @@ Partial Public Class clsGrafico
             Dim strTitulo As String = ""
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     ' Axis properties use this guard. Valid ids run from 0 to the array length
                     ' minus 1. Out of range, getters return the default value and setters ignore
                     ' the assignment.
@@ -446,7 +446,7 @@ Partial Public Class clsGrafico
                     Else
                         strTitulo = _clsEjesX(shtId).proTitulo
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         strTitulo = _clsEjesY(shtId).proTitulo
@@ -458,12 +458,12 @@ Partial Public Class clsGrafico
         Set(ByVal Value As String)
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         _clsEjesX(shtId).proTitulo = Value
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         _clsEjesY(shtId).proTitulo = Value
@@ -478,12 +478,12 @@ Partial Public Class clsGrafico
             Dim lngColor As Color
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         lngColor = _clsEjesX(shtId).proTituloColor
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         lngColor = _clsEjesY(shtId).proTituloColor
@@ -495,12 +495,12 @@ Partial Public Class clsGrafico
         Set(ByVal Value As System.Drawing.Color)
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         _clsEjesX(shtId).proTituloColor = Value
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         _clsEjesY(shtId).proTituloColor = Value
@@ -519,12 +519,12 @@ Partial Public Class clsGrafico
             Dim Font As Font = Nothing
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         Font = _clsEjesX(shtId).proTituloTipoLetra
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         Font = _clsEjesY(shtId).proTituloTipoLetra
@@ -536,12 +536,12 @@ Partial Public Class clsGrafico
         Set(ByVal Value As System.Drawing.Font)
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         _clsEjesX(shtId).proTituloTipoLetra = Value
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         _clsEjesY(shtId).proTituloTipoLetra = Value
@@ -556,12 +556,12 @@ Partial Public Class clsGrafico
             Dim blnVisible As Boolean
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         blnVisible = _clsEjesX(shtId).proUnidadesVisible
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         blnVisible = _clsEjesY(shtId).proUnidadesVisible
@@ -573,12 +573,12 @@ Partial Public Class clsGrafico
         Set(ByVal Value As Boolean)
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         _clsEjesX(shtId).proUnidadesVisible = Value
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         _clsEjesY(shtId).proUnidadesVisible = Value
@@ -596,12 +596,12 @@ Partial Public Class clsGrafico
             Dim blnOrden As Boolean
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         blnOrden = _clsEjesX(shtId).proUnidadesOrdenInverso
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         blnOrden = _clsEjesY(shtId).proUnidadesOrdenInverso
@@ -613,12 +613,12 @@ Partial Public Class clsGrafico
         Set(ByVal Value As Boolean)
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         _clsEjesX(shtId).proUnidadesOrdenInverso = Value
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         _clsEjesY(shtId).proUnidadesOrdenInverso = Value
@@ -636,12 +636,12 @@ Partial Public Class clsGrafico
             Dim shtUnidadesNumero As Short
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         shtUnidadesNumero = _clsEjesX(shtId).proUnidadesNumero
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         shtUnidadesNumero = _clsEjesY(shtId).proUnidadesNumero
@@ -653,12 +653,12 @@ Partial Public Class clsGrafico
         Set(ByVal Value As Short)
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         _clsEjesX(shtId).proUnidadesNumero = Value
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         _clsEjesY(shtId).proUnidadesNumero = Value
@@ -676,12 +676,12 @@ Partial Public Class clsGrafico
             Dim shtPrecision As Short
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         shtPrecision = _clsEjesX(shtId).proUnidadesNumeroDigitosPrecision
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         shtPrecision = _clsEjesY(shtId).proUnidadesNumeroDigitosPrecision
@@ -693,12 +693,12 @@ Partial Public Class clsGrafico
         Set(ByVal Value As Short)
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         _clsEjesX(shtId).proUnidadesNumeroDigitosPrecision = Value
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         _clsEjesY(shtId).proUnidadesNumeroDigitosPrecision = Value
@@ -717,12 +717,12 @@ Partial Public Class clsGrafico
             Dim shtMarcas As Short
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         shtMarcas = _clsEjesX(shtId).proUnidadesNumeroMarcasEntreUnidades
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         shtMarcas = _clsEjesY(shtId).proUnidadesNumeroMarcasEntreUnidades
@@ -734,12 +734,12 @@ Partial Public Class clsGrafico
         Set(ByVal Value As Short)
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         _clsEjesX(shtId).proUnidadesNumeroMarcasEntreUnidades = Value
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         _clsEjesY(shtId).proUnidadesNumeroMarcasEntreUnidades = Value
@@ -758,12 +758,12 @@ Partial Public Class clsGrafico
             Dim sngInicio As Single
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         sngInicio = _clsEjesX(shtId).proUnidadesUnidadInicial
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         sngInicio = _clsEjesY(shtId).proUnidadesUnidadInicial
@@ -775,12 +775,12 @@ Partial Public Class clsGrafico
         Set(ByVal Value As Single)
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         _clsEjesX(shtId).proUnidadesUnidadInicial = Value
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         _clsEjesY(shtId).proUnidadesUnidadInicial = Value
@@ -800,11 +800,11 @@ Partial Public Class clsGrafico
             Dim shtContador As Short
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     For shtContador = 0 To _clsEjesX.Length - 1
                         _clsEjesX(shtContador).proUnidadesUnidadInicial = Value
                     Next shtContador
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     For shtContador = 0 To _clsEjesY.Length - 1
                         _clsEjesY(shtContador).proUnidadesUnidadInicial = Value
                     Next shtContador
@@ -822,12 +822,12 @@ Partial Public Class clsGrafico
             Dim sngFinal As Single
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         sngFinal = _clsEjesX(shtId).proUnidadesUnidadFinal
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         sngFinal = _clsEjesY(shtId).proUnidadesUnidadFinal
@@ -839,12 +839,12 @@ Partial Public Class clsGrafico
         Set(ByVal Value As Single)
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         _clsEjesX(shtId).proUnidadesUnidadFinal = Value
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         _clsEjesY(shtId).proUnidadesUnidadFinal = Value
@@ -862,11 +862,11 @@ Partial Public Class clsGrafico
             Dim shtContador As Short
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     For shtContador = 0 To _clsEjesX.Length - 1
                         _clsEjesX(shtContador).proUnidadesUnidadFinal = Value
                     Next shtContador
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     For shtContador = 0 To _clsEjesY.Length - 1
                         _clsEjesY(shtContador).proUnidadesUnidadFinal = Value
                     Next shtContador
@@ -883,12 +883,12 @@ Partial Public Class clsGrafico
             Dim dteFecha As Date
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         dteFecha = _clsEjesX(shtId).proUnidadesUnidadInicialFecha
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         dteFecha = _clsEjesY(shtId).proUnidadesUnidadInicialFecha
@@ -900,12 +900,12 @@ Partial Public Class clsGrafico
         Set(ByVal Value As Date)
 
             Select Case udtGrupo
-                Case enuGrupoEjes.X
+                Case enuGrupoEjes.gEjesX
                     If shtId < 0 Or shtId > _clsEjesX.Length - 1 Then
                     Else
                         _clsEjesX(shtId).proUnidadesUnidadInicialFecha = Value
                     End If
-                Case enuGrupoEjes.Y
+                Case enuGrupoEjes.gEjesY
                     If shtId < 0 Or shtId > _clsEjesY.Length - 1 Then
                     Else
                         _clsEjesY(shtId).proUnidadesUnidadInicialFecha = Value

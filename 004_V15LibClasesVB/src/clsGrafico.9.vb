@@ -807,7 +807,12 @@ Partial Public Class clsGrafico
         End Set
     End Property
 
-    Public ReadOnly Property proDibujoLibreAlmacen(ByVal shtProfundidad As Short) As Drawing2D.GraphicsPath
+    ''' <summary>
+    ''' Writing stores a path for the free drawing at the given depth. Depths from the capacity
+    ''' upward are ignored without error. Example: with a capacity of 4, depths 0 to 3 are stored
+    ''' and 4 is dropped.
+    ''' </summary>
+    Public Property proDibujoLibreAlmacen(ByVal shtProfundidad As Short) As Drawing2D.GraphicsPath
         Get
             proDibujoLibreAlmacen = Nothing
             If shtProfundidad > _shtDibujoLibreProfundidad - 1 Then
@@ -818,6 +823,13 @@ Partial Public Class clsGrafico
             proDibujoLibreAlmacen = _gpDibujoLibre(shtProfundidad)
 
         End Get
+        Set(ByVal Value As System.Drawing.Drawing2D.GraphicsPath)
+
+            If shtProfundidad > _shtDibujoLibreProfundidad - 1 Then Exit Property
+
+            _gpDibujoLibre(shtProfundidad) = Value
+
+        End Set
 
     End Property
 

@@ -118,16 +118,6 @@ Partial Public Class clsGrafico
     Private _intZoomAproximacionPunto2EjeX As Integer   ' // Punto 2 Coordenada X en milisegundos de la aproximación del Zoom
     Private _intZoomAproximacionPunto2EjeY As Integer   ' // Punto 2 Coordenada Y en milivoltios de la aproximación del Zoom
     '//-- Zoom - Colección de niveles de zoom con su posición y tamaño actuales
-    Private Structure udtZoomAproximacionNivel
-        ' // Punto 1 Coordenada X en milisegundos del nivel de zoom
-        Dim intPunto1EjeX As Integer
-        ' // Punto 1 Coordenada Y en milivoltios del nivel de zoom
-        Dim intPunto1EjeY As Integer
-        ' // Punto 2 Coordenada X en milisegundos del nivel de zoom
-        Dim intPunto2EjeX As Integer
-        ' // Punto 2 Coordenada Y en milivoltios del nivel de zoom
-        Dim intPunto2EjeY As Integer ' En milivoltios
-    End Structure
     Private _udtZoomAproximacionNiveles() As udtZoomAproximacionNivel                ' // Define los valores de cada nivel de zoom
     ''' <summary>
     ''' Starts at 0, before any zoom level has been recorded.

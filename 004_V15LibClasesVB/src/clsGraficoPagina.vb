@@ -360,7 +360,7 @@ Public Class clsGraficoPagina
                     bmpImagen.Save(strFichero & ".JPG", Imaging.ImageFormat.Jpeg)
                 Case clsGrafico.enuImagenTipo.gPNG
                     bmpImagen.Save(strFichero & ".PNG", Imaging.ImageFormat.Png)
-                Case clsGrafico.enuImagenTipo.gTIF
+                Case clsGrafico.enuImagenTipo.gTIFF
                     bmpImagen.Save(strFichero & ".tif", Imaging.ImageFormat.Tiff)
                 Case clsGrafico.enuImagenTipo.gWMF
                     bmpImagen.Save(strFichero & ".WMF", Imaging.ImageFormat.Wmf)

@@ -38,11 +38,11 @@ Public Class frmGraficoPropiedadesEje
         Select Case enuTipoEscala
             ' Date scales take their start from cntFechaUnidadInicial, so the numeric start and
             ' end boxes are disabled.
-            Case clsGraficoEje.enuEscalaTipo.ecEscalaFechaCorta
+            Case clsGraficoEje.enuEscalaTipo.gFechaCorta
                 cntUnidadFinal.Enabled = False
                 cntUnidadInicial.Enabled = False
 
-            Case clsGraficoEje.enuEscalaTipo.ecEscalaFechaLarga
+            Case clsGraficoEje.enuEscalaTipo.gFechaLarga
                 cntUnidadFinal.Enabled = False
                 cntUnidadInicial.Enabled = False
 
@@ -63,16 +63,16 @@ Public Class frmGraficoPropiedadesEje
         Select Case enuTipoGrafico
             ' Chart types not listed in this Select keep whatever the scale block set and show
             ' inverse order.
-            Case clsGrafico.enuTipo.ecAreaStackGrafico
+            Case clsGrafico.enuTipo.gEstatico
                 chkOrdenInverso.Visible = False
 
-            Case clsGrafico.enuTipo.ecLinear2DGrafico
+            Case clsGrafico.enuTipo.gDinamico
                 chkOrdenInverso.Visible = False
 
-            Case clsGrafico.enuTipo.ecLinearStackGrafico
+            Case clsGrafico.enuTipo.gDinamicoRapido
                 chkOrdenInverso.Visible = False
 
-            Case clsGrafico.enuTipo.ecScatter1DGrafico
+            Case clsGrafico.enuTipo.gActogramaEstatico
                 ' On the X axis of this chart type the unit count, the start and end values and
                 ' the title are all locked, and inverse order is hidden.
                 If enuGrupoEjes = clsGrafico.enuGrupoEjes.gEjesX Then
@@ -101,7 +101,7 @@ Public Class frmGraficoPropiedadesEje
                 cntFechaIntervalo.Enabled = False
                 cntFechaIncremento.Enabled = False
 
-            Case clsGrafico.enuTipo.ecScatter2DGrafico
+            Case clsGrafico.enuTipo.gActogramaDinamico
                 If enuGrupoEjes = clsGrafico.enuGrupoEjes.gEjesX Then
                     ' Deshabilitamos las propiedades del 
                     ' eje de tipo 2D Scatter
@@ -123,7 +123,7 @@ Public Class frmGraficoPropiedadesEje
                 cntFechaIntervalo.Enabled = False
                 cntFechaIncremento.Enabled = False
 
-            Case clsGrafico.enuTipo.ecPoint1DGrafico
+            Case clsGrafico.enuTipo.gDoublePlotEstatico
                 If enuGrupoEjes = clsGrafico.enuGrupoEjes.gEjesX Then
                     ' Deshabilitamos las propiedades del 
                     ' eje de tipo 1D Point
@@ -145,7 +145,7 @@ Public Class frmGraficoPropiedadesEje
                 cntFechaIntervalo.Enabled = False
                 cntFechaIncremento.Enabled = False
 
-            Case clsGrafico.enuTipo.ecPoint2DGrafico
+            Case clsGrafico.enuTipo.gDoublePlotDinamico
                 If enuGrupoEjes = clsGrafico.enuGrupoEjes.gEjesX Then
                     ' Deshabilitamos las propiedades del 
                     ' eje de tipo 2DPoint
