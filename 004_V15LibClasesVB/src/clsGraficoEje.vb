@@ -1844,6 +1844,92 @@ Public Class clsGraficoEje
         End Try
 
     End Function
+    Public Sub subValorPixelValor(ByRef clsError As clsError,
+                             ByVal sngPintadoZonaTrazosPosicionX As Single, ByVal sngPintadoZonaTrazosPosicionY As Single,
+                             ByVal sngPintadoZonaTrazosAncho As Single, ByVal sngPintadoZonaTrazosLargo As Single,
+                             ByVal intPixel As Integer, ByRef sngValor As Single, ByRef dtmValor As Date,
+                             ByVal blnCursor As Boolean)
+        '_____________________________________________________________________
+        'PROPOSITO: devolver el valor de la posición en pantalla proporcionada
+        '           (inversa de blnValorValorPixel)
+        'ENTRADAS:
+        Const CONST_DESCRIPTOR_FUNCION_OBTENPIXELVALOR As String = "subValorPixelValor"
+        '           intPixel: posición en píxeles (X en ejes horizontales, Y en verticales)
+        '           blnCursor: el píxel se limita a la zona de trazos
+        'SALIDAS:
+        '           sngValor: valor numérico (escalas numéricas y actogramas)
+        '           dtmValor: valor fecha (escalas de fecha, hora del día en actogramas
+        '                     y día de la fila en el eje vertical del actograma)
+        '_____________________________________________________________________
+
+        Dim sngPixel As Single = intPixel
+        Dim sngFraccion As Single
+        Dim sngValorInicial As Single
+        Dim sngValorFinal As Single
+        Dim sngDiaAlto As Single
+        Dim intDia As Integer
+        Dim sngBase As Single
+
+        Try
+            If blnCursor Then
+                Select Case Me.proTipo
+                    Case enuTipo.gVertical, enuTipo.gVerticalActograma
+                        sngPixel = Math.Min(Math.Max(sngPixel, sngPintadoZonaTrazosPosicionY), sngPintadoZonaTrazosPosicionY + sngPintadoZonaTrazosAncho)
+                    Case Else
+                        sngPixel = Math.Min(Math.Max(sngPixel, sngPintadoZonaTrazosPosicionX), sngPintadoZonaTrazosPosicionX + sngPintadoZonaTrazosLargo)
+                End Select
+            End If
+
+            ' Fracción del recorrido del eje: desde la izquierda en horizontales y desde abajo en
+            ' verticales, como en blnValorValorPixel
+            Select Case Me.proTipo
+                Case enuTipo.gHorizontal, enuTipo.gHorizontalActograma, enuTipo.gHorizontalDoublePlot
+                    sngFraccion = (sngPixel - sngPintadoZonaTrazosPosicionX) / sngPintadoZonaTrazosLargo
+                Case enuTipo.gVertical
+                    sngFraccion = (sngPintadoZonaTrazosPosicionY + sngPintadoZonaTrazosAncho - sngPixel) / sngPintadoZonaTrazosAncho
+            End Select
+
+            Select Case Me.proTipo
+                Case enuTipo.gHorizontal, enuTipo.gVertical
+                    If (Me._enuEscalaTipo = enuEscalaTipo.gFechaLarga) Or (Me._enuEscalaTipo = enuEscalaTipo.gFechaCorta) Then
+                        dtmValor = DateAdd(DateInterval.Second, Math.Round(sngFraccion * DateDiff(DateInterval.Second, Me._dtmUnidadesUnidadInicial, Me._dtmUnidadesUnidadFinal)), Me._dtmUnidadesUnidadInicial)
+                    Else
+                        sngValorInicial = Me._sngUnidadesUnidadInicial
+                        sngValorFinal = Me._sngUnidadesUnidadInicial + Me._sngUnidadesIncrementoUnidad * Me._shtUnidadesNumero
+                        sngValor = sngValorInicial + sngFraccion * (sngValorFinal - sngValorInicial)
+                    End If
+
+                Case enuTipo.gHorizontalActograma
+                    ' Un día completo en todo el largo: se devuelve la hora del día
+                    dtmValor = DateAdd(DateInterval.Second, Math.Round(sngFraccion * 24 * 60 * 60), Me._dtmUnidadesUnidadInicial.Date)
+
+                Case enuTipo.gHorizontalDoublePlot
+                    ' Dos días en todo el largo
+                    dtmValor = DateAdd(DateInterval.Second, Math.Round(sngFraccion * 24 * 60 * 60 * 2), Me._dtmUnidadesUnidadInicial.Date)
+
+                Case enuTipo.gVerticalActograma
+                    ' Fila del día y valor dentro de ella, con la misma altura de día que
+                    ' blnValorValorPixel
+                    sngValorInicial = Me._sngUnidadesUnidadInicial
+                    sngValorFinal = Me._sngUnidadesUnidadFinal
+                    sngDiaAlto = sngPintadoZonaTrazosAncho / (Me._shtUnidadesNumero * Me._sngUnidadesIncrementoUnidadFecha)
+                    If Me._blnUnidadesOrdenInverso Then
+                        intDia = CInt(Math.Floor((sngPixel - sngPintadoZonaTrazosPosicionY) / sngDiaAlto))
+                        sngBase = sngPintadoZonaTrazosPosicionY + sngDiaAlto * (intDia + 1)
+                    Else
+                        intDia = CInt(Math.Floor((sngPintadoZonaTrazosPosicionY + sngPintadoZonaTrazosAncho - sngPixel) / sngDiaAlto))
+                        sngBase = sngPintadoZonaTrazosPosicionY + sngPintadoZonaTrazosAncho - sngDiaAlto * intDia
+                    End If
+                    dtmValor = DateAdd(DateInterval.Day, intDia, Me._dtmUnidadesUnidadInicial)
+                    sngValor = sngValorInicial + (sngBase - sngPixel) * (sngValorFinal + Math.Abs(sngValorInicial)) / sngDiaAlto
+
+            End Select
+
+        Catch excepcion As Exception
+            clsError.subAnadeMensaje(CONST_DESCRIPTOR_FORMULARIO & " " & CONST_DESCRIPTOR_FUNCION_OBTENPIXELVALOR & excepcion.Message)
+        End Try
+
+    End Sub
     Public Sub subAjuste(ByRef clsError As clsError,
                          ByVal sngValorMinimo As Single, ByVal sngValorMaximo As Single,
                          ByVal dtmValorMinimo As Date, ByVal dtmValorMaximo As Date)

@@ -361,6 +361,7 @@ Partial Public Class clsGraficoTrazo
         Dim shtNUltimoValor As Short
 
         Try
+            _pfPintadoPuntoAnteriorTest = New PointF
             shtNUltimoValor = _intBufferNumero - 1
             For shtN = 0 To shtNUltimoValor
                 If _clsEjeX.proEscalaTipo <> clsGraficoEje.enuEscalaTipo.gFechaCorta And _clsEjeX.proEscalaTipo <> clsGraficoEje.enuEscalaTipo.gFechaLarga And _clsEjeY.proEscalaTipo <> clsGraficoEje.enuEscalaTipo.gFechaCorta And _clsEjeY.proEscalaTipo <> clsGraficoEje.enuEscalaTipo.gFechaLarga Then
