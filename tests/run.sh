@@ -1,0 +1,16 @@
+#!/usr/bin/env bash
+# Builds the native stand-ins and the whole solution, then runs every test project.
+# Tests with windows run under Xvfb; printing goes to the CUPS PDF printer stand-in.
+set -e
+cd "$(dirname "$0")/.."
+[ -f stubs/Makefile ] && make -s -C stubs
+bash stubs/impresora.sh
+if [ -z "$DISPLAY" ]; then
+  Xvfb :97 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+  trap "kill $! 2>/dev/null" EXIT
+  export DISPLAY=:97
+  sleep 1
+fi
+export LANG=es_ES.UTF-8 MONO_IOMAP=all
+dotnet build Neuronas.sln -nologo -v q
+dotnet test Neuronas.sln --no-build -nologo
