@@ -179,13 +179,16 @@ Partial Public Class clsGraficoTrazo
             End Select
 
             ' Pintado directo
+            ' (libgdiplus falla con trazados vacíos, así que sólo se usan los que tienen puntos)
             If Not IsNothing(gGraphics) Then
-                If blnRelleno() Then
-                    gGraphics.FillPath(New SolidBrush(_pBloqueColor.Color), gpBloque)
-                Else
-                    gGraphics.DrawPath(_pBloqueColor, gpBloque)
+                If gpBloque.PointCount > 0 Then
+                    If blnRelleno() Then
+                        gGraphics.FillPath(New SolidBrush(_pBloqueColor.Color), gpBloque)
+                    Else
+                        gGraphics.DrawPath(_pBloqueColor, gpBloque)
+                    End If
                 End If
-                gGraphics.DrawPath(_pColor, gpLinea)
+                If gpLinea.PointCount > 0 Then gGraphics.DrawPath(_pColor, gpLinea)
             End If
 
             ' Almacén para el repintado y punto anterior
@@ -194,13 +197,13 @@ Partial Public Class clsGraficoTrazo
                 If blnDoublePlot Then
                     If IsNothing(_gpPintadoTrazaDoublePlotTrazo) Then _gpPintadoTrazaDoublePlotTrazo = New Drawing2D.GraphicsPath
                     If IsNothing(_gpPintadoTrazaDoublePlotBloques) Then _gpPintadoTrazaDoublePlotBloques = New Drawing2D.GraphicsPath
-                    _gpPintadoTrazaDoublePlotTrazo.AddPath(gpLinea, False)
-                    _gpPintadoTrazaDoublePlotBloques.AddPath(gpBloque, False)
+                    If gpLinea.PointCount > 0 Then _gpPintadoTrazaDoublePlotTrazo.AddPath(gpLinea, False)
+                    If gpBloque.PointCount > 0 Then _gpPintadoTrazaDoublePlotBloques.AddPath(gpBloque, False)
                 Else
                     If IsNothing(_gpPintadoTrazaTrazo) Then _gpPintadoTrazaTrazo = New Drawing2D.GraphicsPath
                     If IsNothing(_gpPintadoTrazaBloques) Then _gpPintadoTrazaBloques = New Drawing2D.GraphicsPath
-                    _gpPintadoTrazaTrazo.AddPath(gpLinea, False)
-                    _gpPintadoTrazaBloques.AddPath(gpBloque, False)
+                    If gpLinea.PointCount > 0 Then _gpPintadoTrazaTrazo.AddPath(gpLinea, False)
+                    If gpBloque.PointCount > 0 Then _gpPintadoTrazaBloques.AddPath(gpBloque, False)
                 End If
             End If
 

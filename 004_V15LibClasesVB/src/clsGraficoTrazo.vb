@@ -364,6 +364,12 @@ Partial Public Class clsGraficoTrazo
             _pfPintadoPuntoAnteriorTest = New PointF
             shtNUltimoValor = _intBufferNumero - 1
             For shtN = 0 To shtNUltimoValor
+                ' Actogramas y double plot guardan siempre X fecha e Y Single, como en subPintadoTrazasGenera
+                If _enuGraficoTipo = clsGrafico.enuTipo.gActogramaEstatico Or _enuGraficoTipo = clsGrafico.enuTipo.gActogramaDinamico Or _enuGraficoTipo = clsGrafico.enuTipo.gDoublePlotDinamico Or _enuGraficoTipo = clsGrafico.enuTipo.gDoublePlotEstatico Then
+                    subPintadoPintaValorEstaticoInterno(clsError, gGrafico, _dtmBufferEjeX(shtN), _sngBufferEjeY(shtN), sngPintadoZonaTrazosPosicionX, sngPintadoZonaTrazosPosicionY, sngPintadoZonaTrazosAncho, sngPintadoZonaTrazosLargo, False)
+                    Continue For
+                End If
+
                 If _clsEjeX.proEscalaTipo <> clsGraficoEje.enuEscalaTipo.gFechaCorta And _clsEjeX.proEscalaTipo <> clsGraficoEje.enuEscalaTipo.gFechaLarga And _clsEjeY.proEscalaTipo <> clsGraficoEje.enuEscalaTipo.gFechaCorta And _clsEjeY.proEscalaTipo <> clsGraficoEje.enuEscalaTipo.gFechaLarga Then
                     subPintadoPintaValorEstaticoInterno(clsError, gGrafico, _sngBufferEjeX(shtN), _sngBufferEjeY(shtN), sngPintadoZonaTrazosPosicionX, sngPintadoZonaTrazosPosicionY, sngPintadoZonaTrazosAncho, sngPintadoZonaTrazosLargo, False)
                 End If
