@@ -1,0 +1,113 @@
+Imports System.Reflection
+Imports V15_LibClasesVB
+
+' Pruebas del motor de gráficos de 004 (clsGrafico, clsGraficoEje, clsGraficoTrazo, páginas)
+Public Class GraficoTests
+
+    Private Shared Function grfNuevo(enuTipo As clsGrafico.enuTipo, ByRef frmContenedor As Form) As clsGrafico
+        Dim clsError As New clsError
+        frmContenedor = New Form With {.ClientSize = New Size(600, 400)}
+        Dim grf As New clsGrafico(clsError, New clsImagenes("sin-iconos", New clsError), frmContenedor, enuTipo, 0, 0, 1, 1, True)
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        Return grf
+    End Function
+
+    ' Invoca un manejador de ratón privado del gráfico, como lo haría su evento
+    Private Shared Sub subRaton(grf As clsGrafico, strManejador As String, btnBoton As MouseButtons, intX As Integer, intY As Integer)
+        GetType(clsGrafico).GetMethod("_imgSuperficieGrafico_" & strManejador, BindingFlags.NonPublic Or BindingFlags.Instance) _
+            .Invoke(grf, New Object() {grf, New MouseEventArgs(btnBoton, 1, intX, intY, 0)})
+    End Sub
+
+    <Fact>
+    Public Sub Pintado_TrazoDinamicoYEstaticoEnOtroSoporte()
+        Dim frm As Form = Nothing
+        Dim grf = grfNuevo(clsGrafico.enuTipo.gDinamico, frm)
+        Dim clsError As New clsError
+        Dim sngX, sngY, sngBarra As Single
+
+        grf.subTrazoAnade(clsError, Color.Red, clsGraficoTrazo.enuTipo.gCuadradoRelleno, Color.Red, False, 9)
+        grf.subTrazoAnade(clsError, Color.Blue, clsGraficoTrazo.enuTipo.gCuadradoRelleno, Color.Blue, False, 9)
+        grf.subPintaActualiza(clsError)
+        grf.subTrazoPintaValorDinamico(clsError, 0, 1.0F, 2.0F)
+        grf.subTrazoPintaValorEstatico(clsError, 1, 3.5F, 4.0F)
+
+        Dim pnl = frm.Controls(0)
+        Using bmp As New Bitmap(pnl.Width, pnl.Height), gr = Graphics.FromImage(bmp)
+            grf.subPintaOtroSoporte(clsError, gr, 0, 0, pnl.Width, pnl.Height)
+            grf.subTrazoValorPixel(clsError, 0, 1.0F, 2.0F, sngX, sngY, sngBarra)
+            Assert.Equal(Color.Red.ToArgb, bmp.GetPixel(CInt(sngX), CInt(sngY)).ToArgb)
+            grf.subTrazoValorPixel(clsError, 1, 3.5F, 4.0F, sngX, sngY, sngBarra)
+            Assert.Equal(Color.Blue.ToArgb, bmp.GetPixel(CInt(sngX), CInt(sngY)).ToArgb)
+        End Using
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Cursor_PixelValorPixelEnEjeNumericoYDeFecha()
+        Dim frm As Form = Nothing
+        Dim grf = grfNuevo(clsGrafico.enuTipo.gEstatico, frm)
+        Dim clsError As New clsError
+        Dim sngX, sngY, sngPixelX, sngPixelY, sngBarra As Single
+        Dim intX, intY As Integer
+        Dim dtmX As Date
+
+        grf.subTrazoAnade(clsError, Color.Red, clsGraficoTrazo.enuTipo.gLinea, Color.Red)
+        grf.proCursorActivo = True
+        grf.subPintaActualiza(clsError)
+        grf.subTrazoValorPixel(clsError, 0, 2.0F, 3.0F, sngPixelX, sngPixelY, sngBarra)
+        intX = CInt(sngPixelX) + 7
+        intY = CInt(sngPixelY) - 5
+
+        ' Eje numérico
+        subRaton(grf, "MouseMove", MouseButtons.None, intX, intY)
+        grf.subCursorValor(clsError, sngX, sngY)
+        grf.subTrazoValorPixel(clsError, 0, sngX, sngY, sngPixelX, sngPixelY, sngBarra)
+        Assert.InRange(sngPixelX, intX - 0.05F, intX + 0.05F)
+        Assert.InRange(sngPixelY, intY - 0.05F, intY + 0.05F)
+
+        ' Eje X de fechas: cinco días desde el 1 de marzo
+        grf.proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuEscalaTipo.gFechaLarga
+        grf.proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX, 0) = New Date(2024, 3, 1)
+        grf.subPintaActualiza(clsError)
+        subRaton(grf, "MouseMove", MouseButtons.None, intX, intY)
+        grf.subCursorValor(clsError, dtmX, sngY)
+        Assert.InRange(dtmX, New Date(2024, 3, 2), New Date(2024, 3, 4))
+        grf.subTrazoValorPixel(clsError, 0, dtmX, sngY, sngPixelX, sngPixelY, sngBarra)
+        Assert.InRange(sngPixelX, intX - 0.05F, intX + 0.05F)
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Zoom_UnNivelAplicadoYDeshecho()
+        Dim frm As Form = Nothing
+        Dim grf = grfNuevo(clsGrafico.enuTipo.gEstatico, frm)
+        Dim clsError As New clsError
+        Dim sngX1, sngY1, sngX2, sngY2, sngBarra As Single
+
+        grf.subTrazoAnade(clsError, Color.Red, clsGraficoTrazo.enuTipo.gLinea, Color.Red)
+        grf.proZoomActivo = True
+        grf.subPintaActualiza(clsError)
+        grf.subTrazoValorPixel(clsError, 0, 1.0F, 4.0F, sngX1, sngY1, sngBarra)
+        grf.subTrazoValorPixel(clsError, 0, 3.0F, 2.0F, sngX2, sngY2, sngBarra)
+
+        ' Marco arrastrado de (1, 4) a (3, 2): los ejes pasan a 1..3 y 2..4
+        subRaton(grf, "MouseDown", MouseButtons.Left, CInt(sngX1), CInt(sngY1))
+        subRaton(grf, "MouseUp", MouseButtons.Left, CInt(sngX2), CInt(sngY2))
+        Assert.InRange(grf.proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX, 0), 0.95F, 1.05F)
+        Assert.InRange(grf.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesX, 0), 2.95F, 3.05F)
+        Assert.InRange(grf.proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 0), 1.95F, 2.05F)
+        Assert.InRange(grf.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesY, 0), 3.95F, 4.05F)
+
+        ' El botón derecho deshace el nivel
+        subRaton(grf, "MouseDown", MouseButtons.Right, CInt(sngX1), CInt(sngY1))
+        Assert.Equal(0.0F, grf.proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX, 0))
+        Assert.Equal(5.0F, grf.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesX, 0))
+        Assert.Equal(0.0F, grf.proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 0))
+        Assert.Equal(5.0F, grf.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesY, 0))
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        frm.Dispose()
+    End Sub
+
+End Class
