@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.Reflection
 Imports V15_LibClasesVB
 
