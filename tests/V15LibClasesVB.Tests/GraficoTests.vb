@@ -111,4 +111,76 @@ Public Class GraficoTests
         frm.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub DoublePlot_CadaDiaEnSuFilaYEnLaMitadDerechaDeLaAnterior()
+        Dim frm As Form = Nothing
+        Dim grf = grfNuevo(clsGrafico.enuTipo.gDoublePlotEstatico, frm)
+        Dim clsError As New clsError
+        Dim intIzquierda, intDerecha, intYIzquierda, intYDerecha As Integer
+
+        grf.proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesY, 0) = New Date(2024, 3, 1)
+        grf.subTrazoAnade(clsError, Color.Red, clsGraficoTrazo.enuTipo.gCuadradoRelleno, Color.Red, False, 7)
+        grf.subPintaActualiza(clsError)
+        ' Un valor el segundo día a las 12:00
+        grf.subTrazoPintaValorEstatico(clsError, 0, New Date(2024, 3, 2, 12, 0, 0), 0.5F)
+        Using bmp As New Bitmap(600, 400), gr = Graphics.FromImage(bmp)
+            grf.subPintaOtroSoporte(clsError, gr, 0, 0, 600, 400)
+            For intX = 0 To 599
+                For intY = 0 To 399
+                    If bmp.GetPixel(intX, intY).ToArgb = Color.Red.ToArgb Then
+                        If intX < 330 Then
+                            intIzquierda += 1 : intYIzquierda = intY
+                        Else
+                            intDerecha += 1 : intYDerecha = intY
+                        End If
+                    End If
+                Next
+            Next
+        End Using
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        Assert.InRange(intIzquierda, 30, 100)
+        Assert.InRange(intDerecha, 30, 100)
+        ' La copia de la derecha va en la fila del día anterior, una fila más abajo
+        Assert.True(intYDerecha > intYIzquierda + 30)
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Pagina_GuardadaYLeidaDevuelveValoresYTitulos()
+        Dim clsError As New clsError
+        Dim frm As New Form With {.ClientSize = New Size(600, 400)}
+        Dim strCarpeta = IO.Path.Combine(IO.Path.GetTempPath(), "GraficoTests_" & Guid.NewGuid().ToString("N"))
+        Dim sngX, sngY As Single
+
+        ' Página con un gráfico estático y un trazo de tres muestras
+        Dim pag As New clsGraficoPagina(clsError, New clsImagenes("sin-iconos", New clsError), "Prueba", strCarpeta, frm, clsGraficoPagina.enuDistribucionGraficos.gManual)
+        pag.subGraficoAnade(clsError, clsGrafico.enuTipo.gEstatico, 0, 0, 1, 1)
+        pag(0).subTrazoAnade(clsError, Color.Red, clsGraficoTrazo.enuTipo.gLinea, Color.Red)
+        pag(0)(0) = "Señal 1"
+        pag(0).proTitulo = "Gráfico de prueba"
+        pag.subPintadoActualiza(clsError)
+        pag(0).subTrazoPintaValorEstatico(clsError, 0, 0.5F, 1.25F)
+        pag(0).subTrazoPintaValorEstatico(clsError, 0, 2.0F, 3.5F)
+        pag(0).subTrazoPintaValorEstatico(clsError, 0, 4.5F, 0.75F)
+        pag.subGuarda(clsError)
+
+        ' Otra página con un gráfico lee el fichero: el trazo se vuelve a crear
+        Dim pag2 As New clsGraficoPagina(clsError, New clsImagenes("sin-iconos", New clsError), "Otra", strCarpeta, frm, clsGraficoPagina.enuDistribucionGraficos.gManual)
+        pag2.subGraficoAnade(clsError, clsGrafico.enuTipo.gEstatico, 0, 0, 1, 1)
+        pag2.subLee(clsError, strCarpeta & "\Prueba.pagina", -1)
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        Assert.Equal("Prueba", pag2.proTitulo)
+        Assert.Equal("Gráfico de prueba", pag2(0).proTitulo)
+        Assert.Equal(1S, pag2(0).proTrazoNumero)
+        Assert.Equal("Señal 1", pag2(0)(0))
+        Assert.Equal(3S, pag2(0).proTrazoMuestras(0))
+        pag2(0).subTrazoLeeMuestra(clsError, 0, 1, sngX, sngY)
+        Assert.Equal(2.0F, sngX)
+        Assert.Equal(3.5F, sngY)
+        pag2(0).subTrazoLeeMuestra(clsError, 0, 2, sngX, sngY)
+        Assert.Equal(4.5F, sngX)
+        Assert.Equal(0.75F, sngY)
+        frm.Dispose()
+    End Sub
+
 End Class
