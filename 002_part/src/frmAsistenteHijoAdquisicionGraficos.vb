@@ -113,7 +113,7 @@ Public Class frmAsistenteHijoAdquisicionGraficos
             cboUnidadesEjeTemporal.Items.Add(strPasoX & " Unidades")
         Next
 
-        picAsistente.Image = gclsImagenes.proImgImagen(V15_LibClasesVB.clsImagenes.enuImagenes.imgGraficosAnalogicos)
+        picAsistente.Image = gclsImagenes.proImgImagen(V15_LibClasesVB.clsImagenes.enuImagenes.gAsistente)
 
         'Coloca los tipos de estilos de trazos
         With cboTipoTrazo
@@ -296,21 +296,21 @@ Public Class frmAsistenteHijoAdquisicionGraficos
         txtTituloGrafico.Text = _clsPagina.proGrafico(intGrafico).proTitulo
 
         'Escala máxima y mínima del gráfico
-        txtAmplitudMinima.Text = _clsPagina.proGrafico(intGrafico).proEjeUnidadesUnidadInicial(enuGrupoEjes.gNivelesY, CShort(0))
+        txtAmplitudMinima.Text = _clsPagina.proGrafico(intGrafico).proEjeUnidadesUnidadInicial(enuGrupoEjes.gEjesY, CShort(0))
         ' The Y axis stores a start, a unit count and an increment, so the top is rebuilt from
         ' them. For example, a start of -5 with 10 units of 1 gives 5. Saving writes the start and
         ' the end instead.
         txtAmplitudMaxima.Text = _
-                    _clsPagina.proGrafico(intGrafico).proEjeUnidadesUnidadInicial(enuGrupoEjes.gNivelesY, CShort(0)) + _
-                    _clsPagina.proGrafico(intGrafico).proEjeUnidadesNumero(enuGrupoEjes.gNivelesY, CShort(0)) * _
-                    _clsPagina.proGrafico(intGrafico).proEjeUnidadesEvIncrementoUnidad(enuGrupoEjes.gNivelesY, CShort(0))
+                    _clsPagina.proGrafico(intGrafico).proEjeUnidadesUnidadInicial(enuGrupoEjes.gEjesY, CShort(0)) + _
+                    _clsPagina.proGrafico(intGrafico).proEjeUnidadesNumero(enuGrupoEjes.gEjesY, CShort(0)) * _
+                    _clsPagina.proGrafico(intGrafico).proEjeUnidadesEvIncrementoUnidad(enuGrupoEjes.gEjesY, CShort(0))
 
         'Selecciona la unidad de tiempo
         For intContador = 0 To cboUnidadesEjeTemporal.Items.Count - 1
             ' Selects each item in turn and stops at the first code that matches the axis unit
             ' count. When nothing matches, the loop ends with the last item, "[010]", selected.
             cboUnidadesEjeTemporal.SelectedIndex = intContador
-            If _clsPagina.proGrafico(intGrafico).proEjeUnidadesNumero(enuGrupoEjes.gNivelesX, CShort(0)) = CInt((CStr(cboUnidadesEjeTemporal.SelectedItem)).Substring(1, 3)) Then Exit For
+            If _clsPagina.proGrafico(intGrafico).proEjeUnidadesNumero(enuGrupoEjes.gEjesX, CShort(0)) = CInt((CStr(cboUnidadesEjeTemporal.SelectedItem)).Substring(1, 3)) Then Exit For
         Next
 
         'Color del Bloque
@@ -351,34 +351,34 @@ Public Class frmAsistenteHijoAdquisicionGraficos
 
         Try
             'Indicamos que se trabaja en el modo de adquisición de datos
-            _clsPagina.proGrafico(intGrafico).proEjeEscalaTipo(enuGrupoEjes.gNivelesY, CShort(0)) = clsGraficoEje.enuEscalaTipo.gExplicita
+            _clsPagina.proGrafico(intGrafico).proEjeEscalaTipo(enuGrupoEjes.gEjesY, CShort(0)) = clsGraficoEje.enuEscalaTipo.gUnidades
 
             'Escala máxima y mínima del gráfico
             g_strNombreSubProceso = "Amplitud mínima no válida"
             ' g_strNombreSubProceso is set before each conversion so the error dialog names the
             ' field whose text CDbl could not convert.
-            _clsPagina.proGrafico(intGrafico).proEjeUnidadesUnidadInicial(enuGrupoEjes.gNivelesY, CShort(0)) = CDbl(txtAmplitudMinima.Text)
+            _clsPagina.proGrafico(intGrafico).proEjeUnidadesUnidadInicial(enuGrupoEjes.gEjesY, CShort(0)) = CDbl(txtAmplitudMinima.Text)
             g_strNombreSubProceso = "Amplitud máxima no válida"
-            _clsPagina.proGrafico(intGrafico).proEjeUnidadesUnidadFinal(enuGrupoEjes.gNivelesY, CShort(0)) = CDbl(txtAmplitudMaxima.Text)
+            _clsPagina.proGrafico(intGrafico).proEjeUnidadesUnidadFinal(enuGrupoEjes.gEjesY, CShort(0)) = CDbl(txtAmplitudMaxima.Text)
 
             'Título del gráfico
             _clsPagina.proGrafico(intGrafico).proTitulo = txtTituloGrafico.Text
 
             'Selecciona la unidad de tiempo
-            _clsPagina.proGrafico(intGrafico).proEjeUnidadesUnidadInicial(enuGrupoEjes.gNivelesX, CShort(0)) = 0
+            _clsPagina.proGrafico(intGrafico).proEjeUnidadesUnidadInicial(enuGrupoEjes.gEjesX, CShort(0)) = 0
             ' The X axis runs from 0 to the selected count with one division per unit. "[005] 5
             ' Unidades" gives an axis from 0 to 5 with 5 units.
-            _clsPagina.proGrafico(intGrafico).proEjeUnidadesUnidadFinal(enuGrupoEjes.gNivelesX, CShort(0)) = CInt((cboUnidadesEjeTemporal.Text).Substring(1, 3))
-            _clsPagina.proGrafico(intGrafico).proEjeUnidadesNumero(enuGrupoEjes.gNivelesX, CShort(0)) = CInt((cboUnidadesEjeTemporal.Text).Substring(1, 3))
+            _clsPagina.proGrafico(intGrafico).proEjeUnidadesUnidadFinal(enuGrupoEjes.gEjesX, CShort(0)) = CInt((cboUnidadesEjeTemporal.Text).Substring(1, 3))
+            _clsPagina.proGrafico(intGrafico).proEjeUnidadesNumero(enuGrupoEjes.gEjesX, CShort(0)) = CInt((cboUnidadesEjeTemporal.Text).Substring(1, 3))
 
             ' Card acquisition uses an accumulative time scale, and any other mode uses a variable
             ' scale.
             If _clsAdquisicion.proModo = clsAdquisicion.enuModo.gAdquisicionDatosTarjetas Then
                 'Indicamos que se trabaja en el modo de adquisición de datos
-                _clsPagina.proGrafico(intGrafico).proEjeEscalaTipo(enuGrupoEjes.gNivelesX, CShort(0)) = clsGraficoEje.enuEscalaTipo.gAcumulativa
+                _clsPagina.proGrafico(intGrafico).proEjeEscalaTipo(enuGrupoEjes.gEjesX, CShort(0)) = clsGraficoEje.enuEscalaTipo.gSegundos
             Else
                 'Indicamos que se trabaja en el modo de adquisición de datos
-                _clsPagina.proGrafico(intGrafico).proEjeEscalaTipo(enuGrupoEjes.gNivelesX, CShort(0)) = clsGraficoEje.enuEscalaTipo.gVariable
+                _clsPagina.proGrafico(intGrafico).proEjeEscalaTipo(enuGrupoEjes.gEjesX, CShort(0)) = clsGraficoEje.enuEscalaTipo.gFechaCorta
             End If
 
             ' Assigned ahead of subBufferInicializa, which follows immediately.
@@ -533,29 +533,29 @@ Public Class frmAsistenteHijoAdquisicionGraficos
                 ' Gráfico3, Gráfico4 and Gráfico5.
                 For intContador = 0 To cboNumeroGrafos.SelectedIndex - _shtNumeroGraficos
                     'Añadimos el gráfico
-                    _clsPagina.subGraficoAnade(clsError, clsGrafico.enuTipo.gAnalogico, 0, 0, 1, 0.92)
+                    _clsPagina.subGraficoAnade(clsError, clsGrafico.enuTipo.gDinamicoRapido, 0, 0, 1, 0.92)
 
                     'Colocamos el título del gráfico
                     _clsPagina.proGrafico(_clsPagina.proGraficosNumero - 1).proTitulo = "Gráfico" & (_shtNumeroGraficos + intContador + 1).ToString
 
                     'Colocamos el tipo de unidades 
-                    _clsPagina.proGrafico(_clsPagina.proGraficosNumero - 1).proEjeTitulo(enuGrupoEjes.gNivelesY, CShort(0)) = "Voltaje"
+                    _clsPagina.proGrafico(_clsPagina.proGraficosNumero - 1).proEjeTitulo(enuGrupoEjes.gEjesY, CShort(0)) = "Voltaje"
 
                     'Indicamos que el eje X no guarda los valores de los trazos
                     _clsPagina.proGrafico(_clsPagina.proGraficosNumero - 1).proTrazoGuardaValores = False
 
                     'Guardamos la clase de eje X con una escala acumulativa de tiempo
-                    _clsPagina.proGrafico(_clsPagina.proGraficosNumero - 1).proEjeEscalaTipo(enuGrupoEjes.gNivelesX, CShort(0)) = clsGraficoEje.enuEscalaTipo.gAcumulativa
+                    _clsPagina.proGrafico(_clsPagina.proGraficosNumero - 1).proEjeEscalaTipo(enuGrupoEjes.gEjesX, CShort(0)) = clsGraficoEje.enuEscalaTipo.gSegundos
 
                     'Colocamos el tipo de unidades 
-                    _clsPagina.proGrafico(_clsPagina.proGraficosNumero - 1).proEjeTitulo(enuGrupoEjes.gNivelesX, CShort(0)) = "Segundos"
+                    _clsPagina.proGrafico(_clsPagina.proGraficosNumero - 1).proEjeTitulo(enuGrupoEjes.gEjesX, CShort(0)) = "Segundos"
 
                     'Añadimos un trazo 
                     _clsPagina.proGrafico(_clsPagina.proGraficosNumero - 1).subTrazoAnade(clsError, _
-                            V15_LibClasesVB.clrNumeroColor(V15_LibClasesVB.enuColores.colNegro), _
+                            V15_LibClasesVB.clrNumeroColor(V15_LibClasesVB.enuColores.gBLACK), _
                             clsGraficoTrazo.enuTipo.gLinea, _
-                            V15_LibClasesVB.clrNumeroColor(V15_LibClasesVB.enuColores.colRojo), True, 5, 1, 1, _
-                            True, clsGrafico.enuDatosInstantaneosPosicion.gArriba)
+                            V15_LibClasesVB.clrNumeroColor(V15_LibClasesVB.enuColores.gRED), True, 5, 1, 1, _
+                            True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorDerecha)
                 Next
             End If
 
@@ -588,7 +588,7 @@ Public Class frmAsistenteHijoAdquisicionGraficos
 
         'No se pueden crear más trazos
         If _shtNumeroTrazosGrafico = _clsAdquisicion.proSenalesAnalogicasActivasNumero Then
-            Dim frmDlg As New V15_LibClasesVB.frmMensaje("Atención", "No se pueden crear más trazos", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gMensaje)
+            Dim frmDlg As New V15_LibClasesVB.frmMensaje("Atención", "No se pueden crear más trazos", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptar)
             frmDlg.ShowDialog()
             Exit Sub
 
@@ -599,7 +599,7 @@ Public Class frmAsistenteHijoAdquisicionGraficos
                     V15_LibClasesVB.clrNumeroColor(CType(_shtNumeroTrazosGrafico + 1, V15_LibClasesVB.enuColores)), _
                     clsGraficoTrazo.enuTipo.gLinea, _
                     V15_LibClasesVB.clrNumeroColor(CType(_shtNumeroTrazosGrafico + 2, V15_LibClasesVB.enuColores)), True, CONST_PASO_X_DEFECTO, 1, 1, _
-                    True, clsGrafico.enuDatosInstantaneosPosicion.gArriba)
+                    True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorDerecha)
 
             'Guardamos el canal actual
             If _blnCanalesCompuestosTrazos Then

@@ -87,7 +87,7 @@ Public Class frmCanalesCompuestosEditorCanal
         Dim X As V15_LibClasesVB.frmMensaje
 
         If txtCanalCompuesto.Text = "" Then
-            X = New V15_LibClasesVB.frmMensaje("Atención", "Se debe seleccionar al menos un canal", V15_LibClasesVB.frmMensaje.enuTiposMensajes.INFORMACION)
+            X = New V15_LibClasesVB.frmMensaje("Atención", "Se debe seleccionar al menos un canal", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptar)
             X.ShowDialog()
         Else
             Me.Close()

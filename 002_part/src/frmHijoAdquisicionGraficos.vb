@@ -282,7 +282,7 @@ Public Class frmHijoAdquisicionGraficos
     Private Sub mnuVenContenidoMixto_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuVenContenidoMixto.Click
         Dim clsError As New clsError
 
-        proGraficoPagina.proGraficosDistribucion = clsGraficoPagina.enuDistribucionGraficos.gMixto
+        proGraficoPagina.proGraficosDistribucion = clsGraficoPagina.enuDistribucionGraficos.gMixta
 
         Call proGraficoPagina.subPintadoActualiza(clsError)
 
@@ -295,7 +295,7 @@ Public Class frmHijoAdquisicionGraficos
     Private Sub mnuVenContenidoVertical_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuVenContenidoVertical.Click
         Dim clsError As New clsError
 
-        proGraficoPagina.proGraficosDistribucion = clsGraficoPagina.enuDistribucionGraficos.gAltura
+        proGraficoPagina.proGraficosDistribucion = clsGraficoPagina.enuDistribucionGraficos.gLongitud
 
         Call proGraficoPagina.subPintadoActualiza(clsError)
 
@@ -467,15 +467,15 @@ Public Class frmHijoAdquisicionGraficos
                                                     proNombreFichero,
                                                     proUbicacionFichero,
                                                     pnlGraficos,
-                                                    clsGraficoPagina.enuDistribucionGraficos.gMixto)
+                                                    clsGraficoPagina.enuDistribucionGraficos.gMixta)
             For intI = 0 To intNumeroGraficos - 1
-                proGraficoPagina.subGraficoAnade(clsError, clsGrafico.enuTipo.gAplicacion01, 0, 0, 1, 0.92)
+                proGraficoPagina.subGraficoAnade(clsError, clsGrafico.enuTipo.gDinamicoRapido, 0, 0, 1, 0.92)
                 proGraficoPagina.proGrafico(CType(intI, Short)).proEjeTitulo(0, 0) = _clsAdquisicion.proEscalaTemporalTextoActual
                 If .proModo = clsAdquisicion.enuModo.gMuestreoDisco Then
                     proGraficoPagina.proGrafico(CType(intI, Short)).proEjeEscalaTipo(0, 0) = .proDispositivoActual.proInstEscalaTemporal
                 Else
                     proGraficoPagina.proGrafico(CType(intI, Short)).proEjeEscalaTipo(0, 0) = _
-                     clsGraficoEje.enuEscalaTipo.gFecha
+                     clsGraficoEje.enuEscalaTipo.gFechaCorta
                 End If
 
                 ' Propiedades del grafico
@@ -485,7 +485,7 @@ Public Class frmHijoAdquisicionGraficos
                     .proCursorActivo = False
                     .proCursorInterrupcionesActivo = True
                     .proDatosInstantaneosActivo = False
-                    .proDinamicoScrollTipo = clsGrafico.enuScrollTipo.giLimpiaTrazasAlAvance
+                    .proDinamicoScrollTipo = clsGrafico.enuScrollTipo.gSaltos
                     .proFondoColor = Color.Black
                     .proDibujoLibreProfundidad = 2
                     .proDibujoLibreActivo = False
@@ -499,28 +499,28 @@ Public Class frmHijoAdquisicionGraficos
                     .proEjeEscalaColorTexto(0, 0) = Color.White
                     .proEjeEscalaColor(0, 0) = Color.White
                     .proEjeGridUnidadesVisible(0, 0) = True
-                    .proEjeGridUnidadesTipo(0, 0) = clsGraficoEje.enuGridTipo.gPunto
+                    .proEjeGridUnidadesTipo(0, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
                     .proEjeGridUnidadesColor(0, 0) = Color.White
                     .proEjeGridEntreUnidadesVisible(0, 0) = False
-                    .proEjeGridEntreUnidadesTipo(0, 0) = clsGraficoEje.enuGridTipo.gPunto
+                    .proEjeGridEntreUnidadesTipo(0, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
 
-                    .proEjeTitulo(clsGrafico.enuGrupoEjes.gIzquierda, 0) = "Voltaje"
-                    .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gIzquierda, 0) = Color.White
-                    .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gIzquierda, 0) = Color.White
-                    .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gIzquierda, 0) = 0
-                    .proEjeUnidadesVisible(clsGrafico.enuGrupoEjes.gIzquierda, 0) = True
-                    .proEjeFondoColor(clsGrafico.enuGrupoEjes.gIzquierda, 0) = Color.Black
-                    .proEjeTituloColor(clsGrafico.enuGrupoEjes.gIzquierda, 0) = Color.White
-                    .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gIzquierda, 0) = 0
-                    .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gIzquierda, 0) = 5
-                    .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gIzquierda, 0) = True
-                    .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gIzquierda, 0) = clsGraficoEje.enuGridTipo.gPunto
-                    .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gIzquierda, 0) = Color.White
-                    .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gIzquierda, 0) = False
-                    .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gIzquierda, 0) = clsGraficoEje.enuGridTipo.gPunto
+                    .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesY, 0) = "Voltaje"
+                    .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.White
+                    .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.White
+                    .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 0) = 0
+                    .proEjeUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = True
+                    .proEjeFondoColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.Black
+                    .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.White
+                    .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gEjesY, 0) = 0
+                    .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 0) = 5
+                    .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = True
+                    .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+                    .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.White
+                    .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = False
+                    .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
 
                     ' Añadir trazos
-                    .subTrazoAnade(clsError, clrNumeroColor(0), clsGraficoTrazo.enuTipo.gAplicacion01, clrNumeroColor(1), True, 5, 1, 1, True, clsGrafico.enuDatosInstantaneosPosicion.gDerecha_Arriba)
+                    .subTrazoAnade(clsError, clrNumeroColor(0), clsGraficoTrazo.enuTipo.gLinea, clrNumeroColor(1), True, 5, 1, 1, True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorDerecha)
 
                     .proTrazoGuardaValores = False
 
@@ -535,7 +535,7 @@ Public Class frmHijoAdquisicionGraficos
                         .proEjeUnidadesUnidadInicial(0, 0) = 0
                     Else
                         .proEjeEscalaTipo(0, 0) = _
-                         clsGraficoEje.enuEscalaTipo.gFecha
+                         clsGraficoEje.enuEscalaTipo.gFechaCorta
                         .proEjeTitulo(0, 0) = _clsAdquisicion.proEscalaTemporalTextoActual
                         .proBufferMuestrasUnidad = _clsAdquisicion.proDispositivoActual.proInstMuestrasMaximas
                         .proEjeUnidadesUnidadInicialFecha(0, 0) = New Date(Now.Year, Now.Month, Now.Day)
@@ -918,7 +918,7 @@ Public Class frmHijoAdquisicionGraficos
                         .proCursorActivo = False
                         .proCursorInterrupcionesActivo = True
                         .proDatosInstantaneosActivo = False
-                        .proDinamicoScrollTipo = clsGrafico.enuScrollTipo.giLimpiaTrazasAlAvance
+                        .proDinamicoScrollTipo = clsGrafico.enuScrollTipo.gSaltos
                         .proFondoColor = Color.Black
                         .proDibujoLibreProfundidad = 2
                         .proDibujoLibreActivo = False
@@ -932,10 +932,10 @@ Public Class frmHijoAdquisicionGraficos
                         .proEjeEscalaColorTexto(0, 0) = Color.White
                         .proEjeEscalaColor(0, 0) = Color.White
                         .proEjeGridUnidadesVisible(0, 0) = True
-                        .proEjeGridUnidadesTipo(0, 0) = clsGraficoEje.enuGridTipo.gPunto
+                        .proEjeGridUnidadesTipo(0, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
                         .proEjeGridUnidadesColor(0, 0) = Color.White
                         .proEjeGridEntreUnidadesVisible(0, 0) = False
-                        .proEjeGridEntreUnidadesTipo(0, 0) = clsGraficoEje.enuGridTipo.gPunto
+                        .proEjeGridEntreUnidadesTipo(0, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
                         If _clsAdquisicion.proModo = clsAdquisicion.enuModo.gMuestreoDisco Then
                             .proEjeEscalaTipo(0, 0) = _clsAdquisicion.proDispositivoActual.proInstEscalaTemporal
                             .proEjeTitulo(0, 0) = _clsAdquisicion.proEscalaTemporalTextoActual
@@ -943,35 +943,35 @@ Public Class frmHijoAdquisicionGraficos
                             .proEjeUnidadesUnidadInicial(0, 0) = 0
                         Else
                             .proEjeEscalaTipo(0, 0) = _
-                             clsGraficoEje.enuEscalaTipo.gFecha
+                             clsGraficoEje.enuEscalaTipo.gFechaCorta
                             .proEjeTitulo(0, 0) = _clsAdquisicion.proEscalaTemporalTextoActual
                             .proBufferMuestrasUnidad = _clsAdquisicion.proDispositivoActual.proInstMuestrasMaximas
                             .proEjeUnidadesUnidadInicialFecha(0, 0) = New Date(Now.Year, Now.Month, Now.Day)
                         End If
 
                         ' Propiedades del eje
-                        .proEjeTitulo(clsGrafico.enuGrupoEjes.gIzquierda, 0) = "Voltaje"
-                        .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gIzquierda, 0) = Color.White
-                        .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gIzquierda, 0) = Color.White
-                        .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gIzquierda, 0) = 0
-                        .proEjeUnidadesVisible(clsGrafico.enuGrupoEjes.gIzquierda, 0) = True
-                        .proEjeFondoColor(clsGrafico.enuGrupoEjes.gIzquierda, 0) = Color.Black
-                        .proEjeTituloColor(clsGrafico.enuGrupoEjes.gIzquierda, 0) = Color.White
-                        .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gIzquierda, 0) = 0
-                        .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gIzquierda, 0) = 5
-                        .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gIzquierda, 0) = True
-                        .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gIzquierda, 0) = clsGraficoEje.enuGridTipo.gPunto
-                        .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gIzquierda, 0) = Color.White
-                        .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gIzquierda, 0) = False
-                        .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gIzquierda, 0) = clsGraficoEje.enuGridTipo.gPunto
+                        .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesY, 0) = "Voltaje"
+                        .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.White
+                        .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.White
+                        .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 0) = 0
+                        .proEjeUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = True
+                        .proEjeFondoColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.Black
+                        .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.White
+                        .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gEjesY, 0) = 0
+                        .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 0) = 5
+                        .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = True
+                        .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+                        .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.White
+                        .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = False
+                        .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
 
                         ' For digital graphs the left axis gets one unit per trace, matching the
                         ' one-unit band each digital trace is drawn in.
                         Select Case _enuGraficoTipo
                             Case enuTipoAdquisicionGrafico.gDigital
                                 ' Propiedades del eje
-                                .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gIzquierda, 0) = .proTrazoNumero
-                                .proEjeTitulo(clsGrafico.enuGrupoEjes.gIzquierda, 0) = "Canales"
+                                .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 0) = .proTrazoNumero
+                                .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesY, 0) = "Canales"
                         End Select
 
                         .proTrazoGuardaValores = False
@@ -1045,12 +1045,12 @@ Public Class frmHijoAdquisicionGraficos
                 proGraficoPagina.proGrafico(shtI).proBufferMuestrasUnidad = _clsAdquisicion.proDispositivoActual.proInstMuestrasMaximas
             Else
                 proGraficoPagina.proGrafico(shtI).proEjeEscalaTipo(0, 0) = _
-                 clsGraficoEje.enuEscalaTipo.gFecha
+                 clsGraficoEje.enuEscalaTipo.gFechaCorta
                 proGraficoPagina.proGrafico(shtI).proEjeTitulo(0, 0) = _clsAdquisicion.proEscalaTemporalTextoActual
                 proGraficoPagina.proGrafico(shtI).proBufferMuestrasUnidad = _clsAdquisicion.proDispositivoActual.proInstMuestrasMaximas
                 ' For a recording card, the date axis starts at midnight of the recording's start
                 ' date rather than today's.
-                If _clsAdquisicion.proDispositivoActual.proTipo = clsDispositivo.enuTipo.gTarjetaGrabacion Then
+                If _clsAdquisicion.proDispositivoActual.proTipo = clsDispositivo.enuTipo.gGrabacion Then
                     proGraficoPagina.proGrafico(shtI).proEjeUnidadesUnidadInicialFecha(0, 0) = _
                      New Date(_clsAdquisicion.proDispositivoGrabacion.proFechaInicio.Year,
                               _clsAdquisicion.proDispositivoGrabacion.proFechaInicio.Month,

@@ -22,7 +22,7 @@ Public Class frmHijoNeuronaPagina
     Private Const CONST_GENERADOR_PASO_MUESTRAS_SG As Single = 0.0001! 'Segundos
 
     Public Const CONST_EXTENSION As String = ".SimNeurona"
-    Public Const CONST_FILTRO_NUEVO As String = "Archivo de Simulación Neuronas (*.sim)|*.sim"
+    Public Const CONST_FILTRO_NUEVO As String = "Archivo de Simulación Neuronas (*.SimNeurona)|*.SimNeurona"
 
 #End Region
 
@@ -150,15 +150,17 @@ Public Class frmHijoNeuronaPagina
 
         If dlgGrabaFormulario.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            If dlgGrabaFormulario.FileName.ToUpper.IndexOf(CONST_EXTENSION) <> -1 Then
+            If dlgGrabaFormulario.FileName.ToUpper.IndexOf(CONST_EXTENSION.ToUpper) <> -1 Then
 
-                proUbicacionFichero = dlgGrabaFormulario.FileName.Substring(0, dlgGrabaFormulario.FileName.LastIndexOf("\"))
+                proUbicacionFichero = IO.Path.GetDirectoryName(dlgGrabaFormulario.FileName)
 
-                proUbicacionFichero = dlgGrabaFormulario.FileName.Substring(dlgGrabaFormulario.FileName.LastIndexOf("\") + 1)
+                proNombreFichero = IO.Path.GetFileName(dlgGrabaFormulario.FileName)
 
-                proUbicacionFichero = proUbicacionFichero.Substring(0, proUbicacionFichero.Length - 4)
+                proNombreFichero = proNombreFichero.Substring(0, proNombreFichero.Length - CONST_EXTENSION.Length)
 
-                Me.Text = proUbicacionFichero
+                Me.Text = proNombreFichero
+
+                subGuardaCambios()
 
             End If
 
@@ -240,22 +242,22 @@ Public Class frmHijoNeuronaPagina
             Me.Text = proNombreFichero
 
             ' IMÁGENES FICHEROS
-            mnuArcCerrar.Image = gclsImagenes.proImgIcono16(enuIconos16.gArchivoCerrar)
-            mnuArcGuardar.Image = gclsImagenes.proImgIcono16(enuIconos16.gArchivoGuardar)
-            mnuArcGuardarComo.Image = gclsImagenes.proImgIcono16(enuIconos16.gArchivoGuardarComo)
-            mnuArcImprimir.Image = gclsImagenes.proImgIcono16(enuIconos16.gArchivoImprimir)
+            mnuArcCerrar.Image = gclsImagenes.proImgIcono16(enuIconos16.gCerrar)
+            mnuArcGuardar.Image = gclsImagenes.proImgIcono16(enuIconos16.gGuardar)
+            mnuArcGuardarComo.Image = gclsImagenes.proImgIcono16(enuIconos16.gGuardarComo)
+            mnuArcImprimir.Image = gclsImagenes.proImgIcono16(enuIconos16.gImprimir)
 
             ' IMÁGENES SIMULACIÓN
-            mnuSimInicio.Image = gclsImagenes.proImgIcono16(enuIconos16.gSegValidar)
-            mnuSimCongela.Image = gclsImagenes.proImgIcono16(enuIconos16.gMedPause)
-            mnuSimFinaliza.Image = gclsImagenes.proImgIcono16(enuIconos16.gSegPara)
+            mnuSimInicio.Image = gclsImagenes.proImgIcono16(enuIconos16.gInica)
+            mnuSimCongela.Image = gclsImagenes.proImgIcono16(enuIconos16.gPausa)
+            mnuSimFinaliza.Image = gclsImagenes.proImgIcono16(enuIconos16.gPara)
 
             tsBarraHerramientas.ImageList = gclsImagenes.proListaImagenes16
-            cmdtsbImprimir.ImageIndex = enuIconos16.gArchivoImprimir
+            cmdtsbImprimir.ImageIndex = enuIconos16.gImprimir
 
-            cmdtsbInicia.ImageIndex = enuIconos16.gSegValidar
-            cmdtsbCongela.ImageIndex = enuIconos16.gMedPause
-            cmdtsbFinaliza.ImageIndex = enuIconos16.gSegPara
+            cmdtsbInicia.ImageIndex = enuIconos16.gInica
+            cmdtsbCongela.ImageIndex = enuIconos16.gPausa
+            cmdtsbFinaliza.ImageIndex = enuIconos16.gPara
 
             ' ASIGNAMOS DATOS DE CADA GENERADOR
             CntGenerador1.proNumeroGenerador = 1
@@ -578,13 +580,13 @@ Public Class frmHijoNeuronaPagina
 
             strMensaje = "¿Desea guardar la Simulación: " & proNombreFichero & " ?"
 
-            frmMensaje = New V15_LibClasesVB.frmMensaje("Atención", strMensaje, enuTiposMensajes.gInformacionSiNoCancela)
+            frmMensaje = New V15_LibClasesVB.frmMensaje("Atención", strMensaje, enuTiposMensajes.gSiNoCancelar)
 
         Else
 
             strMensaje = "¿Desea guardar la Simulación: " & proNombreFichero & " ?"
 
-            frmMensaje = New V15_LibClasesVB.frmMensaje("Atención", strMensaje, enuTiposMensajes.gInformacionSiNo)
+            frmMensaje = New V15_LibClasesVB.frmMensaje("Atención", strMensaje, enuTiposMensajes.gSiNo)
 
         End If
 
@@ -702,7 +704,7 @@ Public Class frmHijoNeuronaPagina
         ' Dibuja el contenido del PictureBox sobre el Bitmap
         pnlBaseObjetos.DrawToBitmap(bmpFotografia, New Rectangle(0, 0, pnlBaseObjetos.Width, pnlBaseObjetos.Height))
 
-        e.Graphics.DrawImage(bmpFotografia, New PointF(e.PageSettings.Margins.Left, e.PageSettings.Margins.Right))
+        e.Graphics.DrawImage(bmpFotografia, New PointF(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top))
 
     End Sub
 
@@ -884,7 +886,7 @@ Public Class frmHijoNeuronaPagina
 
                 cmdtsbInicia.Enabled = True
                 cmdtsbCongela.Enabled = False
-                cmdtsbFinaliza.Enabled = False
+                cmdtsbFinaliza.Enabled = True
 
         End Select
 

@@ -17,40 +17,40 @@ Partial Public Class frmMDIPrincipal
     Private Sub subInvocacionDespuesConstructor(ByRef clsError As clsError)
         '''''''''''''''''
         ' Iconos Menús
-        mnuArcNuevo.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gArchivoNuevo)
-        mnuArcAbrir.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gArchivoAbrir)
-        mnuArcSalir.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gArchivoSalir)
-        mnuAdqDispositivoTest.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gDispositivoTest)
-        mnuAdqInicia.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAdqPropInicia)
-        mnuAdqGraba.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAdqPropGraba)
-        mnuAdqNavAtrasX.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAdqPropNavAtrasX)
-        mnuAdqNavAtras.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAdqPropNavAtras)
-        mnuAdqNavDelanteX.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAdqPropNavDelanteX)
-        mnuAdqNavDelante.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAdqPropNavDelante)
-        mnuAdqPara.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAdqPropPara)
-        mnuAdqPropiedades.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAdqPropiedades)
-        mnuAdqGrabaciones.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gRegistros16)
-        mnuHerMotorAnalisis.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gNetWork16)
-        mnuHerMotorAccess.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gMotorAccess)
-        mnuVenTituloHorizontal.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gTileVert)
-        mnuVenTituloVertical.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gTileHoriz)
-        mnuAyuBorrarLicencia.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gConectaN)
+        mnuArcNuevo.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gNuevo)
+        mnuArcAbrir.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAbrir)
+        mnuArcSalir.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gSalir)
+        mnuAdqDispositivoTest.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gTest)
+        mnuAdqInicia.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gIniciaMotor)
+        mnuAdqGraba.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gGrabaMotor)
+        mnuAdqNavAtrasX.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAtrasX)
+        mnuAdqNavAtras.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAtras)
+        mnuAdqNavDelanteX.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gIniciaX)
+        mnuAdqNavDelante.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gInica)
+        mnuAdqPara.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gParaMotor)
+        mnuAdqPropiedades.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gPropiedadesMotor)
+        mnuAdqGrabaciones.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gGrabaciones)
+        mnuHerMotorAnalisis.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gGrafico)
+        mnuHerMotorAccess.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAccess)
+        mnuVenTituloHorizontal.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gVertical)
+        mnuVenTituloVertical.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gHorizontal)
+        mnuAyuBorrarLicencia.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gCancelar)
         '''''''''''''''''
         ' Barra Herramientas
         tsBarraHerramientas.ImageList = gclsImagenes.proListaImagenes16
         ' ImageIndex takes the enum value directly, so each enum value must equal that icon's
         ' position in proListaImagenes16.
-        cmdtbSalida.ImageIndex = clsImagenes.enuIconos16.gArchivoSalir
-        cmdtbNuevo.ImageIndex = clsImagenes.enuIconos16.gArchivoNuevo
-        cmdtbAbrir.ImageIndex = clsImagenes.enuIconos16.gArchivoAbrir
-        cmdtbAdqPropiedades.ImageIndex = clsImagenes.enuIconos16.gAdqPropiedades
-        cmdtbAdqInicia.ImageIndex = clsImagenes.enuIconos16.gAdqPropInicia
-        cmdtbAdqGraba.ImageIndex = clsImagenes.enuIconos16.gAdqPropGraba
-        cmdtbAdqNavAtrasX.ImageIndex = clsImagenes.enuIconos16.gAdqPropNavAtrasX
-        cmdtbAdqNavAtras.ImageIndex = clsImagenes.enuIconos16.gAdqPropNavAtras
-        cmdtbAdqNavDelante.ImageIndex = clsImagenes.enuIconos16.gAdqPropNavDelanteX
-        cmdtbAdqNavDelanteX.ImageIndex = clsImagenes.enuIconos16.gAdqPropNavDelante
-        cmdtbAdqPara.ImageIndex = clsImagenes.enuIconos16.gAdqPropPara
+        cmdtbSalida.ImageIndex = clsImagenes.enuIconos16.gSalir
+        cmdtbNuevo.ImageIndex = clsImagenes.enuIconos16.gNuevo
+        cmdtbAbrir.ImageIndex = clsImagenes.enuIconos16.gAbrir
+        cmdtbAdqPropiedades.ImageIndex = clsImagenes.enuIconos16.gPropiedadesMotor
+        cmdtbAdqInicia.ImageIndex = clsImagenes.enuIconos16.gIniciaMotor
+        cmdtbAdqGraba.ImageIndex = clsImagenes.enuIconos16.gGrabaMotor
+        cmdtbAdqNavAtrasX.ImageIndex = clsImagenes.enuIconos16.gAtrasX
+        cmdtbAdqNavAtras.ImageIndex = clsImagenes.enuIconos16.gAtras
+        cmdtbAdqNavDelante.ImageIndex = clsImagenes.enuIconos16.gIniciaX
+        cmdtbAdqNavDelanteX.ImageIndex = clsImagenes.enuIconos16.gInica
+        cmdtbAdqPara.ImageIndex = clsImagenes.enuIconos16.gParaMotor
         '''''''''''''''''
         ' Barra Estado
         ssBarraEstado.ImageList = gclsImagenes.proListaImagenes16
@@ -81,7 +81,7 @@ Partial Public Class frmMDIPrincipal
             clsErrorLocal.enuMuestraError(CONST_ERR_4, clsError)
             ' Logging is turned off when the settings fail to read. This must happen before the
             ' acquisition object is created, because it receives the log level in its constructor.
-            _enuConfiguracionNivelLog = enuNivelLog.gNingunMensaje
+            _enuConfiguracionNivelLog = enuNivelLog.gNinguno
         End If
 
         ''''''''
@@ -302,7 +302,7 @@ Partial Public Class frmMDIPrincipal
 
         '''''''''''''
         ' Muestra dialogo validación salida
-        If (New frmMensaje(CONST_MEN_1, "¿Deseas salir de la aplicación?", frmMensaje.enuTiposMensajes.gConfirmar).ShowDialog = Windows.Forms.DialogResult.Cancel) Then
+        If (New frmMensaje(CONST_MEN_1, "¿Deseas salir de la aplicación?", frmMensaje.enuTiposMensajes.gAceptarCancelar).ShowDialog = Windows.Forms.DialogResult.Cancel) Then
             Return False
         End If
         ' The flag is set after confirmation and before the children close.
@@ -313,6 +313,11 @@ Partial Public Class frmMDIPrincipal
         For i = MdiChildren.Length - 1 To 0 Step -1
             MdiChildren(i).Close()
         Next i
+        ' Una ventana que cancela su cierre (pregunta de guardar) detiene la salida
+        If MdiChildren.Length > 0 Then
+            gblnSalidaAplicacion = False
+            Return False
+        End If
 
 
         If gblnLicenciaAdquisicionDisponible And mnuArcGuardaConfiguracion.Checked Then
@@ -348,7 +353,7 @@ Partial Public Class frmMDIPrincipal
         If gfrmNuevosDocumentos.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' Hay que crear un nuevo documento
             Select Case gfrmNuevosDocumentos.proTipoDocumento
-                Case enuTipoDocumentoPlantilla.gTexto
+                Case enuTipoDocumentoPlantilla.gDocumentoTexto
                     If Not blnEncuentraFicheroBase(gfrmNuevosDocumentos.proNombreArchivo) Then
                         ' Creamos los formularios que se van a trabajar
                         frmHijoTexto = New frmHijoTexto(gfrmNuevosDocumentos.proNombreArchivo, gfrmNuevosDocumentos.proUbicacion, False, clsErrorLocal)
@@ -360,7 +365,7 @@ Partial Public Class frmMDIPrincipal
                     Else
                         clsErrorLocal.subAnadeMensaje("El archivo ya está abierto")
                     End If
-                Case enuTipoDocumentoPlantilla.gRegistrosDatos
+                Case enuTipoDocumentoPlantilla.gDocumentoDatos
                     If Not blnEncuentraFicheroBase(gfrmNuevosDocumentos.proNombreArchivo) Then
                         ' Creamos los formularios que se van a trabajar
                         frmHijoDatos = New frmHijoDatos(gfrmNuevosDocumentos.proNombreArchivo, gfrmNuevosDocumentos.proUbicacion, 12, False, clsErrorLocal)
@@ -372,7 +377,7 @@ Partial Public Class frmMDIPrincipal
                     Else
                         clsErrorLocal.subAnadeMensaje("El archivo ya está abierto")
                     End If
-                Case enuTipoDocumentoPlantilla.gAdquisicioGraficos
+                Case enuTipoDocumentoPlantilla.gDocumentoAdquisicionGrafico
                     If Not blnEncuentraFicheroBase(gfrmNuevosDocumentos.proNombreArchivo) Then
                         ' Creamos los formularios que se van a trabajar
                         frmHijoAdquisicionGraficos = New frmHijoAdquisicionGraficos(gfrmNuevosDocumentos.proNombreArchivo, gfrmNuevosDocumentos.proUbicacion, clsErrorLocal, _clsAdquisicion, frmHijoAdquisicionGraficos.enuTipoAdquisicionGrafico.gAnalogico, 1, frmHijoAdquisicionGraficos.enuDistribucionGraficos.gAnchura)
@@ -391,7 +396,7 @@ Partial Public Class frmMDIPrincipal
                     Else
                         clsErrorLocal.subAnadeMensaje("El archivo ya está abierto")
                     End If
-                Case enuTipoDocumentoPlantilla.gNeuronaSimulacion
+                Case enuTipoDocumentoPlantilla.gDocumentoSimulacionNeurona
                     ' Debemos de crear el fichero e inicializar las variables
                     If Not blnEncuentraFicheroBase(gfrmNuevosDocumentos.proNombreArchivo) Then
                         frmHijoNeuronaPagina = New frmHijoNeuronaPagina(gfrmNuevosDocumentos.proNombreArchivo, gfrmNuevosDocumentos.proUbicacion, False, clsErrorLocal)
@@ -442,6 +447,8 @@ Partial Public Class frmMDIPrincipal
     ''' <param name="strFichero">Fichero que se desea abrir</param>
     Private Sub subAbreDocumento(ByVal strFichero As String)
         Dim clsErrorLocal As New clsError
+        ' Las rutas de los diálogos pueden venir con "/": se separan con "\" como en el resto
+        strFichero = strFichero.Replace("/", "\")
         Dim frmHijoTexto As frmHijoTexto
         Dim frmHijoDatos As frmHijoDatos
         Dim frmHijoGraficosEstaticos As frmHijoGraficosEstaticos
@@ -583,6 +590,7 @@ Partial Public Class frmMDIPrincipal
                 If Not clsErrorLocal.proHayErrores Then
                     frmHijoNeuronaPagina.MdiParent = Me
                     frmHijoNeuronaPagina.Show()
+                    frmHijoNeuronaPagina.subSimulacionActualizaMenuSimulacion()
                     Me.Refresh()
                 Else
                     ' The page was constructed but never shown, so it is released on error.
@@ -640,6 +648,34 @@ Partial Public Class frmMDIPrincipal
             clsError.subAnadeMensaje(ex)
             clsError.subAnadeMensaje("Se colocarán los valores por defecto de configuración")
         End Try
+    End Sub
+
+    ''' <summary>
+    '''   Método que guarda los parámetros de configuración de la aplicación (los que lee subLeeConfiguracion)
+    ''' </summary>
+    Public Sub subGuardaConfiguracion()
+        Dim strNombreFichero As String
+        Dim clsError As New clsError
+        Dim clsErrorLocal As frmError
+
+        strNombreFichero = gstrDirectorioDatos + "\" + CONST_CONFIGURACION_NOMBRE_FICHERO
+        Try
+            If Not blnEscribeParametroFicheroINI("General", "versión", strNombreFichero, CONST_CONFIGURACION_VERSION) Then
+                clsError.subAnadeMensaje("No se puede escribir el fichero " & strNombreFichero)
+            End If
+            blnEscribeParametroFicheroINI("General", "Nivel Log", strNombreFichero, CInt(_enuConfiguracionNivelLog).ToString)
+            blnEscribeParametroFicheroINI("General", "Guarda Configuración", strNombreFichero, mnuArcGuardaConfiguracion.Checked.ToString)
+            blnEscribeParametroFicheroINI("General", "Apertura Automática Activa", strNombreFichero, mnuArcAperturaAutomatica.Checked.ToString)
+            blnEscribeParametroFicheroINI("General", "Apertura Automática Fichero", strNombreFichero, _strAperturaAutomaticaFichero)
+            blnEscribeParametroFicheroINI("General", "Apertura Automática Maximiza", strNombreFichero, _blnAperturaAutomaticaMaximiza.ToString)
+        Catch ex As Exception
+            clsError.subAnadeMensaje(ex)
+        End Try
+
+        If clsError.proHayErrores Then
+            clsErrorLocal = New frmError()
+            clsErrorLocal.enuMuestraError(CONST_ERR_3, clsError)
+        End If
     End Sub
 
 #End Region

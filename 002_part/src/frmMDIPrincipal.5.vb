@@ -60,7 +60,7 @@ Partial Public Class frmMDIPrincipal
                 _udtAdquisicionDemandaEventosDispositivoActual(shtNumeroEvento).subCargaEvento(strTrozos(shtNumeroEvento))
                 ' Command byte 0 holds the operation. A single Graba event is enough to create the
                 ' .BUF and .DAT pair.
-                If _udtAdquisicionDemandaEventosDispositivoActual(shtNumeroEvento).btyDatosComando(0) = clsOperacion.enuOperacion.Graba Then
+                If _udtAdquisicionDemandaEventosDispositivoActual(shtNumeroEvento).btyDatosComando(0) = clsAdquisicion.enuTipo.gGraba Then
                     blnAdquisicion = True
                 End If
             Next shtNumeroEvento
@@ -68,7 +68,7 @@ Partial Public Class frmMDIPrincipal
             _dtmAdquisicionDemandaFechaInicio = [Now]
 
             ' Solamente en el caso de grabaciones modificamos la hora de inicio
-            If _clsAdquisicion.proDispositivoActual.proTipo <> clsDispositivo.enuTipo.Grabacion Then
+            If _clsAdquisicion.proDispositivoActual.proTipo <> clsDispositivo.enuTipo.gGrabacion Then
                 ' For non-recording devices the start moves to the next whole minute: the seconds
                 ' are removed and one minute is added. 10:23:47.35 becomes 10:24:00.35, because
                 ' the milliseconds are kept. Recordings start at once.
@@ -117,7 +117,7 @@ Partial Public Class frmMDIPrincipal
                 PrintLine(intNumeroFichero, "[Datos]")
                 _clsAdquisicion.subLogEntradaLinea(_clsAdquisicion.proModoTexto & " Fichero Grabación creado" & _dtmAdquisicionDemandaFechaInicio)
             End If
-            If _clsAdquisicion.proDispositivoActual.proTipo = clsDispositivo.enuTipo.Grabacion Then
+            If _clsAdquisicion.proDispositivoActual.proTipo = clsDispositivo.enuTipo.gGrabacion Then
                 tsslAdquisicionDemamandaProximoDato.Text = _clsAdquisicion.proDispositivoGrabacion.proFechaInicio
             Else
                 tsslAdquisicionDemamandaProximoDato.Text = _dtmAdquisicionDemandaFechaInicio
@@ -135,11 +135,11 @@ Partial Public Class frmMDIPrincipal
 
                             clsError.subBorraMensajesError()
                             Select Case _udtAdquisicionDemandaEventosDispositivoActual(shtNumeroEvento).btyDatosComando(0)
-                                Case clsOperacion.enuOperacion.Adquiere
+                                Case clsAdquisicion.enuTipo.gAdquiere
                                     subAdquisicionDemandaOperacionAdquiere(clsError, _udtAdquisicionDemandaEventosDispositivoActual(shtNumeroEvento))
-                                Case clsOperacion.enuOperacion.Visualiza
+                                Case clsAdquisicion.enuTipo.gVisualiza
                                     subAdquisicionDemandaOperacionVisualiza(clsError, _udtAdquisicionDemandaEventosDispositivoActual(shtNumeroEvento))
-                                Case clsOperacion.enuOperacion.Graba
+                                Case clsAdquisicion.enuTipo.gGraba
                                     subAdquisicionDemandaOperacionGraba(clsError, _udtAdquisicionDemandaEventosDispositivoActual(shtNumeroEvento), intNumeroFichero)
                             End Select
 
@@ -157,7 +157,7 @@ Partial Public Class frmMDIPrincipal
                             If shtNumeroEvento = 0 Then
                                 tsslAdquisicionDemamandaProximoDato.Text = _udtAdquisicionDemandaEventosDispositivoActual(shtNumeroEvento).dtmFechaSiguiente
                             End If
-                            If _clsAdquisicion.proDispositivoActual.proTipo = clsDispositivo.enuTipo.Grabacion Then
+                            If _clsAdquisicion.proDispositivoActual.proTipo = clsDispositivo.enuTipo.gGrabacion Then
                             End If
                         End If
                     End If
@@ -203,10 +203,10 @@ Partial Public Class frmMDIPrincipal
     ''' </summary>
     Private Sub subAdquisicionDemandaConfiguraDispositivo(ByRef clsError As clsError)
         Select Case _clsAdquisicion.proDispositivoActual.proTipo
-            Case clsDispositivo.enuTipo.Grabacion
+            Case clsDispositivo.enuTipo.gGrabacion
                 subGrabacionDemaConfigura(clsError)
-            Case clsDispositivo.enuTipo.USB_DTD
-            Case clsDispositivo.enuTipo.USB_DxD
+            Case clsDispositivo.enuTipo.gSerie
+            Case clsDispositivo.enuTipo.gUSBDRV
         End Select
     End Sub
 
@@ -215,30 +215,30 @@ Partial Public Class frmMDIPrincipal
     ''' </summary>
     Private Sub subAdquisicionDemandaOperacionAdquiere(ByRef clsError As clsError, ByRef udtEventoDemanda As udtEventoDemanda)
         Select Case _clsAdquisicion.proDispositivoActual.proTipo
-            Case clsDispositivo.enuTipo.Grabacion
+            Case clsDispositivo.enuTipo.gGrabacion
                 subGrabacionDemaOperacionAdquiere(clsError, udtEventoDemanda)
-            Case clsDispositivo.enuTipo.USB_DTD
-            Case clsDispositivo.enuTipo.USB_DxD
+            Case clsDispositivo.enuTipo.gSerie
+            Case clsDispositivo.enuTipo.gUSBDRV
                 subUSBDRVDemaOperacionAdquiere(clsError, udtEventoDemanda)
         End Select
     End Sub
 
     Private Sub subAdquisicionDemandaOperacionVisualiza(ByRef clsError As clsError, ByRef udtEventoDemanda As udtEventoDemanda)
         Select Case _clsAdquisicion.proDispositivoActual.proTipo
-            Case clsDispositivo.enuTipo.Grabacion
+            Case clsDispositivo.enuTipo.gGrabacion
                 subGrabacionDemaOperacionVisualiza(clsError, udtEventoDemanda)
-            Case clsDispositivo.enuTipo.USB_DTD
-            Case clsDispositivo.enuTipo.USB_DxD
+            Case clsDispositivo.enuTipo.gSerie
+            Case clsDispositivo.enuTipo.gUSBDRV
                 subUSBDRVDemaOperacionVisualiza(clsError, udtEventoDemanda)
         End Select
     End Sub
 
     Private Sub subAdquisicionDemandaOperacionGraba(ByRef clsError As clsError, ByRef udtEventoDemanda As udtEventoDemanda, ByVal intNumeroFichero As Integer)
         Select Case _clsAdquisicion.proDispositivoActual.proTipo
-            Case clsDispositivo.enuTipo.Grabacion
+            Case clsDispositivo.enuTipo.gGrabacion
                 subGrabacionDemaOperacionGraba(clsError, udtEventoDemanda, intNumeroFichero)
-            Case clsDispositivo.enuTipo.USB_DTD
-            Case clsDispositivo.enuTipo.USB_DxD
+            Case clsDispositivo.enuTipo.gSerie
+            Case clsDispositivo.enuTipo.gUSBDRV
                 subUSBDRVDemaOperacionGraba(clsError, udtEventoDemanda, intNumeroFichero)
         End Select
     End Sub
@@ -247,7 +247,7 @@ Partial Public Class frmMDIPrincipal
 
 #Region "Activar Grabacion de Instantaneo Grabacion (No Manual)"
     Private Sub subGrabacionConfigura(ByRef clsError As clsError)
-        CType(_clsAdquisicion.proDispositivoGrabacion, clsDispositivo).proInstEscalaTemporal = V15_LibClasesVB.enuEscalaTemporal.Segundo
+        CType(_clsAdquisicion.proDispositivoGrabacion, clsDispositivo).proInstEscalaTemporal = V15_LibClasesVB.enuEscalaTemporal.gSegundos
         ' Each call adds another subscription. Calling it twice without RemoveHandler delivers
         ' every event twice.
         AddHandler _clsAdquisicion.proDispositivoGrabacion.evtInstProximoDato, AddressOf evtGrabacionInstProximoDato
@@ -396,7 +396,7 @@ Partial Public Class frmMDIPrincipal
         ' Stores the start time in milliseconds from timeGetTime. Recording is switched off and
         ' the unfiltered mode is used for this replay.
         CType(_clsAdquisicion.proDispositivoGrabacion, clsDispositivo).proInstMiliSegundoInicial = timeGetTime()
-        CType(_clsAdquisicion.proDispositivoGrabacion, clsDispositivo).proInstModo = clsDispositivo.enuModo.SinFiltrar
+        CType(_clsAdquisicion.proDispositivoGrabacion, clsDispositivo).proInstModo = clsDispositivo.enuModo.gNormal
         _clsAdquisicion.proDispositivoGrabacion.subInstInicia(clsError)
 
         For shtNumeroMDI = MdiChildren.Length - 1 To CShort(0) Step -1

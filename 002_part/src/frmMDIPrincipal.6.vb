@@ -26,7 +26,7 @@ Partial Public Class frmMDIPrincipal
 
         ' Each call adds another handler, so this must run once per device object or every sample
         ' event is handled more than once.
-        _clsAdquisicion.proDispositivoUSBDRV.proInstEscalaTemporal = enuEscalaTemporal.Muestras
+        _clsAdquisicion.proDispositivoUSBDRV.proInstEscalaTemporal = enuEscalaTemporal.gUnidades
         AddHandler _clsAdquisicion.proDispositivoUSBDRV.evtInstProximoDato, AddressOf evtUSBDRVInstProximoDato
         AddHandler _clsAdquisicion.proDispositivoUSBDRV.evtInstUnidadTiempo, AddressOf evtUSBDRVInstUnidadTemporal
     End Sub
@@ -40,7 +40,7 @@ Partial Public Class frmMDIPrincipal
             clsError.subAnadeMensaje("frmMDI subUSBDRVInstIniciaAdq: Sólo activo para las entradas A/D")
         Else
 
-            If _clsAdquisicion.proEstado = clsAdquisicion.enuEstado.Instantaneo Then
+            If _clsAdquisicion.proModo = clsAdquisicion.enuModo.gInstantaneo Then
                 With _clsAdquisicion.proDispositivoUSBDRV
                     ' The buffer file is named from the current time as
                     ' year_month_day_hour_minute_second_BufferMotor.BUF under GrabacionesBuffer.
@@ -69,9 +69,9 @@ Partial Public Class frmMDIPrincipal
             ' samples are requested. Byte 0 becomes 1 and byte 1 carries a rate code: 500, 1000,
             ' 1500 and 2000 give 0, 1, 2 and 3. For example, 1500 samples sends byte 0 = 1 and
             ' byte 1 = 2. Any other value above 200 sends code 0, the same as 500.
-            If _clsAdquisicion.proDispositivoUSBDRV.proInstEscalaTemporal = enuEscalaTemporal.Muestras And _clsAdquisicion.proDispositivoUSBDRV.proInstMuestrasMaximas > 200 Then
+            If _clsAdquisicion.proDispositivoUSBDRV.proInstEscalaTemporal = enuEscalaTemporal.gUnidades And _clsAdquisicion.proDispositivoUSBDRV.proInstMuestrasMaximas > 200 Then
                 _clsAdquisicion.proDispositivoUSBDRV.proEmisionDatos(0) = 1
-                _clsAdquisicion.proDispositivoUSBDRV.proInstModo = clsDispositivo.enuModo.Periodico
+                _clsAdquisicion.proDispositivoUSBDRV.proInstModo = clsDispositivo.enuModo.gNormal
                 Select Case _clsAdquisicion.proDispositivoUSBDRV.proInstMuestrasMaximas
                     Case 500
                         _clsAdquisicion.proDispositivoUSBDRV.proEmisionDatos(1) = 0
@@ -107,7 +107,7 @@ Partial Public Class frmMDIPrincipal
         Dim dblDivisorCanal As Double
         ' Samples are ignored once errors exist or while in demand state. Neither drawing nor the
         ' per-unit counter happens then.
-        If clsError.proHayErrores Or _clsAdquisicion.proEstado = clsAdquisicion.enuEstado.Demanda Then Return
+        If clsError.proHayErrores Or _clsAdquisicion.proModo = clsAdquisicion.enuModo.gDemanda Then Return
 
         ' Only replies to the instantaneous configure command are drawn, but every sample that
         ' gets past the first check is counted below.
@@ -185,7 +185,7 @@ Partial Public Class frmMDIPrincipal
 
         ' Each call adds another handler, so this must run once per device object or every sample
         ' event is handled more than once.
-        _clsAdquisicion.proDispositivoSerie.proInstEscalaTemporal = enuEscalaTemporal.Muestras
+        _clsAdquisicion.proDispositivoSerie.proInstEscalaTemporal = enuEscalaTemporal.gUnidades
         AddHandler _clsAdquisicion.proDispositivoSerie.evtInstProximoDato, AddressOf evtSerieInstProximoDato
         AddHandler _clsAdquisicion.proDispositivoSerie.evtInstUnidadTiempo, AddressOf evtSerieInstUnidadTemporal
     End Sub
@@ -195,10 +195,10 @@ Partial Public Class frmMDIPrincipal
 
         If _clsAdquisicion.proDispositivoSerie.proInstEntradasAD = False Then
             clsError.subAnadeMensaje("frmMDI subSerieIniciaAdq: Sólo activo para las entradas A/D")
-        ElseIf _clsAdquisicion.proDispositivoSerie.proInstEscalaTemporal = enuEscalaTemporal.Muestras And (_clsAdquisicion.proDispositivoSerie.proInstMuestrasMaximas = 200 Or _clsAdquisicion.proDispositivoSerie.proInstMuestrasMaximas = 500 Or _clsAdquisicion.proDispositivoSerie.proInstMuestrasMaximas = 1000) Then
+        ElseIf _clsAdquisicion.proDispositivoSerie.proInstEscalaTemporal = enuEscalaTemporal.gUnidades And (_clsAdquisicion.proDispositivoSerie.proInstMuestrasMaximas = 200 Or _clsAdquisicion.proDispositivoSerie.proInstMuestrasMaximas = 500 Or _clsAdquisicion.proDispositivoSerie.proInstMuestrasMaximas = 1000) Then
             clsError.subAnadeMensaje("frmMDI subSerieIniciaAdq: Para la escala de Segundos no está permitido seleccionar 200, 500 o 1000 muestras")
         Else
-            If _clsAdquisicion.proEstado = clsAdquisicion.enuEstado.Instantaneo Then
+            If _clsAdquisicion.proModo = clsAdquisicion.enuModo.gInstantaneo Then
                 With _clsAdquisicion.proDispositivoSerie
                     .proInstGrabacionFichero = gstrDirectorioInicial & "\GrabacionesBuffer\" & Date.Now.Date.Year.ToString("0000") & "_" & Date.Now.Date.Month.ToString("00") & "_" & Date.Now.Date.Day.ToString("00") & "_" & Date.Now.Hour.ToString("00") & "_" & Date.Now.Minute.ToString("00") & "_" & Date.Now.Second.ToString("00") & "_BufferMotor.BUF"
                 End With
@@ -219,9 +219,9 @@ Partial Public Class frmMDIPrincipal
             ' Unlike USBDRV there is no threshold here: the samples scale always selects periodic
             ' mode. Rates 1, 5, 10, 50 and 100 map to codes 0 to 4, and any other value sends code
             ' 0, the same as 1.
-            If _clsAdquisicion.proDispositivoSerie.proInstEscalaTemporal = enuEscalaTemporal.Muestras Then
+            If _clsAdquisicion.proDispositivoSerie.proInstEscalaTemporal = enuEscalaTemporal.gUnidades Then
                 _clsAdquisicion.proDispositivoSerie.proEmisionDatos(2) = 1
-                _clsAdquisicion.proDispositivoSerie.proInstModo = clsDispositivo.enuModo.Periodico
+                _clsAdquisicion.proDispositivoSerie.proInstModo = clsDispositivo.enuModo.gNormal
                 Select Case _clsAdquisicion.proDispositivoSerie.proInstMuestrasMaximas
                     Case 1
                         _clsAdquisicion.proDispositivoSerie.proEmisionDatos(3) = 0
@@ -259,7 +259,7 @@ Partial Public Class frmMDIPrincipal
 
         ' Samples are ignored once errors exist or while in demand state. Neither drawing nor the
         ' per-unit counter happens then.
-        If clsError.proHayErrores Or _clsAdquisicion.proEstado = clsAdquisicion.enuEstado.Demanda Then Return
+        If clsError.proHayErrores Or _clsAdquisicion.proModo = clsAdquisicion.enuModo.gDemanda Then Return
 
         If _clsAdquisicion.proDispositivoSerie.proRecepcionComando = clsDispositivoSerie.enuComandos.AdquisicionInstantaneaConfigura Then
 
@@ -392,9 +392,9 @@ Partial Public Class frmMDIPrincipal
 
     Private Sub mnuArcGuardaConfiguracion_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuArcGuardaConfiguracion.CheckedChanged
         If mnuArcGuardaConfiguracion.Checked Then
-            mnuArcGuardaConfiguracion.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Activa)
+            mnuArcGuardaConfiguracion.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAceptar)
         Else
-            mnuArcGuardaConfiguracion.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.NODef)
+            mnuArcGuardaConfiguracion.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gCancelar)
         End If
     End Sub
     Private Sub mnuArcGuardaConfiguracion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuArcGuardaConfiguracion.Click
@@ -404,9 +404,9 @@ Partial Public Class frmMDIPrincipal
 
     Private Sub mnuArcAperturaAutomatica_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuArcAperturaAutomatica.CheckedChanged
         If mnuArcAperturaAutomatica.Checked Then
-            mnuArcAperturaAutomatica.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Activa)
+            mnuArcAperturaAutomatica.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAceptar)
         Else
-            mnuArcAperturaAutomatica.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.NODef)
+            mnuArcAperturaAutomatica.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gCancelar)
         End If
 
     End Sub
@@ -425,7 +425,7 @@ Partial Public Class frmMDIPrincipal
             dlgAbrirFichero.InitialDirectory = System.IO.Directory.GetCurrentDirectory
             If dlgAbrirFichero.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 _strAperturaAutomaticaFichero = dlgAbrirFichero.FileName
-                clsMensaje = New frmMensaje(CONST_MEN_2, "¿Se maximiza al abrir?", frmMensaje.enuTiposMensajes.Pregunta)
+                clsMensaje = New frmMensaje(CONST_MEN_2, "¿Se maximiza al abrir?", frmMensaje.enuTiposMensajes.gSiNo)
                 ' Only a Yes answer maximises. Any other dialog result stores False.
                 If clsMensaje.ShowDialog = Windows.Forms.DialogResult.Yes Then
                     _blnAperturaAutomaticaMaximiza = True
@@ -450,7 +450,7 @@ Partial Public Class frmMDIPrincipal
 
     Private Sub mnuAdqModoInstantaneo_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAdqModoInstantaneo.CheckedChanged
         If mnuAdqModoInstantaneo.Checked Then
-            mnuAdqModoInstantaneo.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Activa)
+            mnuAdqModoInstantaneo.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAceptar)
         Else
             ' Mode and device items show no image when unchecked, while the file options show the
             ' NODef icon.
@@ -462,7 +462,7 @@ Partial Public Class frmMDIPrincipal
     End Sub
     Private Sub mnuAdqModoDemanda_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAdqModoDemanda.CheckedChanged
         If mnuAdqModoDemanda.Checked Then
-            mnuAdqModoDemanda.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Activa)
+            mnuAdqModoDemanda.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAceptar)
         Else
             mnuAdqModoDemanda.Image = Nothing
         End If
@@ -473,34 +473,34 @@ Partial Public Class frmMDIPrincipal
 
     Private Sub mnuAdqDispositivoGrabacion_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAdqDispositivoGrabacion.CheckedChanged
         If mnuAdqDispositivoGrabacion.Checked Then
-            mnuAdqDispositivoGrabacion.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Activa)
+            mnuAdqDispositivoGrabacion.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAceptar)
         Else
             mnuAdqDispositivoGrabacion.Image = Nothing
         End If
     End Sub
     Private Sub mnuAdqDispositivoGrabacion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAdqDispositivoGrabacion.Click
-        subAdquisicionCambiaDispositivo(clsDispositivo.enuTipo.Grabacion)
+        subAdquisicionCambiaDispositivo(clsDispositivo.enuTipo.gGrabacion)
     End Sub
     Private Sub mnuAdqDispositivoSerie_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAdqDispositivoSerie.CheckedChanged
         If mnuAdqDispositivoSerie.Checked Then
-            mnuAdqDispositivoSerie.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Activa)
+            mnuAdqDispositivoSerie.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAceptar)
         Else
             mnuAdqDispositivoSerie.Image = Nothing
         End If
     End Sub
     Private Sub mnuAdqDispositivoSerie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAdqDispositivoSerie.Click
-        subAdquisicionCambiaDispositivo(clsDispositivo.enuTipo.Serie)
+        subAdquisicionCambiaDispositivo(clsDispositivo.enuTipo.gSerie)
     End Sub
     Private Sub mnuAdqDispositivoUSBDRV_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAdqDispositivoUSBDRV.CheckedChanged
         If mnuAdqDispositivoUSBDRV.Checked Then
-            mnuAdqDispositivoUSBDRV.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Activa)
+            mnuAdqDispositivoUSBDRV.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAceptar)
         Else
             mnuAdqDispositivoUSBDRV.Image = Nothing
         End If
 
     End Sub
     Private Sub mnuAdqDispositivoUSBDRV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAdqDispositivoUSBDRV.Click
-        subAdquisicionCambiaDispositivo(clsDispositivo.enuTipo.USBDRV)
+        subAdquisicionCambiaDispositivo(clsDispositivo.enuTipo.gUSBDRV)
     End Sub
     Private Sub mnuAdqDispositivoTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAdqDispositivoTest.Click
         subAdquisicionDispositivosTest()

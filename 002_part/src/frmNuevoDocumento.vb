@@ -95,7 +95,7 @@ Public Class frmNuevoDocumento
             End If
 
             If Not System.IO.Directory.Exists(cboUbicacion.Text) Then
-                Dim objMensaje As New frmMensaje("Directorio nuevo", "El directorio no existe, ¿Desea crearlo?", frmMensaje.enuTiposMensajes.Entrada)
+                Dim objMensaje As New frmMensaje("Directorio nuevo", "El directorio no existe, ¿Desea crearlo?", frmMensaje.enuTiposMensajes.gAceptarCancelar)
                 If objMensaje.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     System.IO.Directory.CreateDirectory(cboUbicacion.Text)
                 Else
@@ -135,7 +135,7 @@ Public Class frmNuevoDocumento
 
     Private Sub cmdAyuda_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAyuda.Click
 
-        Dim objMuestraError As New frmMensaje(CONST_MENSAJE_1, "", frmMensaje.enuTiposMensajes.Informacion)
+        Dim objMuestraError As New frmMensaje(CONST_MENSAJE_1, "", frmMensaje.enuTiposMensajes.gAceptar)
         objMuestraError.ShowDialog()
 
     End Sub

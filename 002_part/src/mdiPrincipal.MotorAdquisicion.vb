@@ -262,7 +262,7 @@ Partial Public Class frmMDIPrincipal
 
         ' 29/01/2024 V1.5 Tiene que cuadrar con el ajuste del dispositivo grabación
         If Not IsNothing(_clsAdquisicion.proDispositivoGrabacion) Then
-            If _clsAdquisicion.proDispositivoActual.proTipo = clsDispositivo.enuTipo.enuGrabacion And
+            If _clsAdquisicion.proDispositivoActual.proTipo = clsDispositivo.enuTipo.gGrabacion And
                 _clsAdquisicion.proDispositivoGrabacion.proModoEjecucion = clsDispositivoGrabacion.enuModoEjecucion.enuManual Then
 
                 cmdtbAdqNavAtrasX.Visible = True
@@ -361,13 +361,13 @@ Partial Public Class frmMDIPrincipal
 
                 ' Only instant mode starts a device task here. A device type with no case starts
                 ' nothing and reports no error.
-                Case clsDispositivo.enuTipo.enuUSBDRV
+                Case clsDispositivo.enuTipo.gUSBDRV
                     ' Inicia la captura de datos
                     subUSBDRVInstIniciaAdq(clsError)
-                Case clsDispositivo.enuTipo.enuSerie
+                Case clsDispositivo.enuTipo.gSerie
                     ' Inicia la captura de datos
                     subSerieInstIniciaAdq(clsError)
-                Case clsDispositivo.enuTipo.enuGrabacion
+                Case clsDispositivo.enuTipo.gGrabacion
                     ' Inicia la captura de datos
                     subGrabacionInstIniciaAdq(clsError)
             End Select
@@ -427,10 +427,10 @@ Partial Public Class frmMDIPrincipal
                 ' The recording device has no case here. Its record command is hidden by
                 ' subAdquisicionCambiaDispositivo, so this path is only reached with USB or
                 ' serial.
-                Case clsDispositivo.enuTipo.enuUSBDRV
+                Case clsDispositivo.enuTipo.gUSBDRV
                     ' Inicia la captura de datos
                     subUSBDRVInstIniciaAdq(clsError)
-                Case clsDispositivo.enuTipo.enuSerie
+                Case clsDispositivo.enuTipo.gSerie
                     ' Inicia la captura de datos
                     subSerieInstIniciaAdq(clsError)
             End Select
@@ -485,11 +485,11 @@ Partial Public Class frmMDIPrincipal
         If _clsAdquisicion.proModo = clsAdquisicion.enuModo.enuInstantaneo Then
             ' Each device type has its own stop routine. A type with no case is left running.
             Select Case _clsAdquisicion.proDispositivoActual.proTipo
-                Case clsDispositivo.enuTipo.enuUSBDRV
+                Case clsDispositivo.enuTipo.gUSBDRV
                     subUSBDRVInstParaAdq(clsError)
-                Case clsDispositivo.enuTipo.enuGrabacion
+                Case clsDispositivo.enuTipo.gGrabacion
                     subGrabacionInstParaAdq(clsError)
-                Case clsDispositivo.enuTipo.enuSerie
+                Case clsDispositivo.enuTipo.gSerie
                     subSerieInstParaAdq(clsError)
             End Select
         End If
@@ -518,12 +518,12 @@ Partial Public Class frmMDIPrincipal
     Private Sub subAdquisicionPropiedades()
         ' Muestra las propiedades del dispositivo actual
         If _clsAdquisicion.proModo <> clsAdquisicion.enuModo.enuDemanda Then
-            _clsAdquisicion.proDispositivoActual.subPropiedades(clsDispositivo.enuPropiedadesPermisos.PermitirTipo_o_Grabacion)
+            _clsAdquisicion.proDispositivoActual.subPropiedades(clsDispositivo.enuPropiedadesPermisos.gInstantaneo)
         Else
-            _clsAdquisicion.proDispositivoActual.subPropiedades()
+            _clsAdquisicion.proDispositivoActual.subPropiedades(clsDispositivo.enuPropiedadesPermisos.gDemanda)
         End If
         ' Ajusta la configuración del modo si dispositivo sea grabación
-        If _clsAdquisicion.proDispositivoActual.proTipo = clsDispositivo.enuTipo.enuGrabacion Then
+        If _clsAdquisicion.proDispositivoActual.proTipo = clsDispositivo.enuTipo.gGrabacion Then
             subAdquisicionCambiaModo(_clsAdquisicion.proDispositivoGrabacion.proModo)
         End If
         ' Actualiza botones y menus para cambios configuración
@@ -597,7 +597,7 @@ Partial Public Class frmMDIPrincipal
         ' Besides updating the menu checks, each case makes the matching device current in
         ' _clsAdquisicion.
         Select Case enuDispositivo
-            Case clsDispositivo.enuTipo.enuGrabacion
+            Case clsDispositivo.enuTipo.gGrabacion
 
                 mnuAdqDispositivoGrabacion.Checked = True
                 mnuAdqDispositivoSerie.Checked = False
@@ -628,7 +628,7 @@ Partial Public Class frmMDIPrincipal
                 End If
 
 
-            Case clsDispositivo.enuTipo.enuSerie
+            Case clsDispositivo.enuTipo.gSerie
 
                 mnuAdqDispositivoGrabacion.Checked = False
                 mnuAdqDispositivoSerie.Checked = True
@@ -648,7 +648,7 @@ Partial Public Class frmMDIPrincipal
                 cmdtbAdqNavDelante.Visible = False
                 cmdtbAdqNavDelanteX.Visible = False
 
-            Case clsDispositivo.enuTipo.enuUSBDRV
+            Case clsDispositivo.enuTipo.gUSBDRV
 
                 mnuAdqDispositivoGrabacion.Checked = False
                 mnuAdqDispositivoSerie.Checked = False

@@ -1,0 +1,303 @@
+Imports V15_LibClasesVB
+Imports V15_LibClasesVB.clsImagenes
+
+'-----------------------------------------------------------------
+' COMENTARIOS DEL FORMULARIO
+'-----------------------------------------------------------------
+' Descripcion:  documento de datos: una hoja de cálculo (AxF1Book) que
+'               se abre y se guarda como <ubicación>\<nombre>.vts (tipo 12)
+'               o .xls (tipo 11). Sus menús se funden con los de la
+'               ventana principal y su barra se coloca en la barra de la
+'               ventana principal al activarse.
+'               Es la base de frmResultadosEstadisticos.
+' Dependencias: frmHijo, AxTTF160.AxF1Book, frmMDIPrincipal
+'-----------------------------------------------------------------
+Public Class frmHijoDatos
+    Inherits frmHijo
+
+#Region "Constantes y enumeraciones"
+
+    Private Const CONST_DESCRIPTOR_FORMULARIO As String = "frmHijDat"
+    Private Const CONST_ERR_1 As String = CONST_DESCRIPTOR_FORMULARIO & "-Error al guardar el documento"
+    ' Tipos de fichero de la hoja de cálculo
+    Public Const CONST_TIPO_XLS As Integer = 11
+    Public Const CONST_TIPO_VTS As Integer = 12
+    Public Const CONST_FILTRO_NUEVO As String = "Archivo VTS (*.vts)|*.vts|Archivo Excel 97 (*.xls)|*.xls"
+
+    ''' <summary>
+    ''' Libros de resultados (plantillas de Plantillas); su valor es el tipo de fichero.
+    ''' </summary>
+    Public Enum enuTipoLibroResultadosNeuronas
+        enuHistoria = CONST_TIPO_VTS
+    End Enum
+
+#End Region
+
+#Region "Controles"
+
+    Friend WithEvents AxF1Book As AxTTF160.AxF1Book
+    Friend WithEvents dlgGrabaFormulario As SaveFileDialog
+    Friend WithEvents mnuPrincipal As MenuStrip
+    Friend WithEvents mnuArchivo As ToolStripMenuItem
+    Friend WithEvents mnuArcCerrar As ToolStripMenuItem
+    Friend WithEvents tssArcGuion01 As ToolStripSeparator
+    Friend WithEvents mnuArcGuardar As ToolStripMenuItem
+    Friend WithEvents mnuArcGuardarComo As ToolStripMenuItem
+    Friend WithEvents tssArcGuion02 As ToolStripSeparator
+    Friend WithEvents mnuHerramientas As ToolStripMenuItem
+    Friend WithEvents mnuHerLineasRejilla As ToolStripMenuItem
+    Friend WithEvents mnuHerCabeceras As ToolStripMenuItem
+    Friend WithEvents tsBarraHerramientas As ToolStrip
+    Friend WithEvents cmdtsbGuardar As ToolStripButton
+
+#End Region
+
+#Region "Variables"
+
+    ' Tipo de fichero del libro (CONST_TIPO_VTS o CONST_TIPO_XLS)
+    Private _intTipoFichero As Integer
+
+#End Region
+
+#Region "Constructores"
+
+    Public Sub New(ByVal strNombreFichero As String, ByVal strUbicacion As String, ByVal intTipoFichero As Integer, _
+                   ByVal blnAbrir As Boolean, ByRef clsError As clsError)
+
+        MyBase.New()
+
+        ' La hoja debe existir al volver de aquí (frmResultadosEstadisticos la configura)
+        InitializeComponent()
+
+        subInvocacionDespuesConstructor(strNombreFichero, strUbicacion, intTipoFichero, blnAbrir, clsError)
+
+    End Sub
+
+    Private Sub InitializeComponent()
+
+        AxF1Book = New AxTTF160.AxF1Book
+        dlgGrabaFormulario = New SaveFileDialog
+        mnuPrincipal = New MenuStrip
+        mnuArchivo = New ToolStripMenuItem("&Archivo")
+        mnuArcCerrar = New ToolStripMenuItem("&Cerrar")
+        tssArcGuion01 = New ToolStripSeparator
+        mnuArcGuardar = New ToolStripMenuItem("&Guardar")
+        mnuArcGuardarComo = New ToolStripMenuItem("G&uardar Como ...")
+        tssArcGuion02 = New ToolStripSeparator
+        mnuHerramientas = New ToolStripMenuItem("&Herramientas")
+        mnuHerLineasRejilla = New ToolStripMenuItem("&Líneas de la hoja")
+        mnuHerCabeceras = New ToolStripMenuItem("&Cabeceras de filas y columnas")
+        tsBarraHerramientas = New ToolStrip
+        cmdtsbGuardar = New ToolStripButton
+
+        CType(AxF1Book, System.ComponentModel.ISupportInitialize).BeginInit()
+        mnuPrincipal.SuspendLayout()
+        Me.SuspendLayout()
+
+        ' Menú Archivo: se funde con el de la ventana principal (posiciones 3 a 7)
+        mnuArchivo.MergeAction = MergeAction.MatchOnly
+        mnuArchivo.MergeIndex = 0
+        subMenuFusiona(mnuArcCerrar, 3)
+        subMenuFusiona(tssArcGuion01, 4)
+        subMenuFusiona(mnuArcGuardar, 5)
+        subMenuFusiona(mnuArcGuardarComo, 6)
+        subMenuFusiona(tssArcGuion02, 7)
+        mnuArcGuardar.ShortcutKeys = Keys.Control Or Keys.S
+        mnuArchivo.DropDownItems.AddRange(New ToolStripItem() {mnuArcCerrar, tssArcGuion01, mnuArcGuardar, mnuArcGuardarComo, tssArcGuion02})
+
+        ' Menú Herramientas: presentación de la hoja
+        mnuHerramientas.MergeAction = MergeAction.MatchOnly
+        mnuHerramientas.MergeIndex = 3
+        subMenuFusiona(mnuHerLineasRejilla, 0)
+        subMenuFusiona(mnuHerCabeceras, 1)
+        mnuHerLineasRejilla.Checked = True
+        mnuHerCabeceras.Checked = True
+        mnuHerramientas.DropDownItems.AddRange(New ToolStripItem() {mnuHerLineasRejilla, mnuHerCabeceras})
+
+        mnuPrincipal.Items.AddRange(New ToolStripItem() {mnuArchivo, mnuHerramientas})
+        mnuPrincipal.Name = "mnuPrincipal"
+        mnuPrincipal.Visible = False
+
+        ' Barra de herramientas (se coloca en la de la ventana principal)
+        tsBarraHerramientas.Dock = DockStyle.None
+        tsBarraHerramientas.Name = "tsBarraHerramientas"
+        tsBarraHerramientas.Items.Add(cmdtsbGuardar)
+        cmdtsbGuardar.ToolTipText = "Guardar"
+
+        ' Hoja de cálculo
+        AxF1Book.Dock = DockStyle.Fill
+        AxF1Book.Name = "AxF1Book"
+
+        Me.Controls.Add(AxF1Book)
+        Me.Controls.Add(mnuPrincipal)
+        Me.MainMenuStrip = mnuPrincipal
+        Me.ClientSize = New Size(640, 420)
+
+        CType(AxF1Book, System.ComponentModel.ISupportInitialize).EndInit()
+        mnuPrincipal.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Private Sub subMenuFusiona(ByVal tsiElemento As ToolStripItem, ByVal intPosicion As Integer)
+        tsiElemento.MergeAction = MergeAction.Insert
+        tsiElemento.MergeIndex = intPosicion
+    End Sub
+
+#End Region
+
+#Region "Procesos"
+
+    ''' <summary>
+    ''' Nombre, ubicación, tipo e iconos; si se abre un documento existente se lee el libro.
+    ''' </summary>
+    Private Sub subInvocacionDespuesConstructor(ByVal strNombreFichero As String, ByVal strUbicacion As String, _
+                                                ByVal intTipoFichero As Integer, ByVal blnAbrir As Boolean, _
+                                                ByRef clsError As clsError)
+
+        Try
+
+            proNombreFichero = strNombreFichero
+            proUbicacionFichero = strUbicacion
+            _intTipoFichero = intTipoFichero
+            Me.Text = proNombreFichero
+
+            ' IMÁGENES
+            mnuArcCerrar.Image = gclsImagenes.proImgIcono16(enuIconos16.gCerrar)
+            mnuArcGuardar.Image = gclsImagenes.proImgIcono16(enuIconos16.gGuardar)
+            mnuArcGuardarComo.Image = gclsImagenes.proImgIcono16(enuIconos16.gGuardarComo)
+            tsBarraHerramientas.ImageList = gclsImagenes.proListaImagenes16
+            cmdtsbGuardar.ImageIndex = enuIconos16.gGuardar
+
+            If blnAbrir Then AxF1Book.Read(strRutaFichero(), CShort(_intTipoFichero))
+
+        Catch excepcion As Exception
+
+            clsError.subAnadeMensaje(excepcion)
+
+        End Try
+
+    End Sub
+
+    ' <ubicación>\<nombre>.vts o .xls según el tipo
+    Private Function strRutaFichero() As String
+        If _intTipoFichero = CONST_TIPO_XLS Then
+            Return proUbicacionFichero & "\" & proNombreFichero & ".xls"
+        Else
+            Return proUbicacionFichero & "\" & proNombreFichero & ".vts"
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Escribe el libro en el fichero del documento (creando su directorio si falta).
+    ''' </summary>
+    Public Sub subGuardaCambios()
+
+        If Not IO.Directory.Exists(proUbicacionFichero) Then IO.Directory.CreateDirectory(proUbicacionFichero)
+        AxF1Book.Write(strRutaFichero(), CShort(_intTipoFichero))
+
+    End Sub
+
+    ' Guarda mostrando los errores
+    Private Sub subGuarda()
+
+        Try
+            subGuardaCambios()
+        Catch excepcion As Exception
+            Dim frmError As New frmError
+            frmError.enuMuestraError(CONST_ERR_1, excepcion)
+        End Try
+
+    End Sub
+
+    Private Sub subGuardaComo()
+
+        dlgGrabaFormulario.Title = "Guarda Como..."
+        dlgGrabaFormulario.Filter = CONST_FILTRO_NUEVO
+        dlgGrabaFormulario.FilterIndex = If(_intTipoFichero = CONST_TIPO_XLS, 2, 1)
+        dlgGrabaFormulario.InitialDirectory = proUbicacionFichero
+        dlgGrabaFormulario.FileName = proNombreFichero
+
+        If dlgGrabaFormulario.ShowDialog = DialogResult.OK Then
+            proUbicacionFichero = IO.Path.GetDirectoryName(dlgGrabaFormulario.FileName)
+            proNombreFichero = IO.Path.GetFileNameWithoutExtension(dlgGrabaFormulario.FileName)
+            If IO.Path.GetExtension(dlgGrabaFormulario.FileName).ToUpper = ".XLS" Then
+                _intTipoFichero = CONST_TIPO_XLS
+            Else
+                _intTipoFichero = CONST_TIPO_VTS
+            End If
+            Me.Text = proNombreFichero
+            subGuarda()
+        End If
+
+    End Sub
+
+#End Region
+
+#Region "Eventos"
+
+    Private Sub mnuArcCerrar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuArcCerrar.Click
+        Close()
+    End Sub
+
+    Private Sub mnuArcGuardar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuArcGuardar.Click, cmdtsbGuardar.Click
+        subGuarda()
+    End Sub
+
+    Private Sub mnuArcGuardarComo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuArcGuardarComo.Click
+        subGuardaComo()
+    End Sub
+
+    Private Sub mnuHerLineasRejilla_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHerLineasRejilla.Click
+        mnuHerLineasRejilla.Checked = Not mnuHerLineasRejilla.Checked
+        AxF1Book.ShowGridLines = mnuHerLineasRejilla.Checked
+    End Sub
+
+    Private Sub mnuHerCabeceras_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHerCabeceras.Click
+        mnuHerCabeceras.Checked = Not mnuHerCabeceras.Checked
+        AxF1Book.ShowRowHeading = mnuHerCabeceras.Checked
+        AxF1Book.ShowColHeading = mnuHerCabeceras.Checked
+    End Sub
+
+    Private Sub frmHijoDatos_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+
+        proCierraVentana = True
+
+        ' La barra está en la ventana principal desde el primer Enter
+        If Me.MdiParent Is Nothing Then Exit Sub
+        With CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls
+            If .IndexOf(tsBarraHerramientas) <> -1 Then .Item(.IndexOf(tsBarraHerramientas)).Dispose()
+        End With
+
+    End Sub
+
+    ''' <summary>
+    ''' La barra se coloca a la derecha del primer control de la barra principal.
+    ''' </summary>
+    Private Sub frmHijoDatos_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
+
+        If proCierraVentana Or Me.MdiParent Is Nothing Then Exit Sub
+
+        With CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls
+            If .IndexOf(tsBarraHerramientas) = -1 Then
+                .Add(tsBarraHerramientas)
+                tsBarraHerramientas.Location = New Point(.Item(0).Width, 0)
+            End If
+            tsBarraHerramientas.Visible = True
+        End With
+
+    End Sub
+
+    Private Sub frmHijoDatos_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave
+
+        If Me.MdiParent Is Nothing Then Exit Sub
+        With CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls
+            If .IndexOf(tsBarraHerramientas) <> -1 Then tsBarraHerramientas.Visible = False
+        End With
+
+    End Sub
+
+#End Region
+
+End Class
