@@ -379,7 +379,7 @@ Public Class frmHijoAdquisicionGraficos
     ''' On activation, this form's toolbar is placed in the MDI parent's content panel, just right
     ''' of the panel's first control. On later activations it is only shown again.
     ''' </summary>
-    Private Sub frmHijoTexto_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frmHijoTexto_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
         If proCierraVentana = True Then Exit Sub
 
         If CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls.IndexOf(tsBarraHerramientas) = -1 Then
@@ -396,7 +396,7 @@ Public Class frmHijoAdquisicionGraficos
     ''' On deactivation the toolbar is hidden but left in the parent, so the next Enter only needs
     ''' to show it again.
     ''' </summary>
-    Private Sub frmHijoTexto_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Leave
+    Private Sub frmHijoTexto_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Leave, MyBase.Deactivate
         If CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls.IndexOf(tsBarraHerramientas) = -1 Then Exit Sub
         CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls(CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls.IndexOf(tsBarraHerramientas)).Visible = False
     End Sub

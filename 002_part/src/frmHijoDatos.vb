@@ -275,7 +275,7 @@ Public Class frmHijoDatos
     ''' <summary>
     ''' La barra se coloca a la derecha del primer control de la barra principal.
     ''' </summary>
-    Private Sub frmHijoDatos_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
+    Private Sub frmHijoDatos_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter, Me.Activated
 
         If proCierraVentana Or Me.MdiParent Is Nothing Then Exit Sub
 
@@ -289,7 +289,7 @@ Public Class frmHijoDatos
 
     End Sub
 
-    Private Sub frmHijoDatos_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave
+    Private Sub frmHijoDatos_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave, Me.Deactivate
 
         If Me.MdiParent Is Nothing Then Exit Sub
         With CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls

@@ -635,7 +635,7 @@ Public Class frmHijoNeuronaPagina
     ''' toolbar out of this form and places it to the right of the parent's first control, at x
     ''' equal to that control's width. Later entries only show it.
     ''' </summary>
-    Private Sub frmHijoNeuronaPagina_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
+    Private Sub frmHijoNeuronaPagina_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter, Me.Activated
 
         If Not _blnCierraVentana Then
 
@@ -658,7 +658,7 @@ Public Class frmHijoNeuronaPagina
     ''' <summary>
     ''' The toolbar is hidden, not removed, so the next Enter just shows it again.
     ''' </summary>
-    Private Sub frmHijoNeuronaPagina_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Leave
+    Private Sub frmHijoNeuronaPagina_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Leave, Me.Deactivate
 
         If Not CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls.IndexOf(tsBarraHerramientas) = -1 Then
 

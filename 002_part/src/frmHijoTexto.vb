@@ -367,7 +367,7 @@ Public Class frmHijoTexto
     ''' <summary>
     ''' La barra se coloca a la derecha del primer control de la barra principal.
     ''' </summary>
-    Private Sub frmHijoTexto_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
+    Private Sub frmHijoTexto_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter, Me.Activated
 
         If proCierraVentana Then Exit Sub
 
@@ -381,7 +381,7 @@ Public Class frmHijoTexto
 
     End Sub
 
-    Private Sub frmHijoTexto_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave
+    Private Sub frmHijoTexto_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave, Me.Deactivate
 
         With CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls
             If .IndexOf(tsBarraHerramientas) <> -1 Then tsBarraHerramientas.Visible = False

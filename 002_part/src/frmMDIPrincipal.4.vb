@@ -213,9 +213,12 @@ Partial Public Class frmMDIPrincipal
         ''''''''''
         ' Configuramos las clases
         _clsAdquisicion.subLeeConfiguracion(clsError)
+        ' Los dispositivos sólo existen (se añaden arriba) con la licencia de adquisición
+        If gblnLicenciaAdquisicionDisponible Then
         If _clsAdquisicion.proLicActivoDispositivoGrabacion Then subGrabacionConfigura(clsError)
         If _clsAdquisicion.proLicActivoDispositivoUSBDRV Then subUSBDRVConfigura(clsError)
         If _clsAdquisicion.proLicActivoDispositivoSerie Then subSerieConfigura(clsError)
+        End If
 
         ''''''''''''''''''
         ' Acciones a ejecutar si se ha arrancado la aplicación con uno de sus archivos hijos

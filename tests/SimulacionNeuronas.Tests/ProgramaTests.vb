@@ -1,0 +1,165 @@
+Imports System.IO
+Imports V15_LibClasesVB
+
+''' <summary>
+''' Ventana principal de Simulación Neuronas: arranque, configuración, documentos de texto y de
+''' datos, búsqueda y salida.
+''' </summary>
+Public Class ProgramaTests
+
+    ' Configuración como la escribe subGuardaConfiguracion, con apertura automática del fichero dado
+    Private Shared Sub subEscribeConfiguracion(ByVal strAperturaFichero As String, ByVal blnGuarda As Boolean)
+        Directory.CreateDirectory(strDirectorioDatos())
+        File.WriteAllText(strFicheroConfiguracion(), "[General]" & vbCrLf & "versión=Versión 1.0" & vbCrLf & "Nivel Log=0" & vbCrLf &
+                          "Guarda Configuración=" & blnGuarda.ToString & vbCrLf & "Apertura Automática Activa=True" & vbCrLf &
+                          "Apertura Automática Fichero=" & strAperturaFichero & vbCrLf & "Apertura Automática Maximiza=False" & vbCrLf)
+    End Sub
+
+    Private Shared Function strTexto(ByVal frmTexto As Form) As String
+        Return DirectCast(objMiembro(frmTexto, "rtbTexto"), RichTextBox).Text
+    End Function
+
+    <Fact>
+    Public Sub Arranque_LeeLaConfiguracionYAbreElDocumentoAutomatico()
+        Dim strDir As String = strDirectorioNuevo()
+        Directory.CreateDirectory(strDir)
+        File.WriteAllText(Path.Combine(strDir, "Apuntes.txt"), "Potencial de reposo -80 mV")
+        subEscribeConfiguracion(Path.Combine(strDir, "Apuntes.txt"), True)
+
+        Dim frm As frmMDIPrincipal = frmArranca(True)
+        Try
+            Assert.True(DirectCast(objMiembro(frm, "mnuArcGuardaConfiguracion"), ToolStripMenuItem).Checked)
+            Assert.True(DirectCast(objMiembro(frm, "mnuArcAperturaAutomatica"), ToolStripMenuItem).Checked)
+            Dim frmTexto As Form = Assert.Single(frm.MdiChildren)
+            Assert.IsType(Of frmHijoTexto)(frmTexto)
+            Assert.Equal("Apuntes", frmTexto.Text)
+            Assert.Equal("Potencial de reposo -80 mV", strTexto(frmTexto))
+            ' Sin licencia de adquisición su menú no se ve
+            Assert.False(DirectCast(objMiembro(frm, "mnuAdquisicion"), ToolStripMenuItem).Visible)
+            Assert.Empty(lstErrores)
+        Finally
+            subCierra(frm)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Salida_GuardaLaConfiguracionQueLeeElSiguienteArranque()
+        Dim strDir As String = strDirectorioNuevo()
+        Directory.CreateDirectory(strDir)
+        File.WriteAllText(Path.Combine(strDir, "Auto.txt"), "a")
+        File.WriteAllText(Path.Combine(strDir, "Linea.txt"), "b")
+        subEscribeConfiguracion(Path.Combine(strDir, "Auto.txt"), False)
+
+        ' El programa en otro proceso (la salida lo termina): fichero en la línea de comandos
+        Dim psi As New ProcessStartInfo("mono", """" & GetType(ProgramaTests).Assembly.Location & """ """ & Path.Combine(strDir, "Linea.txt") & """")
+        psi.UseShellExecute = False
+        psi.RedirectStandardOutput = True
+        psi.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim prc As Process = Process.Start(psi)
+        Dim strSalida As String = prc.StandardOutput.ReadToEnd()
+        Assert.True(prc.WaitForExit(60000))
+        Assert.Equal(0, prc.ExitCode)
+        Assert.Contains("ABIERTO:Auto", strSalida)
+        Assert.Contains("ABIERTO:Linea", strSalida)
+
+        Dim frm As frmMDIPrincipal = frmArranca(True)
+        Try
+            Assert.True(DirectCast(objMiembro(frm, "mnuArcGuardaConfiguracion"), ToolStripMenuItem).Checked)
+            Assert.True(DirectCast(objMiembro(frm, "mnuArcAperturaAutomatica"), ToolStripMenuItem).Checked)
+            Assert.Equal("Auto", Assert.Single(frm.MdiChildren).Text)
+        Finally
+            subCierra(frm)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NuevoDocumentoDeTexto_GuardadoYAbiertoConSuTexto()
+        Dim strDir As String = strDirectorioNuevo()
+        Dim frm As frmMDIPrincipal = frmArranca()
+        Try
+            Dim frmTexto As Form = frmNuevo(frm, "Archivo de Texto", "Notas", strDir)
+            Assert.True(Directory.Exists(strDir))
+            DirectCast(objMiembro(frmTexto, "rtbTexto"), RichTextBox).Text = "Sinapsis excitadora" & vbLf & "PESP 1"
+            subPulsa(frmTexto, "mnuArcGuardar")
+            subPulsa(frmTexto, "mnuArcCerrar")
+            Assert.Empty(frm.MdiChildren)
+
+            frmTexto = frmAbre(frm, Path.Combine(strDir, "Notas.txt"))
+            Assert.Equal("Sinapsis excitadora" & vbLf & "PESP 1", strTexto(frmTexto))
+            Assert.Empty(lstErrores)
+        Finally
+            subCierra(frm)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DocumentoDeDatos_GuardaYAbreSusCeldas()
+        Dim strDir As String = strDirectorioNuevo()
+        Dim frm As frmMDIPrincipal = frmArranca()
+        Try
+            Dim frmDatos As Form = frmNuevo(frm, "Archivo de Datos", "Registro", strDir)
+            Dim f1 As AxTTF160.AxF1Book = DirectCast(objMiembro(frmDatos, "AxF1Book"), AxTTF160.AxF1Book)
+            f1.EntryRC(1, 1) = "Tiempo"
+            f1.EntryRC(1, 2) = "Potencial"
+            f1.NumberRC(2, 1) = 0.5
+            f1.NumberRC(2, 2) = -71.25
+            subPulsa(frmDatos, "mnuArcGuardar")
+            subPulsa(frmDatos, "mnuArcCerrar")
+
+            frmDatos = frmAbre(frm, Path.Combine(strDir, "Registro.vts"))
+            f1 = DirectCast(objMiembro(frmDatos, "AxF1Book"), AxTTF160.AxF1Book)
+            Assert.Equal("Tiempo", f1.TextRC(1, 1))
+            Assert.Equal("Potencial", f1.TextRC(1, 2))
+            Assert.Equal(0.5, f1.NumberRC(2, 1))
+            Assert.Equal(-71.25, f1.NumberRC(2, 2))
+            Assert.Empty(lstErrores)
+        Finally
+            subCierra(frm)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Texto_BuscaSiguienteYReemplaza()
+        Dim strDir As String = strDirectorioNuevo()
+        Dim frm As frmMDIPrincipal = frmArranca()
+        Try
+            Dim frmTexto As Form = frmNuevo(frm, "Archivo de Texto", "Axon", strDir)
+            Dim rtb As RichTextBox = DirectCast(objMiembro(frmTexto, "rtbTexto"), RichTextBox)
+            rtb.Text = "Umbral del axón; umbral de disparo; UMBRAL fijo; umbrales"
+            rtb.Select(0, 0)
+
+            ' Buscar: "umbral" sin distinguir mayúsculas, palabra completa
+            subPulsa(frmTexto, "mnuEdiBuscar")
+            Dim frmBusqueda As frmBusquedaHijoTexto = modDeclaracionesPlataforma.gfrmBusquedaReemplazosTexto
+            DirectCast(objMiembro(frmBusqueda, "txtBuscar"), TextBox).Text = "umbral"
+            DirectCast(objMiembro(frmBusqueda, "chkPalabraCompleta"), CheckBox).Checked = True
+            subPulsa(frmBusqueda, "cmdBuscarSiguiente")
+            Assert.Equal(0, rtb.SelectionStart)
+            ' Buscar siguiente (F3) sin la ventana sigue desde la última posición
+            subPulsa(frmTexto, "mnuEdiBuscarSiguiente")
+            Assert.Equal(17, rtb.SelectionStart)
+            subPulsa(frmTexto, "mnuEdiBuscarSiguiente")
+            Assert.Equal(36, rtb.SelectionStart)
+            Assert.Equal(6, rtb.SelectionLength)
+
+            ' Reemplazar todo con mayúsculas distinguidas: sólo las dos "umbral" en minúscula... y la palabra completa
+            subPulsa(frmTexto, "mnuEdiReemplazar")
+            DirectCast(objMiembro(frmBusqueda, "txtBuscar"), TextBox).Text = "umbral"
+            DirectCast(objMiembro(frmBusqueda, "txtReemplazar"), TextBox).Text = "límite"
+            DirectCast(objMiembro(frmBusqueda, "chkMayusculas"), CheckBox).Checked = True
+            subContesta(DialogResult.OK)
+            subPulsa(frmBusqueda, "cmdReemplazarTodo")
+            Assert.Equal("Umbral del axón; límite de disparo; UMBRAL fijo; umbrales", rtb.Text)
+            Assert.Empty(lstErrores)
+        Finally
+            frmBusquedaDescarta()
+            subCierra(frm)
+        End Try
+    End Sub
+
+    Private Shared Sub frmBusquedaDescarta()
+        If modDeclaracionesPlataforma.gfrmBusquedaReemplazosTexto IsNot Nothing Then modDeclaracionesPlataforma.gfrmBusquedaReemplazosTexto.Dispose()
+        modDeclaracionesPlataforma.gfrmBusquedaReemplazosTexto = Nothing
+    End Sub
+
+End Class
