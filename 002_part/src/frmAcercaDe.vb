@@ -33,11 +33,12 @@ Public Class frmAcercaDe
         Me.StartPosition = FormStartPosition.CenterParent
         Me.ClientSize = New Size(440, 230)
 
-        ' Imágenes de la aplicación
-        subImagenColoca(picLogotipo, clsImagenes.enuImagenes.gLogotipoAplicacion, 15, 15, 64)
-        subImagenColoca(picAutor1, clsImagenes.enuImagenes.gAutor1, 15, 95, 40)
-        subImagenColoca(picAutor2, clsImagenes.enuImagenes.gAutor2, 63, 95, 40)
-        subImagenColoca(picUniversidad, clsImagenes.enuImagenes.gUniversidad, 15, 145, 64)
+        ' Imágenes de la aplicación (ficheros de enuImagenes gLogotipoAplicacion, gAutor1, gAutor2 y
+        ' gUniversidad, leídos con bmpImagen, que los carga en memoria)
+        subImagenColoca(picLogotipo, "PIC0001.GIF", 15, 15, 64)
+        subImagenColoca(picAutor1, "PIC0002.JPG", 15, 95, 40)
+        subImagenColoca(picAutor2, "PIC0003.JPG", 63, 95, 40)
+        subImagenColoca(picUniversidad, "PIC0005.GIF", 15, 145, 64)
 
         ' Textos del producto y de la licencia
         subEtiquetaColoca(lblProducto, CONST_PLATAFORMA001 & " " & CONST_PLATAFORMA002, 15)
@@ -63,9 +64,9 @@ Public Class frmAcercaDe
         Me.Controls.Add(lblEtiqueta)
     End Sub
 
-    Private Sub subImagenColoca(ByVal picImagen As PictureBox, ByVal enuImagen As clsImagenes.enuImagenes, _
+    Private Sub subImagenColoca(ByVal picImagen As PictureBox, ByVal strImagen As String, _
                                 ByVal intLeft As Integer, ByVal intTop As Integer, ByVal intLado As Integer)
-        picImagen.Image = gclsImagenes.proImgImagen(enuImagen)
+        picImagen.Image = gclsImagenes.bmpImagen(strImagen)
         picImagen.SizeMode = PictureBoxSizeMode.Zoom
         picImagen.SetBounds(intLeft, intTop, intLado, intLado)
         Me.Controls.Add(picImagen)

@@ -149,6 +149,38 @@ Public Class PaginaTests
     End Sub
 
     <Fact>
+    Public Sub Imprimir_VistaPreliminarConLaPaginaEnLosMargenes()
+        Const B As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Dim frm As frmMDIPrincipal = frmArranca()
+        Try
+            Dim frmPagina As Form = frmNuevo(frm, "Simulación Neurona", "Red1", strDirectorioNuevo())
+            Dim dlgPagina As PageSetupDialog = cnt(Of PageSetupDialog)(frmPagina, "dlgOpcionesImpresora")
+            Dim dlgVista As PrintPreviewDialog = cnt(Of PrintPreviewDialog)(frmPagina, "dlgVistaPreliminar")
+            cnt(Of Printing.PrintDocument)(frmPagina, "prnImprimirDocumento").DefaultPageSettings.Margins = New Printing.Margins(50, 100, 150, 100)
+            Dim imgPagina As Bitmap = Nothing
+            ' Propiedades de la página: Aceptar; vista preliminar: se guarda la primera página y se cierra
+            subAtiendeEn(Function(f) f Is GetType(CommonDialog).GetField("form", B).GetValue(dlgPagina),
+                         Sub(f) DirectCast(GetType(PageSetupDialog).GetField("button_ok", B).GetValue(dlgPagina), Button).PerformClick())
+            subAtiende(Of PrintPreviewDialog)(
+                Sub(f)
+                    Dim infos = DirectCast(GetType(PrintPreviewControl).GetField("page_infos", B).GetValue(f.PrintPreviewControl), Printing.PreviewPageInfo())
+                    imgPagina = New Bitmap(infos(0).Image)
+                    f.Close()
+                End Sub)
+            subPulsa(frmPagina, "mnuArcImprimir")
+            Assert.Empty(lstErrores)
+            Assert.NotNull(imgPagina)
+            ' Apaisada: la imagen del panel empieza en (izquierdo, superior) = (50, 150)
+            Dim clrPanel As Color = imgPagina.GetPixel(60, 160)
+            Assert.NotEqual(Color.White.ToArgb, clrPanel.ToArgb)
+            Assert.Equal(Color.White.ToArgb, imgPagina.GetPixel(60, 140).ToArgb)
+            Assert.Equal(Color.White.ToArgb, imgPagina.GetPixel(40, 160).ToArgb)
+        Finally
+            subCierra(frm)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Salida_CanceladaEnLaPreguntaDeGuardarNoCierraNada()
         Dim frm As frmMDIPrincipal = frmArranca()
         Try

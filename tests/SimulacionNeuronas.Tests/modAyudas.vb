@@ -66,6 +66,11 @@ Public Module modAyudas
         _acciones.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) TypeOf f Is T, Sub(f) accion(DirectCast(f, T))))
     End Sub
 
+    ''' <summary>La próxima ventana visible que cumpla la condición recibe la acción (una vez).</summary>
+    Public Sub subAtiendeEn(ByVal condicion As Func(Of Form, Boolean), ByVal accion As Action(Of Form))
+        _acciones.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(condicion, accion))
+    End Sub
+
     ''' <summary>El próximo frmMensaje se contesta con el botón del resultado dado.</summary>
     Public Sub subContesta(ByVal enuResultado As DialogResult)
         subAtiende(Of frmMensaje)(Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.Visible And b.DialogResult = enuResultado).PerformClick())
