@@ -77,13 +77,13 @@ Public Class frmAdqPropiedades
         '****************************
         Select Case _enuTipo
             ' Any type other than these three leaves the button without an image.
-            Case clsDispositivo.enuTipo.Grabacion
+            Case clsDispositivo.enuTipo.gGrabacion
                 _blnProcesoCarga = False
-                cmdPropiedadesDispositivo.Image = gclsImagenes.proIcoIcono16(enuIconos16.Itro).ToBitmap
-            Case clsDispositivo.enuTipo.Serie
-                cmdPropiedadesDispositivo.Image = gclsImagenes.proIcoIcono16(enuIconos16.PuertoCom).ToBitmap
-            Case clsDispositivo.enuTipo.GPIB
-                cmdPropiedadesDispositivo.Image = gclsImagenes.proIcoIcono16(enuIconos16.ModGestorCanales).ToBitmap
+                cmdPropiedadesDispositivo.Image = gclsImagenes.proIcoIcono16(enuIconos16.gDispGrabacion).ToBitmap
+            Case clsDispositivo.enuTipo.gSerie
+                cmdPropiedadesDispositivo.Image = gclsImagenes.proIcoIcono16(enuIconos16.gDispSerie).ToBitmap
+            Case clsDispositivo.enuTipo.gUSBDRV
+                cmdPropiedadesDispositivo.Image = gclsImagenes.proIcoIcono16(enuIconos16.gDispUSBDRV).ToBitmap
         End Select
 
 
@@ -121,9 +121,9 @@ Public Class frmAdqPropiedades
         ' permission and the second with User permission. GPIB and any other type do nothing on
         ' click.
         Select Case _enuTipo
-            Case clsDispositivo.enuTipo.Grabacion
-                _clsDispositivoGrabacion.subPropiedades(clsDispositivo.enuPropiedadesPermisos.Sistema)
-            Case clsDispositivo.enuTipo.Serie
+            Case clsDispositivo.enuTipo.gGrabacion
+                _clsDispositivoGrabacion.subPropiedades(clsDispositivo.enuPropiedadesPermisos.gSinLimitacion)
+            Case clsDispositivo.enuTipo.gSerie
                 _clsDispositivoSerie.subPropiedades(clsDispositivo.enuPropiedadesPermisos.Usuario)
         End Select
     End Sub
@@ -141,9 +141,9 @@ Public Class frmAdqPropiedades
             ' Jaula1 or Jaula2 matches no Case, and the getter then returns 0, which is also a
             ' valid channel.
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.Jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     Return CShort(CInt(cntJaula1ComidaCanal.strIdSelecionado()))
-                Case frmPrincipal.enuJaula.Jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     Return CShort(CInt(cntJaula2ComidaCanal.strIdSelecionado()))
             End Select
         End Get
@@ -152,9 +152,9 @@ Public Class frmAdqPropiedades
             ' in the constructor. A cage value other than Jaula1 or Jaula2 is ignored without
             ' error.
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.Jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     cntJaula1ComidaCanal.subIdFija(Value)
-                Case frmPrincipal.enuJaula.Jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     cntJaula2ComidaCanal.subIdFija(Value)
             End Select
         End Set
@@ -165,19 +165,19 @@ Public Class frmAdqPropiedades
     Property proRuedaCanal(ByVal enuJaula As frmPrincipal.enuJaula) As Short
         Get
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.Jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     ' Same conversion and fallback to 0 as the food channel, for the wheel.
                     Return CShort(CInt(cntJaula1RuedaCanal.strIdSelecionado()))
-                Case frmPrincipal.enuJaula.Jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     Return CShort(CInt(cntJaula2RuedaCanal.strIdSelecionado()))
             End Select
         End Get
         Set(ByVal Value As Short)
             ' Same rule as the food channel: the value should be a loaded id from 0 to 10.
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.Jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     cntJaula1RuedaCanal.subIdFija(Value)
-                Case frmPrincipal.enuJaula.Jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     cntJaula2RuedaCanal.subIdFija(Value)
             End Select
         End Set
@@ -188,18 +188,18 @@ Public Class frmAdqPropiedades
     Property proBebidaCanal(ByVal enuJaula As frmPrincipal.enuJaula) As Short
         Get
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.Jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     ' Same conversion and fallback to 0 as the food channel, for drink.
                     Return CShort(CInt(cntJaula1BebidaCanal.strIdSelecionado()))
-                Case frmPrincipal.enuJaula.Jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     Return CShort(CInt(cntJaula2BebidaCanal.strIdSelecionado()))
             End Select
         End Get
         Set(ByVal Value As Short)
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.Jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     cntJaula1BebidaCanal.subIdFija(Value)
-                Case frmPrincipal.enuJaula.Jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     cntJaula2BebidaCanal.subIdFija(Value)
             End Select
         End Set
@@ -210,18 +210,18 @@ Public Class frmAdqPropiedades
     Property proTemperaturaCanal(ByVal enuJaula As frmPrincipal.enuJaula) As Short
         Get
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.Jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     ' Same conversion and fallback to 0 as the food channel, for temperature.
                     Return CShort(CInt(cntJaula1TemperaturaCanal.strIdSelecionado()))
-                Case frmPrincipal.enuJaula.Jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     Return CShort(CInt(cntJaula2TemperaturaCanal.strIdSelecionado()))
             End Select
         End Get
         Set(ByVal Value As Short)
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.Jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     cntJaula1TemperaturaCanal.subIdFija(Value)
-                Case frmPrincipal.enuJaula.Jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     cntJaula2TemperaturaCanal.subIdFija(Value)
             End Select
         End Set
@@ -232,18 +232,18 @@ Public Class frmAdqPropiedades
     Property proLuzCanal(ByVal enuJaula As frmPrincipal.enuJaula) As Short
         Get
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.Jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     ' Same conversion and fallback to 0 as the food channel, for light.
                     Return CShort(CInt(cntJaula1LuzCanal.strIdSelecionado()))
-                Case frmPrincipal.enuJaula.Jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     Return CShort(CInt(cntJaula2LuzCanal.strIdSelecionado()))
             End Select
         End Get
         Set(ByVal Value As Short)
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.Jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     cntJaula1LuzCanal.subIdFija(Value)
-                Case frmPrincipal.enuJaula.Jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     cntJaula2LuzCanal.subIdFija(Value)
             End Select
         End Set
@@ -254,18 +254,18 @@ Public Class frmAdqPropiedades
     Property proHumedadCanal(ByVal enuJaula As frmPrincipal.enuJaula) As Short
         Get
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.Jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     ' Same conversion and fallback to 0 as the food channel, for humidity.
                     Return CShort(CInt(cntJaula1HumedadCanal.strIdSelecionado()))
-                Case frmPrincipal.enuJaula.Jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     Return CShort(CInt(cntJaula2HumedadCanal.strIdSelecionado()))
             End Select
         End Get
         Set(ByVal Value As Short)
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.Jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     cntJaula1HumedadCanal.subIdFija(Value)
-                Case frmPrincipal.enuJaula.Jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     cntJaula2HumedadCanal.subIdFija(Value)
             End Select
         End Set

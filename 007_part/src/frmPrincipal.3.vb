@@ -18,44 +18,44 @@ Partial Public Class frmPrincipal
         '------------------------------------------------
         ' inicializaciones
         '------------------------------------------------
-        _enuNivelLog = enuNivelLog.gOperativo
+        _enuNivelLog = enuNivelLog.gNinguno
         ' ImageIndex values here are enuIconos16 members, so they pick the right icon only while
         ' that enum's values match positions in proListaImagenes16.
         Me.tlbBarraHerramientas.ImageList = gclsImagenes.proListaImagenes16
-        Me.cmdtbSalida.ImageIndex = clsImagenes.enuIconos16.Salir
-        Me.cmdtbAquisicionPropiedades.ImageIndex = clsImagenes.enuIconos16.Propiedades
-        Me.cmdtbAquisicionInicia.ImageIndex = clsImagenes.enuIconos16.Play
-        Me.cmdtbNavAtrasX.ImageIndex = clsImagenes.enuIconos16.AtrasX
-        Me.cmdtbNavAtras.ImageIndex = clsImagenes.enuIconos16.Atras
-        Me.cmdtbNavDelante.ImageIndex = clsImagenes.enuIconos16.Delante
-        Me.cmdtbNavDelanteX.ImageIndex = clsImagenes.enuIconos16.DelanteX
-        Me.cmdtbAquisicionPara.ImageIndex = clsImagenes.enuIconos16.Pausa
-        Me.cmdtbVisualizaCursores.ImageIndex = clsImagenes.enuIconos16.VisualizaRaton
-        Me.cmdtbVisualizaValores.ImageIndex = clsImagenes.enuIconos16.VisualizaValores
+        Me.cmdtbSalida.ImageIndex = clsImagenes.enuIconos16.gSalir
+        Me.cmdtbAquisicionPropiedades.ImageIndex = clsImagenes.enuIconos16.gPropiedades
+        Me.cmdtbAquisicionInicia.ImageIndex = clsImagenes.enuIconos16.gInica
+        Me.cmdtbNavAtrasX.ImageIndex = clsImagenes.enuIconos16.gAtrasX
+        Me.cmdtbNavAtras.ImageIndex = clsImagenes.enuIconos16.gAtras
+        Me.cmdtbNavDelante.ImageIndex = clsImagenes.enuIconos16.gInica
+        Me.cmdtbNavDelanteX.ImageIndex = clsImagenes.enuIconos16.gIniciaX
+        Me.cmdtbAquisicionPara.ImageIndex = clsImagenes.enuIconos16.gPausa
+        Me.cmdtbVisualizaCursores.ImageIndex = clsImagenes.enuIconos16.gCursores
+        Me.cmdtbVisualizaValores.ImageIndex = clsImagenes.enuIconos16.gGrafico
         '
         Me.mnuPrincipal.ImageList = gclsImagenes.proListaImagenes16
         ' Menu items take an Image object from proImgIcono16 rather than an index, so they do not
         ' depend on the menu's ImageList order.
-        Me.mnuArcPresentacionPreliminar.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.ImprimirVisualizar)
-        Me.mnuArcPropiedadesImpresion.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.PropiedadesImpresion)
-        Me.mnuArcImprimir.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Imprimir)
-        Me.mnuArcSalir.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Salir)
-        Me.mnuAdqDispositivoTest.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Dispositivo)
-        Me.mnuAdqInicia.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Play)
-        Me.mnuAdqGraba.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Graba)
-        Me.mnuAdqNavAtrasX.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.AtrasX)
-        Me.mnuAdqNavAtras.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Atras)
-        Me.mnuAdqNavDelante.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Delante)
-        Me.mnuAdqNavDelanteX.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.DelanteX)
-        Me.mnuAdqPara.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Pausa)
-        Me.mnuAdqPropiedades.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Propiedades)
-        Me.mnuAdqGrabaciones.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Carpeta)
-        Me.mnuViCursores.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.VisualizaRaton)
-        Me.mnuViValores.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.VisualizaValores)
-        Me.mnuViPropiedades.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.VisualizaPropiedades)
-        Me.mnuHerMotorAnalisis.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Matalab)
-        Me.mnuHerMotorAccess.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Base)
-        Me.mnuAydBorrarLicencia.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Licencia)
+        Me.mnuArcPresentacionPreliminar.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gVistaPreliminar)
+        Me.mnuArcPropiedadesImpresion.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gPropiedadesImpresion)
+        Me.mnuArcImprimir.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gImprimir)
+        Me.mnuArcSalir.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gSalir)
+        Me.mnuAdqDispositivoTest.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gTest)
+        Me.mnuAdqInicia.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gInica)
+        Me.mnuAdqGraba.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gGraba)
+        Me.mnuAdqNavAtrasX.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAtrasX)
+        Me.mnuAdqNavAtras.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAtras)
+        Me.mnuAdqNavDelante.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gInica)
+        Me.mnuAdqNavDelanteX.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gIniciaX)
+        Me.mnuAdqPara.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gPausa)
+        Me.mnuAdqPropiedades.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gPropiedades)
+        Me.mnuAdqGrabaciones.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gCarpeta)
+        Me.mnuViCursores.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gCursores)
+        Me.mnuViValores.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gGrafico)
+        Me.mnuViPropiedades.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gPropiedadesCanales)
+        Me.mnuHerMotorAnalisis.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gBuscar)
+        Me.mnuHerMotorAccess.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAccess)
+        Me.mnuAydBorrarLicencia.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gCancelar)
 
         ' The state icons set later through tsslAdquisicionEstado.ImageIndex are looked up in this
         ' list.
@@ -97,7 +97,7 @@ Partial Public Class frmPrincipal
                                                  gstrDirectorioDatos & "\Log",
                                                  gstrDirectorioInicial & "\Plantillas",
                                                  6, 6,
-                                                 enuNivelLog.gOperativo,
+                                                 enuNivelLog.gNinguno,
                                                  clsError, gclsImagenes)
             '
             _clsAdquisicion.subDispositivoAnade(clsError, New clsDispositivoSerie(_clsAdquisicion))
@@ -184,7 +184,7 @@ Partial Public Class frmPrincipal
         ' pregunta
         frmMen = New frmMensaje(CONST_MEN_1,
                                 "¿Deseas salir de la aplicación?",
-                                 frmMensaje.enuTiposMensajes.Interrogacion)
+                                 frmMensaje.enuTiposMensajes.gAceptarCancelar)
         '
         If frmMen.ShowDialog = Windows.Forms.DialogResult.Cancel Then
             ' Cancel is the only answer that keeps the application running. Any other answer ends
@@ -349,7 +349,7 @@ Partial Public Class frmPrincipal
 
         ' Estado de la Visualización
         If _clsAdquisicion.proDispositivoGrabacion.proModoEjecucion = clsDispositivoGrabacion.enuModoEjecucion.Manual And
-           _clsAdquisicion.proDispositivoActual.proTipo = clsDispositivo.enuTipo.Grabacion Then
+           _clsAdquisicion.proDispositivoActual.proTipo = clsDispositivo.enuTipo.gGrabacion Then
             '
             Me.cmdtbNavAtrasX.Visible = True
             ' Navigation is shown only for a Grabación device in Manual run mode. This block runs
@@ -392,10 +392,10 @@ Partial Public Class frmPrincipal
         End If
 
         ' Modo
-        If _enuNivelLog <> enuNivelLog.gOperativo Then
+        If _enuNivelLog <> enuNivelLog.gNinguno Then
             ' Only sets the test text. Nothing here resets it when the level is gOperativo again.
             Me.tsslMensajes.Text = "Modo Test"
-            Me.tsslMensajes.ImageIndex = clsImagenes.enuIconos16.Test
+            Me.tsslMensajes.ImageIndex = clsImagenes.enuIconos16.gTest
         End If
 
     End Sub
@@ -420,7 +420,7 @@ Partial Public Class frmPrincipal
         ' según el Modo
         Select Case _clsAdquisicion.proDispositivoActual.proTipo
 
-            Case clsDispositivo.enuTipo.Grabacion
+            Case clsDispositivo.enuTipo.gGrabacion
 
                 ' Configura el Dispositivo
                 Call subAdquisicionDemandaConfiguraDispositivo(clsError)
@@ -600,13 +600,13 @@ Partial Public Class frmPrincipal
     Private Sub subAdqCambiaDispositivo(ByVal enuDispositivo As clsDispositivo.enuTipo)
 
         Select Case enuDispositivo
-            Case clsDispositivo.enuTipo.Grabacion
-                Me.mnuAdqDispositivoGrabacion.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.MostradoChulo)
+            Case clsDispositivo.enuTipo.gGrabacion
+                Me.mnuAdqDispositivoGrabacion.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAceptar)
                 Me.mnuAdqDispositivoSerie.Image = Nothing
                 ' Grabación is selected by id, while Serie and USB-DRV use their own setter
                 ' methods.
                 _clsAdquisicion.proDispositivoActualFijaId = _clsAdquisicion.proDispositivoGrabacion.proId
-                Me.tsslDispositivoActual.ImageIndex = clsImagenes.enuIconos16.Grabacion
+                Me.tsslDispositivoActual.ImageIndex = clsImagenes.enuIconos16.gDispGrabacion
                 Me.mnuAdqDispositivoTest.Visible = False
                 Me.mnuAdqGraba.Visible = False
                 Me.cmdtbNavAtrasX.Visible = True
@@ -618,11 +618,11 @@ Partial Public Class frmPrincipal
                 Me.mnuAdqNavDelante.Visible = True
                 Me.mnuAdqNavDelanteX.Visible = True
                 Me.tsslDispositivoActual.ToolTipText = "Dispositivo Actual: Grabación"
-            Case clsDispositivo.enuTipo.Serie
-                Me.mnuAdqDispositivoSerie.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.MostradoChulo)
+            Case clsDispositivo.enuTipo.gSerie
+                Me.mnuAdqDispositivoSerie.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAceptar)
                 Me.mnuAdqDispositivoGrabacion.Image = Nothing
                 _clsAdquisicion.subDispositivoActualFijaSerie()
-                Me.tsslDispositivoActual.ImageIndex = clsImagenes.enuIconos16.Serie
+                Me.tsslDispositivoActual.ImageIndex = clsImagenes.enuIconos16.gDispSerie
                 Me.mnuAdqDispositivoTest.Visible = True
                 Me.mnuAdqGraba.Visible = True
                 Me.cmdtbNavAtrasX.Visible = False
@@ -634,11 +634,11 @@ Partial Public Class frmPrincipal
                 Me.mnuAdqNavDelante.Visible = False
                 Me.mnuAdqNavDelanteX.Visible = False
                 Me.tsslDispositivoActual.ToolTipText = "Dispositivo Actual: Serie"
-            Case clsDispositivo.enuTipo.USB_DRV
+            Case clsDispositivo.enuTipo.gUSBDRV
                 ' USB-DRV leaves the check images on the Serie and Grabación menu items as they
                 ' were.
                 _clsAdquisicion.subDispositivoActualFijaUSBDRV()
-                Me.tsslDispositivoActual.ImageIndex = clsImagenes.enuIconos16.USBDRV
+                Me.tsslDispositivoActual.ImageIndex = clsImagenes.enuIconos16.gDispUSBDRV
                 Me.cmdtbNavAtrasX.Visible = False
                 Me.cmdtbNavAtras.Visible = False
                 Me.cmdtbNavDelante.Visible = False

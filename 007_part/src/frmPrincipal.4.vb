@@ -15,10 +15,6 @@ Partial Public Class frmPrincipal
 
 #Region "Estructuras.Válidas.Contadores.Apertura/Cierre"
 
-''' <summary>
-''' Temperature shown for a reading of 5.
-''' </summary>
-Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
 
 #End Region 'Estructuras.Válidas.Contadores.Apertura/Cierre
 
@@ -239,7 +235,7 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
             Select Case .proTipo
                 Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gGrabacion
                     Call subGrabacionDemaConfigura(clsError)
-                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gAdquisicionSerie
+                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gSerie
                     Call subSerieDemaConfigura(clsError)
             End Select
         End With
@@ -252,7 +248,7 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
                                                         ByRef udtEventoDemanda As V15_LibreriaDispositivos.clsAdquisicion.udtEventoDemanda)
         With _clsAdquisicion.proDispositivoActual
             Select Case .proTipo
-                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gAdquisicionSerie
+                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gSerie
                     Call subSerieDemaOperacionAdquiere(clsError, udtEventoDemanda)
             End Select
         End With
@@ -261,7 +257,7 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
                                                         ByRef udtEventoDemanda As V15_LibreriaDispositivos.clsAdquisicion.udtEventoDemanda)
         With _clsAdquisicion.proDispositivoActual
             Select Case .proTipo
-                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gAdquisicionSerie
+                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gSerie
                     Call subSerieDemaOperacionVisualiza(clsError, udtEventoDemanda)
             End Select
         End With
@@ -271,7 +267,7 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
                                                     ByVal intNumeroFichero As Integer)
         With _clsAdquisicion.proDispositivoActual
             Select Case .proTipo
-                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gAdquisicionSerie
+                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gSerie
                     Call subSerieDemaOperacionGraba(clsError, udtEventoDemanda, intNumeroFichero)
             End Select
         End With
@@ -336,7 +332,7 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
             Call subVisualizaLeeArchivoConfiguracion()
 
             _clsVisualizaGraficoPaginaGrupo = New clsGraficoPaginaGrupo(clsError, gclsImagenes, CONST_VISUALIZA_NOMBRE_GRAFICO, System.IO.Directory.GetCurrentDirectory)
-            Call _clsVisualizaGraficoPaginaGrupo.subPaginaAnade(clsError, tpContadores, enuDistribucionGraficos.gDosColumnas)
+            Call _clsVisualizaGraficoPaginaGrupo.subPaginaAnade(clsError, tpContadores, enuDistribucionGraficos.gLongitud)
 
             ' Page 0 is the counters page because it is added first. The signals page added later
             ' is page 1.
@@ -345,8 +341,8 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
                 .proTitulo = "V3.0-Hamster-Contadores"
                 .proGraficosNumeroPaginaImpresa = 1
                 With _clsVisualizaGraficoPaginaContadores
-                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gContadores, 0, 0, 0.3, 0.3)
-                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gContadores, 0, 0, 0.3, 0.3)
+                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gDinamico, 0, 0, 0.3, 0.3)
+                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gDinamico, 0, 0, 0.3, 0.3)
                 End With
             End With
             ' Graph 0 belongs to cage 1 and graph 1 to cage 2, following the order of the
@@ -363,14 +359,14 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
             _clsVisualizaJaulaGraficoContadores(0).proTitulo = "Jaula 1-Contadores"
             _clsVisualizaJaulaGraficoContadores(1).proTitulo = "Jaula 2-Contadores"
 
-            Call _clsVisualizaGraficoPaginaGrupo.subPaginaAnade(clsError, tpSenales, enuDistribucionGraficos.gDosColumnas)
+            Call _clsVisualizaGraficoPaginaGrupo.subPaginaAnade(clsError, tpSenales, enuDistribucionGraficos.gLongitud)
             _clsVisualizaGraficoPaginaSenales = _clsVisualizaGraficoPaginaGrupo.proPagina(1)
             With _clsVisualizaGraficoPaginaSenales
                 .proTitulo = "V3.0-Hamster-Señales"
                 .proGraficosNumeroPaginaImpresa = 1
                 With _clsVisualizaGraficoPaginaGrupo.proPagina(1)
-                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gSenales, 0, 0, 0.3, 0.3)
-                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gSenales, 0, 0, 0.3, 0.3)
+                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gDinamico, 0, 0, 0.3, 0.3)
+                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gDinamico, 0, 0, 0.3, 0.3)
                 End With
             End With
             _clsVisualizaJaulaGraficoSenales(0) = _clsVisualizaGraficoPaginaGrupo.proPagina(1).proGrafico(0)

@@ -5,10 +5,6 @@ Partial Public Class frmPrincipal
 
 #Region " Declaraciones "
 
-  ''' <summary>
-  ''' Title shown when errors are reported after saving the configuration.
-  ''' </summary>
-  Private Const CONST_ERROR_6 As String = "frmPrin-Error al grabar la configuración"
 
 #End Region
 
@@ -153,7 +149,7 @@ Partial Public Class frmPrincipal
 
     ' Sensor-type devices give no live data, so instantaneous display is turned off on all four
     ' charts. Every other device type turns it on for all four.
-    If _clsAdquisicion.proDispositivoActual.proTipo = V15_LibreriaDispositivos.clsDispositivo.enuTipo.Sensores Then
+    If _clsAdquisicion.proDispositivoActual.proTipo = V15_LibreriaDispositivos.clsDispositivo.enuTipo.gGrabacion Then
       'Aqui no es posible visualizar en tiempo real
       _clsVisualizaJaulaGraficoContadores(0).proDatosInstantaneosActivo = False
       _clsVisualizaJaulaGraficoContadores(1).proDatosInstantaneosActivo = False
@@ -187,23 +183,23 @@ Partial Public Class frmPrincipal
     'el dia haya cambiado, se les pone la fecha en la que se solicita el inicio.
 
 
-    _clsVisualizaJaulaGraficoContadores(0).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.GrupoUnidadesPorSegundo) = dtmFechaInicial.Date
+    _clsVisualizaJaulaGraficoContadores(0).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX) = dtmFechaInicial.Date
     ' The order is fixed: set the start date, then clear the buffer, then repaint. The axis origin
     ' is the midnight of dtmFechaInicial, because .Date drops the time. A start at 14:30 therefore
     ' sits at 52,200,000 ms.
     _clsVisualizaJaulaGraficoContadores(0).subBufferInicializa(clsError)
     _clsVisualizaJaulaGraficoContadores(0).subPintaActualiza(clsError)
 
-    _clsVisualizaJaulaGraficoContadores(1).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.GrupoUnidadesPorSegundo) = dtmFechaInicial.Date
+    _clsVisualizaJaulaGraficoContadores(1).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX) = dtmFechaInicial.Date
     _clsVisualizaJaulaGraficoContadores(1).subBufferInicializa(clsError)
     _clsVisualizaJaulaGraficoContadores(1).subPintaActualiza(clsError)
 
     ' The signal charts take their date on the GrupoTemperatura axis group, while the counter
     ' charts use GrupoUnidadesPorSegundo.
-    _clsVisualizaJaulaGraficoSenales(0).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.GrupoTemperatura) = dtmFechaInicial.Date
+    _clsVisualizaJaulaGraficoSenales(0).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX) = dtmFechaInicial.Date
     _clsVisualizaJaulaGraficoSenales(0).subBufferInicializa(clsError)
     _clsVisualizaJaulaGraficoSenales(0).subPintaActualiza(clsError)
-    _clsVisualizaJaulaGraficoSenales(1).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.GrupoTemperatura) = dtmFechaInicial.Date
+    _clsVisualizaJaulaGraficoSenales(1).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX) = dtmFechaInicial.Date
     _clsVisualizaJaulaGraficoSenales(1).subBufferInicializa(clsError)
     _clsVisualizaJaulaGraficoSenales(1).subPintaActualiza(clsError)
 

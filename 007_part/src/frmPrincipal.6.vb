@@ -11,10 +11,6 @@ Partial Public Class frmPrincipal
 
 #Region "Constantes"
 
-    ''' <summary>
-    ''' Top of the temperature axis, in ºC. The axis starts at 0.
-    ''' </summary>
-    Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
 
 #End Region
 
@@ -46,11 +42,11 @@ Partial Public Class frmPrincipal
         ' The frame, text and grid lines share one colour. The cursor and the zoom frame share
         ' another.
         Select Case proFondo
-            Case enuFondo.Claro
+            Case enuFondo.gClaro
                 clrFondo = Color.WhiteSmoke
                 clrMarco = Color.Black
                 clrCursor = Color.DarkOrange
-            Case enuFondo.Oscuro
+            Case enuFondo.gOscuro
                 clrFondo = Color.Black
                 clrMarco = Color.White
                 clrCursor = Color.Yellow
@@ -61,38 +57,38 @@ Partial Public Class frmPrincipal
             .proCursorInterrupcionesActivo = False
 
             'Eje X (Inferior - Principal)
-            .proEjeTitulo(clsGrafico.enuGrupoEjes.Inferior, 0) = " "
-            .proEjeTituloColor(clsGrafico.enuGrupoEjes.Inferior, 0) = clrMarco
+            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesX, 0) = " "
+            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = clrMarco
 
-            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.Inferior, 0) = clrMarco
-            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.Inferior, 0) = clrMarco
-            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.Inferior, 0) = clsGraficoEje.enuGridTipo.Linea
-            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.Inferior, 0) = True
-            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.Inferior, 0) = clrMarco
-            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.Inferior, 0) = clsGraficoEje.enuGridTipo.Linea
-            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.Inferior, 0) = False
-            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.Inferior, 0) = clrMarco
-            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.Inferior, 0) = clsGraficoEje.enuEscalaTipo.valor
+            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjesX, 0) = clrMarco
+            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = clrMarco
+            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaContinua
+            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesX, 0) = True
+            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = clrMarco
+            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaContinua
+            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesX, 0) = False
+            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = clrMarco
+            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuEscalaTipo.gFechaCorta
 
             'Eje Y (Izquierda - Principal)
-            .proEjeTitulo(clsGrafico.enuGrupoEjes.Izquierda, 0) = " "
+            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesY, 0) = " "
 
-            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.Izquierda, 0) = clrMarco
-            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.Izquierda, 0) = clrMarco
-            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.Izquierda, 0) = clsGraficoEje.enuGridTipo.Linea
-            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.Izquierda, 0) = True
-            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.Izquierda, 0) = clrMarco
-            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.Izquierda, 0) = clsGraficoEje.enuGridTipo.Linea
-            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.Izquierda, 0) = False
-            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.Izquierda, 0) = clrMarco
-            .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.Izquierda, 0) = 0
+            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjesY, 0) = clrMarco
+            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = clrMarco
+            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaContinua
+            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = True
+            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = clrMarco
+            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaContinua
+            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = False
+            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = clrMarco
+            .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gEjesY, 0) = 0
             ' The unit count and the range are read from the fields on every call. A new value
             ' takes effect only when this method runs again.
-            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.Izquierda, 0) = _shtVisualizaContadoresNumeroUnidades
-            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.Izquierda, 0) = clsGraficoEje.enuEscalaTipo.valor
+            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 0) = _shtVisualizaContadoresNumeroUnidades
+            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuEscalaTipo.gUnidades
 
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.Izquierda, 0) = _sngVisualizaContadoresEjeYMinimo
-            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.Izquierda, 0) = _sngVisualizaContadoresEjeYMaximo
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 0) = _sngVisualizaContadoresEjeYMinimo
+            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesY, 0) = _sngVisualizaContadoresEjeYMaximo
 
             'Apariencia
             .proTituloColor = clrMarco
@@ -110,7 +106,7 @@ Partial Public Class frmPrincipal
             .proDatosInstantaneosColorLibre = clrMarco
 
             'Propiedades Scroll Pantalla
-            .proDinamicoScrollTipo = clsGrafico.enuScrollTipo.frente
+            .proDinamicoScrollTipo = clsGrafico.enuScrollTipo.gSaltos
 
             'Propiedades Menu Usuario
             .proMenuContextualActivo = False
@@ -124,11 +120,11 @@ Partial Public Class frmPrincipal
 
                 '---------------------------------------------------------------------
                 'Trazos
-                .subTrazoAnade(clsError, udtJaula.cContadorComidaColor, clsGraficoTrazo.enuTipo.Puntos, udtJaula.cContadorComidaColor, False, 5, 1, 1, True, clsGrafico.enuDatosInstantaneosPosicion.Derecha)
+                .subTrazoAnade(clsError, udtJaula.cContadorComidaColor, clsGraficoTrazo.enuTipo.gPuntos, udtJaula.cContadorComidaColor, False, 5, 1, 1, True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorDerecha)
                 .proTrazoTitulo(0) = "Comida"
-                .subTrazoAnade(clsError, udtJaula.cContadorRuedaColor, clsGraficoTrazo.enuTipo.Puntos, udtJaula.cContadorRuedaColor, False, 5, 1, 1, True, clsGrafico.enuDatosInstantaneosPosicion.Derecha)
+                .subTrazoAnade(clsError, udtJaula.cContadorRuedaColor, clsGraficoTrazo.enuTipo.gPuntos, udtJaula.cContadorRuedaColor, False, 5, 1, 1, True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorDerecha)
                 .proTrazoTitulo(1) = "Rueda"
-                .subTrazoAnade(clsError, udtJaula.cContadorBebidaColor, clsGraficoTrazo.enuTipo.Puntos, udtJaula.cContadorBebidaColor, False, 5, 1, 1, True, clsGrafico.enuDatosInstantaneosPosicion.Derecha)
+                .subTrazoAnade(clsError, udtJaula.cContadorBebidaColor, clsGraficoTrazo.enuTipo.gPuntos, udtJaula.cContadorBebidaColor, False, 5, 1, 1, True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorDerecha)
                 .proTrazoTitulo(2) = "Bebida"
 
             Else
@@ -161,11 +157,11 @@ Partial Public Class frmPrincipal
         Dim clrCursor As Color
 
         Select Case proFondo
-            Case enuFondo.Claro
+            Case enuFondo.gClaro
                 clrFondo = Color.WhiteSmoke
                 clrMarco = Color.Black
                 clrCursor = Color.DarkOrange
-            Case enuFondo.Oscuro
+            Case enuFondo.gOscuro
                 clrFondo = Color.Black
                 clrMarco = Color.White
                 clrCursor = Color.Yellow
@@ -174,46 +170,46 @@ Partial Public Class frmPrincipal
         With clsGrafico
 
             'Eje X (Tiempo principal)
-            .proEjeTitulo(clsGrafico.enuGrupoEjes.Inferior, 0) = " "
-            .proEjeTituloColor(clsGrafico.enuGrupoEjes.Inferior, 0) = clrMarco
+            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesX, 0) = " "
+            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = clrMarco
 
-            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.Inferior, 0) = clrMarco
+            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjesX, 0) = clrMarco
 
-            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.Inferior, 0) = clrMarco
-            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.Inferior, 0) = clsGraficoEje.enuGridTipo.Linea
-            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.Inferior, 0) = True
-            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.Inferior, 0) = Color.White
-            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.Inferior, 0) = clsGraficoEje.enuGridTipo.Linea
-            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.Inferior, 0) = False
-            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.Inferior, 0) = clrMarco
-            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.Inferior, 0) = clsGraficoEje.enuEscalaTipo.tiempoCorrido
+            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = clrMarco
+            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaContinua
+            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesX, 0) = True
+            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = Color.White
+            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaContinua
+            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesX, 0) = False
+            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = clrMarco
+            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuEscalaTipo.gFechaCorta
 
             ' The time axis starts at midnight of the day of the call. Each later call moves the
             ' start to the current date.
-            .proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.Inferior, 0) = Now.Date
-            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.Inferior, 0) = _shtVisualizaSenalesNumeroUnidades
+            .proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX, 0) = Now.Date
+            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesX, 0) = _shtVisualizaSenalesNumeroUnidades
 
             'Eje Y (Temperatura - Principal)
-            .proEjeTitulo(clsGrafico.enuGrupoEjes.Izquierda, 0) = "Temperatura (ºC)"
-            .proEjeTituloColor(clsGrafico.enuGrupoEjes.Izquierda, 0) = udtJaula.cTemperaturaColor
+            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesY, 0) = "Temperatura (ºC)"
+            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = udtJaula.cTemperaturaColor
 
             ' The scale text and scale line take the axis title colour, which is the cage's
             ' temperature colour. The trace is also added with this colour, so the axis and its
             ' trace match.
-            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.Izquierda, 0) = .proEjeTituloColor(clsGrafico.enuGrupoEjes.Izquierda, 0)
-            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.Izquierda, 0) = .proEjeTituloColor(clsGrafico.enuGrupoEjes.Izquierda, 0)
-            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.Izquierda, 0) = clsGraficoEje.enuGridTipo.Linea
-            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.Izquierda, 0) = True
-            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.Izquierda, 0) = udtJaula.cTemperaturaColor
-            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.Izquierda, 0) = clsGraficoEje.enuGridTipo.Linea
-            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.Izquierda, 0) = False
-            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.Izquierda, 0) = clrMarco
-            .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.Izquierda, 0) = 0
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.Izquierda, 0) = 0
+            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjesY, 0) = .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 0)
+            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 0)
+            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaContinua
+            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = True
+            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = udtJaula.cTemperaturaColor
+            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaContinua
+            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = False
+            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = clrMarco
+            .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gEjesY, 0) = 0
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 0) = 0
             ' With 5 units from 0 to 50, each grid step is 10 ºC.
-            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.Izquierda, 0) = COSNT_CONVERSION_TEMPERATURA_MAXIMO
-            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.Izquierda, 0) = 5
-            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.Izquierda, 0) = clsGraficoEje.enuEscalaTipo.valor
+            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesY, 0) = COSNT_CONVERSION_TEMPERATURA_MAXIMO
+            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 0) = 5
+            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuEscalaTipo.gUnidades
 
             'Eje Y (Luz - Secundario)
 
@@ -223,53 +219,53 @@ Partial Public Class frmPrincipal
                 ' down, so at this point the trace count is still zero. Axis indices 1 and 2 exist
                 ' only after these adds, so the add must stay above the assignments that use index
                 ' 1 or 2.
-                Call .subEjeAnade(clsError, clsGrafico.enuGrupoEjes.Izquierda, clsGraficoEje.enuEscalaTipo.valor)
+                Call .subEjeAnade(clsError, clsGrafico.enuGrupoEjes.gEjesY, clsGraficoEje.enuEscalaTipo.gUnidades)
 
             End If
 
-            .proEjeTitulo(clsGrafico.enuGrupoEjes.Izquierda, 1) = "Luz (Lux)"
-            .proEjeTituloColor(clsGrafico.enuGrupoEjes.Izquierda, 1) = udtJaula.cLuzColor
+            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesY, 1) = "Luz (Lux)"
+            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 1) = udtJaula.cLuzColor
 
-            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.Izquierda, 1) = .proEjeTituloColor(clsGrafico.enuGrupoEjes.Izquierda, 1)
-            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.Izquierda, 1) = .proEjeTituloColor(clsGrafico.enuGrupoEjes.Izquierda, 1)
-            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.Izquierda, 1) = clsGraficoEje.enuGridTipo.Linea
-            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.Izquierda, 1) = True
-            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.Izquierda, 1) = udtJaula.cLuzColor
-            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.Izquierda, 1) = clsGraficoEje.enuGridTipo.Linea
-            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.Izquierda, 1) = False
-            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.Izquierda, 1) = clrMarco
-            .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.Izquierda, 1) = 0
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.Izquierda, 1) = 0
+            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjesY, 1) = .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 1)
+            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjesY, 1) = .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 1)
+            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 1) = clsGraficoEje.enuGridTipo.gLineaContinua
+            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 1) = True
+            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 1) = udtJaula.cLuzColor
+            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 1) = clsGraficoEje.enuGridTipo.gLineaContinua
+            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 1) = False
+            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 1) = clrMarco
+            .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gEjesY, 1) = 0
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 1) = 0
             ' With 8 units from 0 to 200, each grid step is 25 lux.
-            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.Izquierda, 1) = 200
-            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.Izquierda, 1) = 8
-            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.Izquierda, 1) = clsGraficoEje.enuEscalaTipo.valor
+            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesY, 1) = 200
+            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 1) = 8
+            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjesY, 1) = clsGraficoEje.enuEscalaTipo.gUnidades
 
             'Eje Y (Humedad - Secundario)
 
             If .proTrazoNumero = 0 Then
 
-                Call .subEjeAnade(clsError, clsGrafico.enuGrupoEjes.Izquierda, clsGraficoEje.enuEscalaTipo.valor)
+                Call .subEjeAnade(clsError, clsGrafico.enuGrupoEjes.gEjesY, clsGraficoEje.enuEscalaTipo.gUnidades)
 
             End If
 
-            .proEjeTitulo(clsGrafico.enuGrupoEjes.Izquierda, 2) = "Humedad (%)"
-            .proEjeTituloColor(clsGrafico.enuGrupoEjes.Izquierda, 2) = udtJaula.cHumedadColor
+            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesY, 2) = "Humedad (%)"
+            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 2) = udtJaula.cHumedadColor
 
-            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.Izquierda, 2) = .proEjeTituloColor(clsGrafico.enuGrupoEjes.Izquierda, 2)
-            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.Izquierda, 2) = .proEjeTituloColor(clsGrafico.enuGrupoEjes.Izquierda, 2)
-            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.Izquierda, 2) = clsGraficoEje.enuGridTipo.Linea
-            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.Izquierda, 2) = True
-            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.Izquierda, 2) = udtJaula.cHumedadColor
-            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.Izquierda, 2) = clsGraficoEje.enuGridTipo.Linea
-            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.Izquierda, 2) = False
-            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.Izquierda, 2) = clrMarco
-            .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.Izquierda, 2) = 0
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.Izquierda, 2) = 0
+            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjesY, 2) = .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 2)
+            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjesY, 2) = .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 2)
+            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 2) = clsGraficoEje.enuGridTipo.gLineaContinua
+            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 2) = True
+            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 2) = udtJaula.cHumedadColor
+            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 2) = clsGraficoEje.enuGridTipo.gLineaContinua
+            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 2) = False
+            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 2) = clrMarco
+            .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gEjesY, 2) = 0
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 2) = 0
             ' With 10 units from 0 to 100, each grid step is 10 %.
-            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.Izquierda, 2) = 100
-            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.Izquierda, 2) = 10
-            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.Izquierda, 2) = clsGraficoEje.enuEscalaTipo.valor
+            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesY, 2) = 100
+            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 2) = 10
+            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjesY, 2) = clsGraficoEje.enuEscalaTipo.gUnidades
 
             'Apariencia
             .proCursorActivo = False
@@ -294,7 +290,7 @@ Partial Public Class frmPrincipal
             .proDatosInstantaneosColorLibre = clrMarco
 
             'Propiedades Scroll Pantalla
-            .proDinamicoScrollTipo = clsGrafico.enuScrollTipo.frente
+            .proDinamicoScrollTipo = clsGrafico.enuScrollTipo.gSaltos
 
             ' This check must stay below the two axis adds. If the traces were added first, the
             ' trace count would no longer be zero and the light and humidity axes would never be
@@ -303,23 +299,23 @@ Partial Public Class frmPrincipal
 
                 '-------------------------------------------------------------
                 'Traza Temperatura (Número Traza: 0)
-                .subTrazoAnade(clsError, udtJaula.cTemperaturaColor, clsGraficoTrazo.enuTipo.Linea, .proEjeTituloColor(clsGrafico.enuGrupoEjes.Izquierda, 0), False, 5, 2, 1, True, clsGrafico.enuDatosInstantaneosPosicion.Derecha)
+                .subTrazoAnade(clsError, udtJaula.cTemperaturaColor, clsGraficoTrazo.enuTipo.gLinea, .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 0), False, 5, 2, 1, True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorDerecha)
                 .proTrazoTitulo(0) = "Temperatura"
                 ' Trace n is tied to left axis n. subVisualizaTrazosSenalesActualiza relies on
                 ' this pairing when it shows or hides trace n together with axis n.
-                .proTrazoEje(0, clsGrafico.enuGrupoEjes.Izquierda) = 0
+                .proTrazoEje(0, clsGrafico.enuGrupoEjes.gEjesY) = 0
 
                 '-------------------------------------------------------------
                 'Traza Luz (Número Traza: 1)
-                .subTrazoAnade(clsError, udtJaula.cLuzColor, clsGraficoTrazo.enuTipo.Linea, .proEjeTituloColor(clsGrafico.enuGrupoEjes.Izquierda, 1), False, 5, 2, 1, True, clsGrafico.enuDatosInstantaneosPosicion.Derecha)
+                .subTrazoAnade(clsError, udtJaula.cLuzColor, clsGraficoTrazo.enuTipo.gLinea, .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 1), False, 5, 2, 1, True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorDerecha)
                 .proTrazoTitulo(1) = "Luz"
-                .proTrazoEje(1, clsGrafico.enuGrupoEjes.Izquierda) = 1
+                .proTrazoEje(1, clsGrafico.enuGrupoEjes.gEjesY) = 1
 
                 '-------------------------------------------------------------
                 'Traza Humedad (Número Traza: 2)
-                .subTrazoAnade(clsError, udtJaula.cHumedadColor, clsGraficoTrazo.enuTipo.Linea, .proEjeTituloColor(clsGrafico.enuGrupoEjes.Izquierda, 2), False, 5, 2, 1, True, clsGrafico.enuDatosInstantaneosPosicion.Derecha)
+                .subTrazoAnade(clsError, udtJaula.cHumedadColor, clsGraficoTrazo.enuTipo.gLinea, .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 2), False, 5, 2, 1, True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorDerecha)
                 .proTrazoTitulo(2) = "Humedad"
-                .proTrazoEje(2, clsGrafico.enuGrupoEjes.Izquierda) = 2
+                .proTrazoEje(2, clsGrafico.enuGrupoEjes.gEjesY) = 2
 
             Else
 
@@ -337,8 +333,8 @@ Partial Public Class frmPrincipal
 
             ' The fixed grid axis and zoom axis are set after all three left axes exist, so any of
             ' the indices 0 to 2 is valid here.
-            .proEjeGridFijaId(clsGrafico.enuGrupoEjes.Izquierda) = _shtVisualizaSenalesGridEjeY
-            .proEjeZoomFijaId(clsGrafico.enuGrupoEjes.Izquierda) = _shtVisualizaSenalesZoomEjeY
+            .proEjeGridFijaId(clsGrafico.enuGrupoEjes.gEjesY) = _shtVisualizaSenalesGridEjeY
+            .proEjeZoomFijaId(clsGrafico.enuGrupoEjes.gEjesY) = _shtVisualizaSenalesZoomEjeY
 
         End With
 
@@ -361,7 +357,7 @@ Partial Public Class frmPrincipal
         '-----------------------------------------------------------------------------------------
 
         Select Case _enuVisualizaJaulaEstado
-            Case enuJaula.Jaula1
+            Case enuJaula.gJaula1
                 tsdbVisualizaJaulas.Text = "&Jaulas: Jaula 1"
                 tsdbVisualizaJaulasJaula1.Enabled = False
                 tsdbVisualizaJaulasJaula2.Enabled = True
@@ -375,7 +371,7 @@ Partial Public Class frmPrincipal
                 Call subVisualizaRefrescoGraficosContadores(clsError)
                 Call subVisualizaRefrescoGraficosSenales(clsError)
 
-            Case enuJaula.Jaula2
+            Case enuJaula.gJaula2
                 tsdbVisualizaJaulas.Text = "&Jaulas: Jaula 2"
                 tsdbVisualizaJaulasJaula1.Enabled = True
                 tsdbVisualizaJaulasJaula2.Enabled = False
@@ -388,7 +384,7 @@ Partial Public Class frmPrincipal
                 'Refresco Gráficos
                 Call subVisualizaRefrescoGraficosContadores(clsError)
                 Call subVisualizaRefrescoGraficosSenales(clsError)
-            Case enuJaula.Todas
+            Case enuJaula.gTodas
                 tsdbVisualizaJaulas.Text = "&Jaulas: Todas"
                 tsdbVisualizaJaulasJaula1.Enabled = True
                 tsdbVisualizaJaulasJaula2.Enabled = True
@@ -435,8 +431,8 @@ Partial Public Class frmPrincipal
 
             '--------------------------------------------------------------------------
             'Lógica Ejes
-            _clsVisualizaGraficoPaginaSenales.proGrafico(0).proEjeVisible(clsGrafico.enuGrupoEjes.Izquierda, 0) = _blnVisualizaTrazosTemperaturaVisible
-            _clsVisualizaGraficoPaginaSenales.proGrafico(1).proEjeVisible(clsGrafico.enuGrupoEjes.Izquierda, 0) = _blnVisualizaTrazosTemperaturaVisible
+            _clsVisualizaGraficoPaginaSenales.proGrafico(0).proEjeVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = _blnVisualizaTrazosTemperaturaVisible
+            _clsVisualizaGraficoPaginaSenales.proGrafico(1).proEjeVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = _blnVisualizaTrazosTemperaturaVisible
 
             If _blnVisualizaTrazosLuzVisible Then
                 cmdtbVisualizaLuz.Image = gclsImagenes.bmpImagen("LuzApagada.ico")
@@ -450,8 +446,8 @@ Partial Public Class frmPrincipal
 
             '--------------------------------------------------------------------------
             'Lógica Ejes
-            _clsVisualizaGraficoPaginaSenales.proGrafico(0).proEjeVisible(clsGrafico.enuGrupoEjes.Izquierda, 1) = _blnVisualizaTrazosLuzVisible
-            _clsVisualizaGraficoPaginaSenales.proGrafico(1).proEjeVisible(clsGrafico.enuGrupoEjes.Izquierda, 1) = _blnVisualizaTrazosLuzVisible
+            _clsVisualizaGraficoPaginaSenales.proGrafico(0).proEjeVisible(clsGrafico.enuGrupoEjes.gEjesY, 1) = _blnVisualizaTrazosLuzVisible
+            _clsVisualizaGraficoPaginaSenales.proGrafico(1).proEjeVisible(clsGrafico.enuGrupoEjes.gEjesY, 1) = _blnVisualizaTrazosLuzVisible
 
             If _blnVisualizaTrazosHumedadVisible Then
                 cmdtbVisualizaHumedad.Image = gclsImagenes.bmpImagen("HumedadApagada.ico")
@@ -465,8 +461,8 @@ Partial Public Class frmPrincipal
 
             '--------------------------------------------------------------------------
             'Lógica Ejes
-            _clsVisualizaGraficoPaginaSenales.proGrafico(0).proEjeVisible(clsGrafico.enuGrupoEjes.Izquierda, 2) = _blnVisualizaTrazosHumedadVisible
-            _clsVisualizaGraficoPaginaSenales.proGrafico(1).proEjeVisible(clsGrafico.enuGrupoEjes.Izquierda, 2) = _blnVisualizaTrazosHumedadVisible
+            _clsVisualizaGraficoPaginaSenales.proGrafico(0).proEjeVisible(clsGrafico.enuGrupoEjes.gEjesY, 2) = _blnVisualizaTrazosHumedadVisible
+            _clsVisualizaGraficoPaginaSenales.proGrafico(1).proEjeVisible(clsGrafico.enuGrupoEjes.gEjesY, 2) = _blnVisualizaTrazosHumedadVisible
 
             Call subVisualizaRefrescoGraficosSenales(clsError)
 

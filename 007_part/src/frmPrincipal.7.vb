@@ -85,22 +85,22 @@ Partial Public Class frmPrincipal
         _clsVisualizaGraficoPaginaGrupo.proGraficosZoomActivo = _blnVisualizaZoomVisible
 
         If _blnVisualizaCursorVisible Then
-            cmdtbVisualizaCursores.ImageIndex = clsImagenes.enuIconos16.RegenerarAzul
-            mnuViCursores.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.RegenerarAzul)
+            cmdtbVisualizaCursores.ImageIndex = clsImagenes.enuIconos16.gCursoresNegados
+            mnuViCursores.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gCursoresNegados)
             cmdtbVisualizaCursores.ToolTipText = "Oculta Cursores"
         Else
-            cmdtbVisualizaCursores.ImageIndex = clsImagenes.enuIconos16.Cursor1
-            mnuViCursores.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.Cursor1)
+            cmdtbVisualizaCursores.ImageIndex = clsImagenes.enuIconos16.gCursores
+            mnuViCursores.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gCursores)
             cmdtbVisualizaCursores.ToolTipText = "Visualiza Cursores"
         End If
 
         If _blnVisualizaZoomVisible Then
-            cmdtbVisualizaZoom.ImageIndex = clsImagenes.enuIconos16.ZoomNegro
-            mnuViZoom.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.ZoomNegro)
+            cmdtbVisualizaZoom.ImageIndex = clsImagenes.enuIconos16.gZoomNegado
+            mnuViZoom.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gZoomNegado)
             cmdtbVisualizaZoom.ToolTipText = "Oculta Zoom"
         Else
-            cmdtbVisualizaZoom.ImageIndex = clsImagenes.enuIconos16.ZoomRojo
-            mnuViZoom.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.ZoomRojo)
+            cmdtbVisualizaZoom.ImageIndex = clsImagenes.enuIconos16.gZoom
+            mnuViZoom.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gZoom)
             cmdtbVisualizaZoom.ToolTipText = "Visualiza Zoom"
         End If
 

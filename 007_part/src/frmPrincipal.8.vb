@@ -11,7 +11,6 @@ Partial Public Class frmPrincipal
     '**************************************************************************************************
     'Constantes privadas del formulario
     '**************************************************************************************************
-    Private Const CONST_ERR_12 As String = "frmPrin-En la conversión Grabación-BD Access"
 #End Region
 
 #Region "Variables"
@@ -740,9 +739,9 @@ Partial Public Class frmPrincipal
 
             ' The menu icon mirrors the flag: gInformacion when on and gValorNulo when off.
             If _blnGuardaDatos Then
-                mnuArcGuardaConfiguracion.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gInformacion)
+                mnuArcGuardaConfiguracion.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAceptar)
             Else
-                mnuArcGuardaConfiguracion.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gValorNulo)
+                mnuArcGuardaConfiguracion.Image = Nothing
             End If
 
         End Set
@@ -759,9 +758,9 @@ Partial Public Class frmPrincipal
             _blnAutoIniciado = Value
 
             If _blnAutoIniciado Then
-                mnuArcAutoIniciado.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gInformacion)
+                mnuArcAutoIniciado.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAceptar)
             Else
-                mnuArcAutoIniciado.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gValorNulo)
+                mnuArcAutoIniciado.Image = Nothing
             End If
 
         End Set
@@ -786,11 +785,11 @@ Partial Public Class frmPrincipal
                     ' The other entry's image is cleared first, so exactly one background entry
                     ' carries the mark.
                     mnuViMoFondoClaro.Image = Nothing
-                    mnuViMoFondoOscuro.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gInformacion)
+                    mnuViMoFondoOscuro.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAceptar)
 
                 Case enuFondo.gClaro
                     mnuViMoFondoOscuro.Image = Nothing
-                    mnuViMoFondoClaro.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gInformacion)
+                    mnuViMoFondoClaro.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gAceptar)
 
             End Select
         End Set

@@ -35,9 +35,9 @@ Public Class frmVisualizaPropiedades
         ' Only the first graph of the page is read, so the page needs at least one graph. Each
         ' item id is the zero-based Y1 axis index as text. With no Y1 axes the upper bound is -1
         ' and both lists stay empty.
-        For shtCount = 0 To CShort(clsPaginaSenales.proGrafico(0).proEjeNumero(V15_LibClasesVB.clsGrafico.enuGrupoEjes.Y1) - 1)
-            cntSenalesGridEjeY.subAddItem(shtCount.ToString, clsPaginaSenales.proGrafico(0).proEjeTitulo(V15_LibClasesVB.clsGrafico.enuGrupoEjes.Y1, shtCount))
-            cntSenalesZoomEjeY.subAddItem(shtCount.ToString, clsPaginaSenales.proGrafico(0).proEjeTitulo(V15_LibClasesVB.clsGrafico.enuGrupoEjes.Y1, shtCount))
+        For shtCount = 0 To CShort(clsPaginaSenales.proGrafico(0).proEjeNumero(V15_LibClasesVB.clsGrafico.enuGrupoEjes.gEjesY) - 1)
+            cntSenalesGridEjeY.subAddItem(shtCount.ToString, clsPaginaSenales.proGrafico(0).proEjeTitulo(V15_LibClasesVB.clsGrafico.enuGrupoEjes.gEjesY, shtCount))
+            cntSenalesZoomEjeY.subAddItem(shtCount.ToString, clsPaginaSenales.proGrafico(0).proEjeTitulo(V15_LibClasesVB.clsGrafico.enuGrupoEjes.gEjesY, shtCount))
         Next shtCount
 
         ' The unit combos offer ids "1" to "10" with no caption, so the setters below expect a
@@ -116,17 +116,17 @@ Public Class frmVisualizaPropiedades
     Default Public Property proComidaColor(ByVal enuJaula As frmPrincipal.enuJaula) As Color
         Get
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     Return cntJaula1ComidaColor.proColor
-                Case frmPrincipal.enuJaula.jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     Return cntJaula2ComidaColor.proColor
             End Select
         End Get
         Set(ByVal Value As Color)
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     cntJaula1ComidaColor.proColor = Value
-                Case frmPrincipal.enuJaula.jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     cntJaula2ComidaColor.proColor = Value
             End Select
         End Set
@@ -137,17 +137,17 @@ Public Class frmVisualizaPropiedades
     Public Property proRuedaColor(ByVal enuJaula As frmPrincipal.enuJaula) As Color
         Get
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     Return cntJaula1RuedaColor.proColor
-                Case frmPrincipal.enuJaula.jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     Return cntJaula2RuedaColor.proColor
             End Select
         End Get
         Set(ByVal Value As Color)
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     cntJaula1RuedaColor.proColor = Value
-                Case frmPrincipal.enuJaula.jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     cntJaula2RuedaColor.proColor = Value
             End Select
         End Set
@@ -155,17 +155,17 @@ Public Class frmVisualizaPropiedades
     Public Property proBebidaColor(ByVal enuJaula As frmPrincipal.enuJaula) As Color
         Get
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     Return cntJaula1BebidaColor.proColor
-                Case frmPrincipal.enuJaula.jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     Return cntJaula2BebidaColor.proColor
             End Select
         End Get
         Set(ByVal Value As Color)
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     cntJaula1BebidaColor.proColor = Value
-                Case frmPrincipal.enuJaula.jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     cntJaula2BebidaColor.proColor = Value
             End Select
         End Set
@@ -173,17 +173,17 @@ Public Class frmVisualizaPropiedades
     Public Property proTemperaturaColor(ByVal enuJaula As frmPrincipal.enuJaula) As Color
         Get
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     Return cntJaula1TemperaturaColor.proColor
-                Case frmPrincipal.enuJaula.jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     Return cntJaula2TemperaturaColor.proColor
             End Select
         End Get
         Set(ByVal Value As Color)
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     cntJaula1TemperaturaColor.proColor = Value
-                Case frmPrincipal.enuJaula.jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     cntJaula2TemperaturaColor.proColor = Value
             End Select
         End Set
@@ -191,17 +191,17 @@ Public Class frmVisualizaPropiedades
     Public Property proLuzColor(ByVal enuJaula As frmPrincipal.enuJaula) As Color
         Get
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     Return cntJaula1LuzColor.proColor
-                Case frmPrincipal.enuJaula.jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     Return cntJaula2LuzColor.proColor
             End Select
         End Get
         Set(ByVal Value As Color)
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     cntJaula1LuzColor.proColor = Value
-                Case frmPrincipal.enuJaula.jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     cntJaula2LuzColor.proColor = Value
             End Select
         End Set
@@ -209,17 +209,17 @@ Public Class frmVisualizaPropiedades
     Public Property proHumedadColor(ByVal enuJaula As frmPrincipal.enuJaula) As Color
         Get
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     Return cntJaula1HumedadColor.proColor
-                Case frmPrincipal.enuJaula.jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     Return cntJaula2HumedadColor.proColor
             End Select
         End Get
         Set(ByVal Value As Color)
             Select Case enuJaula
-                Case frmPrincipal.enuJaula.jaula1
+                Case frmPrincipal.enuJaula.gJaula1
                     cntJaula1HumedadColor.proColor = Value
-                Case frmPrincipal.enuJaula.jaula2
+                Case frmPrincipal.enuJaula.gJaula2
                     cntJaula2HumedadColor.proColor = Value
             End Select
         End Set
