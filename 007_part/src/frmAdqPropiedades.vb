@@ -124,7 +124,7 @@ Public Class frmAdqPropiedades
             Case clsDispositivo.enuTipo.gGrabacion
                 _clsDispositivoGrabacion.subPropiedades(clsDispositivo.enuPropiedadesPermisos.gSinLimitacion)
             Case clsDispositivo.enuTipo.gSerie
-                _clsDispositivoSerie.subPropiedades(clsDispositivo.enuPropiedadesPermisos.Usuario)
+                _clsDispositivoSerie.subPropiedades(clsDispositivo.enuPropiedadesPermisos.gDemanda)
         End Select
     End Sub
 

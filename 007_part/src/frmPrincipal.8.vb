@@ -337,9 +337,9 @@ Partial Public Class frmPrincipal
     'Evento Click de Menu Adquisicion Dispositivo Serie (Object,EventArgs)
     '**************************************************************************************************
     Private Sub mnuAdqDispositivoSerie_Click(sender As Object, e As EventArgs) Handles mnuAdqDispositivoSerie.Click
-        ' Switches the acquisition source to the USB device; the recording entry below switches it
+        ' Switches the acquisition source to the serial device; the recording entry below switches it
         ' to stored recordings.
-        subAdqCambiaDispositivo(clsDispositivo.enuTipo.gUSB)
+        subAdqCambiaDispositivo(clsDispositivo.enuTipo.gSerie)
     End Sub
     '**************************************************************************************************
     'Evento Click de Menu Adquisicion Dispositivo Grabación (Object,EventArgs)
