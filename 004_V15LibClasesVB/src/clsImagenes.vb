@@ -302,11 +302,12 @@ Catch excepSys As Exception
 End Try
 End Sub
 ''' <summary>
-''' strImagen is a file name relative to the icon folder. The Bitmap keeps its file open until
-''' it is disposed, and the caller owns it. The second argument turns on colour management.
+''' strImagen is a file name relative to the icon folder. The file is read into memory (a path
+''' given to GDI+ as is would keep its backslashes under Mono), and the caller owns the Bitmap.
+''' The second argument turns on colour management.
 ''' </summary>
 Public Function bmpImagen(ByVal strImagen As String) As Bitmap
-bmpImagen = New Bitmap(_strDirectorio & "\" & strImagen, True)
+bmpImagen = New Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(_strDirectorio & "\" & strImagen)), True)
 End Function
 ''' <summary>
 ''' Like bmpImagen, but for an icon; each call opens the file again and returns a new object.

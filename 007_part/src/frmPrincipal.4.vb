@@ -314,6 +314,8 @@ Partial Public Class frmPrincipal
             _shtVisualizaSenalesNumeroUnidades = 5
             _shtVisualizaSenalesGridEjeY = 0
             _shtVisualizaSenalesZoomEjeY = 0
+            _sngVisualizaContadoresEjeYMinimo = 0
+            _sngVisualizaContadoresEjeYMaximo = 100
             With _udtVisualizaJaulaDatos(0)
                 ' Cage 1 uses channels 0–2 and cage 2 uses channels 3–5, in the same order: food,
                 ' wheel, drink and temperature, light, humidity.

@@ -46,8 +46,12 @@ Partial Public Class frmPrincipal
       clsError.subAnadeMensaje("Versión no válida del archivo de Configuracion")
       clsError.subAnadeMensaje("Se genera un fichero por nuevo fichero por defecto")
       frmError.enuMuestraError("frmPrin subVisualizaLeeArchivoConfiguracion", clsError)
+      ' a la salida se escribe el fichero con los valores por defecto
+      proGuardaDatos = True
 
     Else
+      ' una clave que falta deja los valores por defecto desde ella y se informa del error
+      Try
 
       proAutoIniciado = fntLeeParametroFicheroINI("Visualiza-General", "Auto Iniciado", strFicheroConfiguracion)
       proGuardaDatos = fntLeeParametroFicheroINI("Visualiza-General", "Guarda Configuración", strFicheroConfiguracion)
@@ -102,6 +106,10 @@ Partial Public Class frmPrincipal
       _udtVisualizaJaulaDatos(1).cTemperaturaColor = Color.FromArgb(fntLeeParametroFicheroINI("Visualiza-Jaula2", "Temperatura Color", strFicheroConfiguracion))
       _udtVisualizaJaulaDatos(1).cLuzColor = Color.FromArgb(fntLeeParametroFicheroINI("Visualiza-Jaula2", "Luz Color", strFicheroConfiguracion))
       _udtVisualizaJaulaDatos(1).cHumedadColor = Color.FromArgb(fntLeeParametroFicheroINI("Visualiza-Jaula2", "Humedad Color", strFicheroConfiguracion))
+
+      Catch ex As Exception
+        clsError.subAnadeMensaje("frmPrin subVisualizaLeeArchivoConfiguracion: " & ex.Message)
+      End Try
 
       If clsError.proHayErrores = True Then
         frmError.enuMuestraError("frmPrin subVisualizaLeeArchivoConfiguracion", clsError)
