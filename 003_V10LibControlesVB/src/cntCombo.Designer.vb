@@ -38,6 +38,8 @@ Partial Class cntCombo
         Me.cbCombo00.Name = "cbCombo00"
         Me.cbCombo00.Size = New System.Drawing.Size(109, 21)
         Me.cbCombo00.TabIndex = 1
+        ' Sin márgenes: con proAutoSize el control mide sus hijos con su margen y, al ajustar la caja a su ancho, crecería sin fin
+        Me.cbCombo00.Margin = New System.Windows.Forms.Padding(0)
         '
         'lEtiqueta
         '
@@ -57,6 +59,7 @@ Partial Class cntCombo
         Me.bAbre.Name = "bAbre"
         Me.bAbre.Size = New System.Drawing.Size(26, 22)
         Me.bAbre.TabIndex = 2
+        Me.bAbre.Margin = New System.Windows.Forms.Padding(0)
         '
         'cntCombo
         '
