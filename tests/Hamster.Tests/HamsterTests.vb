@@ -46,7 +46,9 @@ Public Class HamsterTests
             Dim accion As Action(Of Form) = Nothing
             If _acciones.TryGetValue(frm.GetType(), accion) Then
                 _acciones.Remove(frm.GetType())
-                accion(frm)
+                ' fuera del Tick, para que un diálogo que abra la acción también se atienda
+                Dim frmDialogo As Form = frm
+                frm.BeginInvoke(Sub() accion(frmDialogo))
             End If
         Next
     End Sub
@@ -157,7 +159,11 @@ Public Class HamsterTests
             udtDato.shtValores(0) = 42
             subLlama(frm, "subGrabacionDemaVisualiza", New clsError, udtDato)
 
-            subAtiende(Of frmPaginaGrupoDatos)(Sub(f) DirectCast(objMiembro(objMiembro(f, "cntGrafico"), "bAbre"), Button).PerformClick())
+            subAtiende(Of frmPaginaGrupoDatos)(
+                Sub(f)
+                    DirectCast(objMiembro(objMiembro(f, "cntGrafico"), "bAbre"), Button).PerformClick()
+                    f.Close()
+                End Sub)
             subAtiende(Of frmGraficoListadoDatos)(
                 Sub(f)
                     Dim axLibro As AxTTF160.AxF1Book = DirectCast(objMiembro(f, "AxF1Book1"), AxTTF160.AxF1Book)
