@@ -18,7 +18,8 @@ if [ -z "$DISPLAY" ]; then
   sleep 1
 fi
 if [ -f "$raiz/stubs/placaserie.sh" ]; then
-  pids="$pids $(bash "$raiz/stubs/placaserie.sh" "$bin" 1)"
+  bash "$raiz/stubs/placaserie.sh" "$bin" 1 >/dev/null
+  pids="$pids $(cat "$bin/COM1.pid")"
   export LD_PRELOAD="$raiz/stubs/bin/libptyioctl.so"
 fi
 export LANG=es_ES.UTF-8 MONO_IOMAP=all
