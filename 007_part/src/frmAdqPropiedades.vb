@@ -3,7 +3,7 @@ Imports V15_LibClasesVB
 Imports V15_LibClasesVB.clsImagenes
 
 ''' <summary>
-''' Dialog that maps each signal of the two cages to an input channel from 0 to 10 and opens the
+''' Dialog that maps each signal of the two cages to an input channel from 0 to 5 and opens the
 ''' properties of the device it was given.
 ''' </summary>
 Public Class frmAdqPropiedades
@@ -87,9 +87,10 @@ Public Class frmAdqPropiedades
         End Select
 
 
-        ' Each of the twelve combos gets the same eleven entries, "0" to "10", in order. Nothing
+        ' Each of the twelve combos gets the same six entries, "0" to "5" (the six counters and the
+        ' six signals the board sends), in order. Nothing
         ' prevents one channel from being chosen for several signals or for both cages.
-        For shtContador = 0 To 10
+        For shtContador = 0 To 5
             cntJaula1ComidaCanal.subAddItem(shtContador.ToString, "")
             cntJaula1RuedaCanal.subAddItem(shtContador.ToString, "")
             cntJaula1BebidaCanal.subAddItem(shtContador.ToString, "")

@@ -107,6 +107,18 @@ Partial Public Class frmPrincipal
       _udtVisualizaJaulaDatos(1).cLuzColor = Color.FromArgb(fntLeeParametroFicheroINI("Visualiza-Jaula2", "Luz Color", strFicheroConfiguracion))
       _udtVisualizaJaulaDatos(1).cHumedadColor = Color.FromArgb(fntLeeParametroFicheroINI("Visualiza-Jaula2", "Humedad Color", strFicheroConfiguracion))
 
+      ' canales de cada jaula (los escribe subVisualizaFinaliza)
+      For intJaula As Integer = 0 To 1
+        With _udtVisualizaJaulaDatos(intJaula)
+          .shtContadorComidaCanal = CShort(fntLeeParametroFicheroINI("Visualiza-Jaula" & (intJaula + 1), "Contador Comida Canal", strFicheroConfiguracion))
+          .shtContadorRuedaCanal = CShort(fntLeeParametroFicheroINI("Visualiza-Jaula" & (intJaula + 1), "Contador Rueda Canal", strFicheroConfiguracion))
+          .shtContadorBebidaCanal = CShort(fntLeeParametroFicheroINI("Visualiza-Jaula" & (intJaula + 1), "Contador Bebida Canal", strFicheroConfiguracion))
+          .shtTemperaturaCanal = CShort(fntLeeParametroFicheroINI("Visualiza-Jaula" & (intJaula + 1), "Temperatura Canal", strFicheroConfiguracion))
+          .shtLuzCanal = CShort(fntLeeParametroFicheroINI("Visualiza-Jaula" & (intJaula + 1), "Luz Canal", strFicheroConfiguracion))
+          .shtHumedadCanal = CShort(fntLeeParametroFicheroINI("Visualiza-Jaula" & (intJaula + 1), "Humedad Canal", strFicheroConfiguracion))
+        End With
+      Next
+
       Catch ex As Exception
         clsError.subAnadeMensaje("frmPrin subVisualizaLeeArchivoConfiguracion: " & ex.Message)
       End Try

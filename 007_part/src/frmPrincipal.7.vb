@@ -679,7 +679,7 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub cmdtbNavDelanteX_Click(sender As Object, e As EventArgs) _
-                Handles cmdtbNavDelanteX.Click
+                Handles cmdtbNavDelanteX.Click, mnuAdqNavDelanteX.Click
         'captura de errores
         Dim clsError As New clsError
 
@@ -702,7 +702,7 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub cmdtbNavAtrasX_Click(sender As Object, e As EventArgs) _
-                Handles cmdtbNavAtrasX.Click
+                Handles cmdtbNavAtrasX.Click, mnuAdqNavAtrasX.Click
         'captura de errores
         Dim clsError As New clsError
 
