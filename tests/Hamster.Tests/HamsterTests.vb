@@ -15,13 +15,13 @@ Public Class HamsterTests
 
     ' ---- ayudas: arranque, diálogos y miembros privados de frmPrincipal ----
 
-    Private Shared Function strDirectorioDatos() As String
+    Friend Shared Function strDirectorioDatos() As String
         Dim strDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "Prácticas Datos", "Hamster V3.0")
         Assert.StartsWith(Path.GetTempPath(), strDir)
         Return strDir
     End Function
 
-    Private Shared Function frmArranca(ByVal blnSinConfiguracion As Boolean) As frmPrincipal
+    Friend Shared Function frmArranca(ByVal blnSinConfiguracion As Boolean) As frmPrincipal
         If blnSinConfiguracion AndAlso Directory.Exists(strDirectorioDatos()) Then Directory.Delete(strDirectorioDatos(), True)
         _acciones.Clear()
         _tmrDialogos = New Timer With {.Interval = 100}
@@ -53,7 +53,7 @@ Public Class HamsterTests
         Next
     End Sub
 
-    Private Shared Function objMiembro(ByVal obj As Object, ByVal strNombre As String) As Object
+    Friend Shared Function objMiembro(ByVal obj As Object, ByVal strNombre As String) As Object
         Const F As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
         Dim p As PropertyInfo = obj.GetType().GetProperty(strNombre, F)
         If p IsNot Nothing Then Return p.GetValue(obj)
@@ -64,13 +64,13 @@ Public Class HamsterTests
         obj.GetType().GetMethod(strMetodo, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(obj, args)
     End Sub
 
-    Private Shared Sub subPulsa(ByVal obj As Object, ByVal strControl As String)
+    Friend Shared Sub subPulsa(ByVal obj As Object, ByVal strControl As String)
         Dim itm As Object = objMiembro(obj, strControl)
         If TypeOf itm Is ToolStripItem Then DirectCast(itm, ToolStripItem).PerformClick() Else DirectCast(itm, Button).PerformClick()
         Application.DoEvents()
     End Sub
 
-    Private Shared Function clsGraficos(ByVal frm As frmPrincipal, ByVal strPagina As String) As clsGrafico()
+    Friend Shared Function clsGraficos(ByVal frm As frmPrincipal, ByVal strPagina As String) As clsGrafico()
         Return DirectCast(objMiembro(frm, "_clsVisualizaJaulaGrafico" & strPagina), clsGrafico())
     End Function
 
