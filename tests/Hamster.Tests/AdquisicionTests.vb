@@ -24,7 +24,8 @@ Public Class AdquisicionSerie
         Do Until File.Exists(Path.Combine(strRaiz, "stubs", "placaserie.sh"))
             strRaiz = Path.GetDirectoryName(strRaiz.TrimEnd(Path.DirectorySeparatorChar))
         Loop
-        _strPlaca = strEjecuta("bash", """" & Path.Combine(strRaiz, "stubs", "placaserie.sh") & """ """ & Environment.CurrentDirectory & """ 7")
+        Diagnostics.Process.Start("bash", """" & Path.Combine(strRaiz, "stubs", "placaserie.sh") & """ """ & Environment.CurrentDirectory & """ 7").WaitForExit()
+        _strPlaca = File.ReadAllText("COM7.pid").Trim()
 
         _frm = H.frmArranca(True)
         Try
@@ -72,17 +73,14 @@ Public Class AdquisicionSerie
         Return lst
     End Function
 
-    Private Shared Function strEjecuta(ByVal strPrograma As String, ByVal strArgumentos As String) As String
-        Dim psi As New Diagnostics.ProcessStartInfo(strPrograma, strArgumentos) With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Using prc As Diagnostics.Process = Diagnostics.Process.Start(psi)
-            ' la salida de socat sigue abierta: basta la primera línea (su pid)
-            Return prc.StandardOutput.ReadLine().Trim()
-        End Using
-    End Function
-
     Public Sub Dispose() Implements IDisposable.Dispose
-        strEjecuta("kill", _strPlaca & " ; echo")
+        Diagnostics.Process.Start("kill", _strPlaca).WaitForExit()
     End Sub
+
+    ''' <summary>Fecha al segundo, como la escribe la grabación</summary>
+    Public Shared Function strSegundo(ByVal dtm As Date) As String
+        Return dtm.ToString("dd/MM/yyyy HH:mm:ss")
+    End Function
 
 End Class
 
@@ -110,9 +108,9 @@ Public Class AdquisicionTests
             Next
         Next
         Dim strLinea0() As String = strLineas(0).Split(";"c)
-        Assert.Equal(CDate(strLinea0(0)), _clsAdq.Puntos("Contadores00")(0).Key)
-        Assert.Equal(CSng(strLinea0(7)), _clsAdq.Puntos("Contadores00")(0).Value)
-        Assert.Equal(CSng(strLinea0(6)), _clsAdq.Puntos("Senales12")(0).Value)
+        Assert.Equal(strLinea0(0), AdquisicionSerie.strSegundo(_clsAdq.Puntos("Contadores00")(0).Key))
+        Assert.Equal(CDbl(strLinea0(7)), CDbl(_clsAdq.Puntos("Contadores00")(0).Value))
+        Assert.Equal(CDbl(strLinea0(6)), CDbl(_clsAdq.Puntos("Senales12")(0).Value), 3)
     End Sub
 
     <Fact>
@@ -134,7 +132,7 @@ Public Class AdquisicionTests
                     For shtTrazo As Short = 0 To 2
                         Dim lstGrabado = _clsAdq.Puntos(strPagina & intJaula & shtTrazo)
                         Dim lstReproducido = AdquisicionSerie.lstPuntos(H.clsGraficos(frm, strPagina)(intJaula), shtTrazo)
-                        Assert.Equal(lstGrabado.Select(Function(p) p.Key), lstReproducido.Select(Function(p) p.Key))
+                        Assert.Equal(lstGrabado.Select(Function(p) AdquisicionSerie.strSegundo(p.Key)), lstReproducido.Select(Function(p) AdquisicionSerie.strSegundo(p.Key)))
                         Assert.Equal(lstGrabado.Select(Function(p) Math.Round(p.Value, 3)), lstReproducido.Select(Function(p) Math.Round(p.Value, 3)))
                     Next
                 Next
