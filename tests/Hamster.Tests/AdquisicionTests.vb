@@ -124,7 +124,8 @@ Public Class AdquisicionTests
         Dim frm As frmPrincipal = H.frmArranca(False)
         Try
             Dim clsGrabacion As clsDispositivoGrabacion = DirectCast(H.objMiembro(H.objMiembro(frm, "_clsAdquisicion"), "proDispositivoGrabacion"), clsDispositivoGrabacion)
-            clsGrabacion.proFicheroDatos = _clsAdq.strGrabacion
+            ' la ruta como la da la ventana de grabaciones: ubicación \ nombre
+            clsGrabacion.proFicheroDatos = gstrDirectorioDatos & "\GrabacionesBuffer\" & Path.GetFileName(_clsAdq.strGrabacion)
             H.subPulsa(frm, "mnuAdqDispositivoGrabacion")
             H.subPulsa(frm, "mnuAdqInicia")
             For Each strPagina As String In {"Contadores", "Senales"}
