@@ -5,7 +5,8 @@
 ' Descripcion:  el control original (COM, Windows) no se puede tener
 '               aquí. Esta versión guarda las celdas (valor y formato) de
 '               una o varias hojas, las muestra en un DataGridView en modo
-'               virtual, aplica los formatos recibidos y escribe/lee las
+'               virtual (la rejilla sólo tiene las filas que caben; una barra
+'               propia elige la primera fila mostrada), aplica los formatos recibidos y escribe/lee las
 '               celdas en texto separado por tabuladores (tipo 3) y en
 '               Excel 97 (tipos 11 y 12, ver AxF1Book.Excel.vb).
 '               Sólo tiene los miembros que usan 004 frmGraficoListadoDatos,
@@ -62,6 +63,9 @@ Namespace AxTTF160
         ' Formatos iguales comparten un único objeto
         Private _colFormatos As New Dictionary(Of String, F1CellFormat)
         Private WithEvents dgvHoja As New DataGridView
+        Private WithEvents vsbFilas As New VScrollBar
+        ' Fila de la hoja (desde 0) que se ve en la primera fila de la rejilla
+        Private _intPrimeraFila As Integer = 0
         Private _fntNegrita As Font
 
         Public Sub New()
@@ -74,6 +78,8 @@ Namespace AxTTF160
             dgvHoja.SelectionMode = DataGridViewSelectionMode.CellSelect
             dgvHoja.RowHeadersWidth = 56
             Me.Controls.Add(dgvHoja)
+            vsbFilas.Dock = DockStyle.Right
+            Me.Controls.Add(vsbFilas)
             subAjustaRejilla()
         End Sub
 
@@ -151,6 +157,7 @@ Namespace AxTTF160
                 If intColumna >= 1 AndAlso intColumna <= dgvHoja.ColumnCount Then
                     dgvHoja.Columns(intColumna - 1).HeaderText = value
                 End If
+                subRepinta()
             End Set
         End Property
 
@@ -316,9 +323,9 @@ Namespace AxTTF160
 
         Public Sub SetActiveCell(ByVal intFila As Integer, ByVal intColumna As Integer)
             SetSelection(intFila, intColumna, intFila, intColumna)
-            If intFila >= 1 AndAlso intFila <= dgvHoja.RowCount AndAlso intColumna >= 1 AndAlso intColumna <= dgvHoja.ColumnCount Then
-                dgvHoja.CurrentCell = dgvHoja(intColumna - 1, intFila - 1)
-            End If
+            If intFila < 1 OrElse intFila > MaxRow OrElse intColumna < 1 OrElse intColumna > dgvHoja.ColumnCount Then Return
+            If intFila - 1 < _intPrimeraFila OrElse intFila > _intPrimeraFila + dgvHoja.RowCount Then subDesplaza(intFila - 1)
+            If intFila - 1 - _intPrimeraFila < dgvHoja.RowCount Then dgvHoja.CurrentCell = dgvHoja(intColumna - 1, intFila - 1 - _intPrimeraFila)
         End Sub
 
         '-------------------------------------------------------------
@@ -511,7 +518,6 @@ Namespace AxTTF160
             Dim intAncho As Integer
             Dim colColumna As DataGridViewTextBoxColumn
 
-            If dgvHoja.RowCount > hoja.intMaxFila Then dgvHoja.RowCount = hoja.intMaxFila
             Do While dgvHoja.ColumnCount > hoja.intMaxColumna
                 dgvHoja.Columns.RemoveAt(dgvHoja.ColumnCount - 1)
             Loop
@@ -526,37 +532,88 @@ Namespace AxTTF160
                 If Not hoja.colAnchos.TryGetValue(intColumna, intAncho) Then intAncho = 80
                 If colColumna.Width <> intAncho Then colColumna.Width = intAncho
             Next
-            If dgvHoja.RowCount < hoja.intMaxFila Then dgvHoja.RowCount = hoja.intMaxFila
 
             dgvHoja.RowHeadersVisible = hoja.blnCabeceraFilas
             dgvHoja.ColumnHeadersVisible = hoja.blnCabeceraColumnas
             dgvHoja.CellBorderStyle = If(hoja.blnLineas, DataGridViewCellBorderStyle.Single, DataGridViewCellBorderStyle.None)
-            If hoja.enuBarraH = F1ShowOffOnAutoConstants.F1ShowOff Then
-                dgvHoja.ScrollBars = If(hoja.enuBarraV = F1ShowOffOnAutoConstants.F1ShowOff, ScrollBars.None, ScrollBars.Vertical)
-            Else
-                dgvHoja.ScrollBars = If(hoja.enuBarraV = F1ShowOffOnAutoConstants.F1ShowOff, ScrollBars.Horizontal, ScrollBars.Both)
-            End If
+            dgvHoja.ScrollBars = If(hoja.enuBarraH = F1ShowOffOnAutoConstants.F1ShowOff, ScrollBars.None, ScrollBars.Horizontal)
+            vsbFilas.Visible = hoja.enuBarraV <> F1ShowOffOnAutoConstants.F1ShowOff
+            subAjustaFilas()
+        End Sub
+
+        ' La rejilla tiene sólo las filas enteras que caben
+        Private Sub subAjustaFilas()
+            Dim intAlto As Integer = dgvHoja.ClientSize.Height - SystemInformation.HorizontalScrollBarHeight
+            Dim intFilas As Integer
+            If dgvHoja.ColumnCount = 0 Then Return
+            If dgvHoja.ColumnHeadersVisible Then intAlto -= dgvHoja.ColumnHeadersHeight
+            intFilas = Math.Max(1, Math.Min(intAlto \ dgvHoja.RowTemplate.Height, MaxRow))
+            If dgvHoja.RowCount <> intFilas Then dgvHoja.RowCount = intFilas
+            vsbFilas.Maximum = Math.Max(0, MaxRow - 1)
+            vsbFilas.LargeChange = intFilas
+            vsbFilas.Enabled = MaxRow > intFilas
+            subDesplaza(_intPrimeraFila)
+        End Sub
+
+        ' Muestra la hoja desde la fila intPrimera (desde 0)
+        Private Sub subDesplaza(ByVal intPrimera As Integer)
+            intPrimera = Math.Max(0, Math.Min(intPrimera, MaxRow - dgvHoja.RowCount))
+            If dgvHoja.IsCurrentCellInEditMode AndAlso intPrimera <> _intPrimeraFila Then dgvHoja.EndEdit()
+            _intPrimeraFila = intPrimera
+            If vsbFilas.Value <> intPrimera Then vsbFilas.Value = intPrimera
             subRepinta()
         End Sub
 
+        Private Sub vsbFilas_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles vsbFilas.ValueChanged
+            subDesplaza(vsbFilas.Value)
+        End Sub
+
+        Private Sub dgvHoja_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles dgvHoja.Resize
+            subAjustaFilas()
+        End Sub
+
+        Private Sub dgvHoja_MouseWheel(ByVal sender As Object, ByVal e As MouseEventArgs) Handles dgvHoja.MouseWheel
+            subDesplaza(_intPrimeraFila - (e.Delta \ 120) * 3)
+        End Sub
+
+        ' Las flechas y las páginas en el borde de la rejilla desplazan la hoja
+        Private Sub dgvHoja_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles dgvHoja.KeyDown
+            Dim intFila As Integer = If(dgvHoja.CurrentCell Is Nothing, 0, dgvHoja.CurrentCell.RowIndex)
+            Select Case e.KeyCode
+                Case Keys.Down
+                    If intFila < dgvHoja.RowCount - 1 Then Return
+                    subDesplaza(_intPrimeraFila + 1)
+                Case Keys.Up
+                    If intFila > 0 Then Return
+                    subDesplaza(_intPrimeraFila - 1)
+                Case Keys.PageDown
+                    subDesplaza(_intPrimeraFila + dgvHoja.RowCount)
+                Case Keys.PageUp
+                    subDesplaza(_intPrimeraFila - dgvHoja.RowCount)
+                Case Else
+                    Return
+            End Select
+            e.Handled = True
+        End Sub
+
         Private Sub dgvHoja_CellValueNeeded(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles dgvHoja.CellValueNeeded
-            e.Value = strTextoCelda(hojActual, e.RowIndex + 1, e.ColumnIndex + 1)
+            e.Value = strTextoCelda(hojActual, e.RowIndex + 1 + _intPrimeraFila, e.ColumnIndex + 1)
         End Sub
 
         Private Sub dgvHoja_CellValuePushed(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles dgvHoja.CellValuePushed
-            EntryRC(e.RowIndex + 1, e.ColumnIndex + 1) = Convert.ToString(e.Value)
+            EntryRC(e.RowIndex + 1 + _intPrimeraFila, e.ColumnIndex + 1) = Convert.ToString(e.Value)
         End Sub
 
         ' Las celdas bloqueadas de una hoja protegida no se editan
         Private Sub dgvHoja_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles dgvHoja.CellBeginEdit
-            Dim celda As clsCelda = celCelda(hojActual, e.RowIndex + 1, e.ColumnIndex + 1, False)
+            Dim celda As clsCelda = celCelda(hojActual, e.RowIndex + 1 + _intPrimeraFila, e.ColumnIndex + 1, False)
             If hojActual.blnProteccion AndAlso (celda Is Nothing OrElse celda.fmtFormato Is Nothing OrElse celda.fmtFormato.ProtectionLocked) Then
                 e.Cancel = True
             End If
         End Sub
 
         Private Sub dgvHoja_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgvHoja.CellFormatting
-            Dim celda As clsCelda = celCelda(hojActual, e.RowIndex + 1, e.ColumnIndex + 1, False)
+            Dim celda As clsCelda = celCelda(hojActual, e.RowIndex + 1 + _intPrimeraFila, e.ColumnIndex + 1, False)
             Dim fmt As F1CellFormat
             If celda Is Nothing OrElse celda.fmtFormato Is Nothing Then
                 If celda IsNot Nothing AndAlso (TypeOf celda.objValor Is Double OrElse TypeOf celda.objValor Is Date) Then
@@ -585,7 +642,7 @@ Namespace AxTTF160
         ' Números de fila en la cabecera
         Private Sub dgvHoja_RowPostPaint(ByVal sender As Object, ByVal e As DataGridViewRowPostPaintEventArgs) Handles dgvHoja.RowPostPaint
             If Not dgvHoja.RowHeadersVisible Then Return
-            TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString,
+            TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1 + _intPrimeraFila).ToString,
                                   dgvHoja.RowHeadersDefaultCellStyle.Font,
                                   New Rectangle(e.RowBounds.Left, e.RowBounds.Top, dgvHoja.RowHeadersWidth, e.RowBounds.Height),
                                   dgvHoja.RowHeadersDefaultCellStyle.ForeColor,
