@@ -112,8 +112,8 @@ Namespace AxTTF160
             For intHoja As Integer = 0 To wbLibro.NumberOfSheets - 1
                 shHoja = wbLibro.GetSheetAt(intHoja)
                 hoja = New clsHoja
-                hoja.intMaxFila = Math.Max(1, shHoja.LastRowNum + 1)
-                hoja.intMaxColumna = 1
+                ' Las hojas tienen el tamaño por defecto, o más si las celdas no caben
+                hoja.intMaxFila = Math.Max(hoja.intMaxFila, shHoja.LastRowNum + 1)
                 For Each rowFila As IRow In shHoja
                     hoja.intMaxColumna = Math.Max(hoja.intMaxColumna, rowFila.LastCellNum)
                     For Each celExcel As ICell In rowFila.Cells

@@ -356,11 +356,25 @@ Namespace AxTTF160
             subAjustaRejilla()
         End Sub
 
+        ' Escribe las filas y columnas hasta la última celda con valor
         Private Function strTextoHoja(ByVal hoja As clsHoja) As String
             Dim sbTexto As New StringBuilder
-            Dim strCampos(hoja.intMaxColumna - 1) As String
-            For intFila As Integer = 1 To hoja.intMaxFila
-                For intColumna As Integer = 1 To hoja.intMaxColumna
+            Dim intUltimaFila As Integer = 0
+            Dim intUltimaColumna As Integer = 0
+            Dim intFila As Integer
+            Dim intColumna As Integer
+
+            For Each par As KeyValuePair(Of Long, clsCelda) In hoja.colCeldas
+                intFila = CInt(par.Key >> 16)
+                intColumna = CInt(par.Key And &HFFFFL)
+                If par.Value.objValor IsNot Nothing AndAlso intFila <= hoja.intMaxFila AndAlso intColumna <= hoja.intMaxColumna Then
+                    intUltimaFila = Math.Max(intUltimaFila, intFila)
+                    intUltimaColumna = Math.Max(intUltimaColumna, intColumna)
+                End If
+            Next
+            Dim strCampos(intUltimaColumna - 1) As String
+            For intFila = 1 To intUltimaFila
+                For intColumna = 1 To intUltimaColumna
                     strCampos(intColumna - 1) = strTextoCelda(hoja, intFila, intColumna)
                 Next
                 sbTexto.Append(String.Join(vbTab, strCampos)).Append(vbCrLf)
@@ -368,12 +382,13 @@ Namespace AxTTF160
             Return sbTexto.ToString
         End Function
 
+        ' La hoja activa pasa a tener las celdas del texto; crece si no caben
         Private Sub subLeeTexto(ByVal strTexto As String)
             Dim hoja As New clsHoja
             Dim strLineas() As String = strTexto.Replace(vbCrLf, vbLf).TrimEnd(ChrW(10)).Split(ChrW(10))
             Dim strCampos() As String
-            hoja.intMaxFila = strLineas.Length
-            hoja.intMaxColumna = 1
+            hoja.intMaxFila = Math.Max(MaxRow, strLineas.Length)
+            hoja.intMaxColumna = MaxCol
             For intFila As Integer = 1 To strLineas.Length
                 strCampos = strLineas(intFila - 1).Split(ChrW(9))
                 hoja.intMaxColumna = Math.Max(hoja.intMaxColumna, strCampos.Length)
