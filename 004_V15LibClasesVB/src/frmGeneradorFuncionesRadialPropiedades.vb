@@ -53,7 +53,7 @@ Public Class frmGeneradorFuncionesRadialPropiedades
         Me.tsbEjecucionPara.ImageIndex = clsImagenes.enuIconos16.gParaMotor
 
         ' Initial chart layout before any run: X from 0 to 25 s and Y from 0 to 10.
-        With cntGraficoPagina1.clsGrafico(0)
+        With cntGraficoPagina1.proGrafico(0)
 
             '---Trazos---
             .proTrazoGrosor(0) = CONST_FORMATO_GROSOR_TRAZO
@@ -200,7 +200,7 @@ Public Class frmGeneradorFuncionesRadialPropiedades
 
     Private Sub subVisializacionAjustaGrafico(ByRef clsError As clsError)
 
-        With Me.cntGraficoPagina1.clsGrafico(0)
+        With Me.cntGraficoPagina1.proGrafico(0)
 
             ' With a positive A0, the Y axis starts at 0 so the zero level before t0 stays
             ' visible. Otherwise it starts at A0 - |r|. With A0 = 5 and r = 3, the axis runs from
@@ -367,7 +367,7 @@ Public Class frmGeneradorFuncionesRadialPropiedades
 
         End If
 
-        With Me.cntGraficoPagina1.clsGrafico(0)
+        With Me.cntGraficoPagina1.proGrafico(0)
 
             Call .subTrazoPintaValorDinamico(clsError, 0, _sngTiempo, sngValor)
 

@@ -61,7 +61,7 @@ Public Class frmGeneradorFuncionesSenoidalPropiedades
     tsbEjecucionPara.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gParaMotor
 
     'Ajustamos el control del grafico
-    With cntGraficoPagina1.clsGraficoPropiedades(0)
+    With cntGraficoPagina1.proGrafico(0)
 
       'PONEMOS AQUI LAS PROPIDADES DEL GRAFICO
       .proTrazoGrosor(0) = CONST_FORMATO_GROSOR_TRAZO
@@ -106,7 +106,7 @@ Public Class frmGeneradorFuncionesSenoidalPropiedades
     'Temporizador de muestras
     _clsTimerMuestra = New V15_LibClasesC.clsTimer
     ' Each tick raises evtVisualizacionProximoDato, which computes and plots one sample.
-    _clsTimerMuestra.Mode = V15_LibClasesC.enuTimerModo.gSimple
+    _clsTimerMuestra.Mode = V15_LibClasesC.enuTimerModo.gRepeticion
     _clsTimerMuestra.proRetardo = 100
     AddHandler _clsTimerMuestra.Tick, AddressOf evtVisualizacionProximoDato
 
@@ -198,7 +198,7 @@ Public Class frmGeneradorFuncionesSenoidalPropiedades
 
   Private Sub subVisializacionAjustaGrafico(ByRef clsError As clsError)
 
-    With cntGraficoPagina1.clsGraficoPropiedades(0)
+    With cntGraficoPagina1.proGrafico(0)
 
       ' Y axis range. A0 = 5 and A1 = 5 give 0..10; A0 = -2 and A1 = 3 give -5..5.
       If _sngFuncionA0 > 0 Then
@@ -339,7 +339,7 @@ Public Class frmGeneradorFuncionesSenoidalPropiedades
 
 
     'Añadimos el punto al grafico
-    cntGraficoPagina1.clsGraficoPropiedades(0).subTrazoPintaValorDinamico(clsError, 0, _sngTiempo, sngY)
+    cntGraficoPagina1.proGrafico(0).subTrazoPintaValorDinamico(clsError, 0, _sngTiempo, sngY)
     ' Lets the form handle pending messages after each point, so the chart repaints and Stop can
     ' still be clicked.
     Application.DoEvents()

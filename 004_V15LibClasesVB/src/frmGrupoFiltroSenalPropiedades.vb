@@ -56,7 +56,7 @@ Public Class frmGrupoFiltroSenalPropiedades
             ' read exactly those two characters back as the index, so the prefix must stay two
             ' digits; 3 gives "03-".
             lsbListadoFiltros.Items.Add(CType(srtContador, Short).ToString("00") _
-                                        & "-" & _clsGrupoFiltroSenal.fclsFiltroSenal(CType(srtContador, Short)).proTextoFiltro())
+                                        & "-" & _clsGrupoFiltroSenal.proFiltro(CType(srtContador, Short)).proTextoFiltro())
         Next
     End Sub
 

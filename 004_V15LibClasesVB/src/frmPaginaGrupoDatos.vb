@@ -60,7 +60,7 @@ Public Class frmPaginaGrupoDatos
 
             ' The item id is the page index as text; it is read back through strIdSelecionado and
             ' parsed with CInt, so it must stay a plain number.
-            cntPagina.subAddItem(intRecorrerPagina.ToString(), _clsPaginaGrupo.Item(CShort(intRecorrerPagina)).proTitulo)
+            cntPagina.subAddItem(intRecorrerPagina.ToString(), _clsPaginaGrupo.proPagina(CShort(intRecorrerPagina)).proTitulo)
 
         Next
 
@@ -88,10 +88,10 @@ Public Class frmPaginaGrupoDatos
         Me.cntGrafico.Items.Clear()
 
         ' Chart ids are indexes too, e.g. a page with 3 charts gives ids "0", "1", "2".
-        For intRecorrerGrafico = 0 To _clsPaginaGrupo.Item(CShort(CInt(cntPagina.strIdSelecionado))).proGraficosNumero - 1
+        For intRecorrerGrafico = 0 To _clsPaginaGrupo.proPagina(CShort(CInt(cntPagina.strIdSelecionado))).proGraficosNumero - 1
 
             cntGrafico.subAddItem(intRecorrerGrafico.ToString(), _
-                _clsPaginaGrupo.Item(CShort(CInt(cntPagina.strIdSelecionado))).Item(CShort(intRecorrerGrafico)).proTitulo)
+                _clsPaginaGrupo.proPagina(CShort(CInt(cntPagina.strIdSelecionado))).proGrafico(CShort(intRecorrerGrafico)).proTitulo)
 
         Next
 
@@ -109,8 +109,8 @@ Public Class frmPaginaGrupoDatos
         Dim objfrmError As frmError
 
         ' Both ids are converted to Short, so indexes above 32767 overflow.
-        _clsPaginaGrupo.Item(CShort(CInt(cntPagina.strIdSelecionado))). _
-            Item(CShort(CInt(cntGrafico.strIdSelecionado))).subListadoValoresGrafico(objError)
+        _clsPaginaGrupo.proPagina(CShort(CInt(cntPagina.strIdSelecionado))). _
+            proGrafico(CShort(CInt(cntGrafico.strIdSelecionado))).subListadoValoresGrafico(objError)
 
         If objError.proHayErrores Then
             objfrmError = New frmError

@@ -133,7 +133,7 @@ Public Class frmPaginaGrupoPropiedades
         '- Editar propiedades del gráfico seleccionado
         '- - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - -
 
-        _clsPaginaGrupo(CShort(CStr(cboGrafico.SelectedItem).Substring(1, 2))).subPropiedades()
+        _clsPaginaGrupo(CShort(CStr(cboGrafico.SelectedItem).Substring(1, 2))).subPropiedades(New clsError)
 
     End Sub
 #End Region
