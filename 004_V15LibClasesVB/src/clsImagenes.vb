@@ -94,9 +94,9 @@ gPausa
 gZoomNegado
 End Enum
 ''' <summary>
-''' Values are not consecutive: gUsb is set to 10 and no member has 9. File names come from the
-''' Select Case in proIcoIcono32, not from these values, e.g. gModoInstantaneo = 2 loads
-''' ICO32003.ICO.
+''' Values are consecutive from zero, in the order of the Add calls in subCargaImagenes32, since
+''' proImgIcono32 uses them as list indexes. File names come from the Select Case in
+''' proIcoIcono32, not from these values, e.g. gModoInstantaneo = 2 loads ICO32003.ICO.
 ''' </summary>
 Public Enum enuIconos32
 gModoGeneral
@@ -108,7 +108,7 @@ gSerie
 gPregunta
 gAtencion
 gDigital
-gUsb = 10
+gUsb
 End Enum
 '-------------
 '   Variables
