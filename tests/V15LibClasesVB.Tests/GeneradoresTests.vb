@@ -46,4 +46,29 @@ Public Class GeneradoresTests
                                   {11.25, 0}, {18.25, 10}})
     End Sub
 
+    <Fact>
+    Public Sub Lineal_DialogoDevuelveLosValoresAlAceptar()
+        Dim clsGenerador As New clsGeneradorFuncionesLineal(New clsError, clsImagenes())
+        Dim tmrDialogo As New Timer With {.Interval = 50}
+        Dim blnVista As Boolean
+
+        ' Con el diálogo abierto: nuevo trapecio 0-2-4-6-8, A0 = 2, A1 = 10, sin periodo, y Aceptar
+        AddHandler tmrDialogo.Tick, Sub()
+                                        For Each frmAbierto As Form In Application.OpenForms
+                                            Dim frmLineal = TryCast(frmAbierto, frmGeneradorFuncionesLinealPropiedades)
+                                            If frmLineal Is Nothing Then Continue For
+                                            tmrDialogo.Stop()
+                                            frmLineal.prot4 = 8 : frmLineal.prot3 = 6 : frmLineal.prot2 = 4 : frmLineal.prot1 = 2 : frmLineal.prot0 = 0
+                                            frmLineal.proA0 = 2 : frmLineal.proA1 = 10 : frmLineal.proCiclicoActivo = False
+                                            blnVista = CType(frmLineal.Controls("pbFuncionGrafico"), PictureBox).Image IsNot Nothing
+                                            CType(frmLineal.Controls("bAceptar"), Button).PerformClick()
+                                        Next
+                                    End Sub
+        tmrDialogo.Start()
+        clsGenerador.subPropiedades(New clsError)
+
+        Assert.True(blnVista)
+        subValores(clsGenerador, {{1, 2}, {3, 6}, {5, 10}, {7, 6}, {30, 2}})
+    End Sub
+
 End Class
