@@ -38,11 +38,11 @@ Public Class frmGraficoPropiedadesEje
         Select Case enuTipoEscala
             ' Date scales take their start from cntFechaUnidadInicial, so the numeric start and
             ' end boxes are disabled.
-            Case clsGraficoEje.enuEscalaTipo.ecEscalaFechaCorta
+            Case clsGraficoEje.enuEscalaTipo.gFechaCorta
                 cntUnidadFinal.Enabled = False
                 cntUnidadInicial.Enabled = False
 
-            Case clsGraficoEje.enuEscalaTipo.ecEscalaFechaLarga
+            Case clsGraficoEje.enuEscalaTipo.gFechaLarga
                 cntUnidadFinal.Enabled = False
                 cntUnidadInicial.Enabled = False
 
@@ -60,8 +60,113 @@ Public Class frmGraficoPropiedadesEje
         ' ----------------------------------------------------------------------------
         '   Elección de las propiedades a modificar en función del tipo de gráfico
         ' ----------------------------------------------------------------------------
-        ' Los siete tipos de clsGrafico.enuTipo usan todas las propiedades del eje: las ramas
-        ' de tipos de otra librería de gráficos (ecScatter, ecPoint, ...) no tienen equivalente.
+        Select Case enuTipoGrafico
+            ' Chart types not listed in this Select keep whatever the scale block set and show
+            ' inverse order.
+            Case clsGrafico.enuTipo.gEstatico
+                chkOrdenInverso.Visible = False
+
+            Case clsGrafico.enuTipo.gDinamico
+                chkOrdenInverso.Visible = False
+
+            Case clsGrafico.enuTipo.gDinamicoRapido
+                chkOrdenInverso.Visible = False
+
+            Case clsGrafico.enuTipo.gActogramaEstatico
+                ' On the X axis of this chart type the unit count, the start and end values and
+                ' the title are all locked, and inverse order is hidden.
+                If enuGrupoEjes = clsGrafico.enuGrupoEjes.gEjesX Then
+                    ' Deshabilitamos las propiedades del 
+                    ' eje de tipo 1D Scatter
+                    chkOrdenInverso.Visible = False
+                    cntNumeroUnidades.Enabled = False
+                    cntUnidadFinal.Enabled = False
+                    cntUnidadInicial.Enabled = False
+                    cntFechaUnidadInicial.Enabled = False
+                    txtTitulo.Enabled = False
+                Else
+                    ' This block runs after the scale block, so setting Enabled to True here
+                    ' overrides it. On non-X axes both the numeric and the date start controls end
+                    ' up enabled, whatever the scale type.
+                    cntUnidadFinal.Enabled = True
+                    cntUnidadInicial.Enabled = True
+                    cntFechaUnidadInicial.Enabled = True
+                End If
+
+                ' Debido al redondeo, los ejes no tienen
+                ' precisión 
+                cntNumeroDigitosPrecision.Enabled = False
+                ' Date interval and step stay disabled for this chart type on every axis, even
+                ' when the scale is a date scale.
+                cntFechaIntervalo.Enabled = False
+                cntFechaIncremento.Enabled = False
+
+            Case clsGrafico.enuTipo.gActogramaDinamico
+                If enuGrupoEjes = clsGrafico.enuGrupoEjes.gEjesX Then
+                    ' Deshabilitamos las propiedades del 
+                    ' eje de tipo 2D Scatter
+                    chkOrdenInverso.Visible = False
+                    cntNumeroUnidades.Enabled = False
+                    cntUnidadFinal.Enabled = False
+                    cntUnidadInicial.Enabled = False
+                    cntFechaUnidadInicial.Enabled = False
+                    txtTitulo.Enabled = False
+                Else
+                    cntUnidadFinal.Enabled = True
+                    cntUnidadInicial.Enabled = True
+                    cntFechaUnidadInicial.Enabled = True
+                End If
+
+                ' Debido al redondeo, los ejes no tienen
+                ' precisión 
+                cntNumeroDigitosPrecision.Enabled = False
+                cntFechaIntervalo.Enabled = False
+                cntFechaIncremento.Enabled = False
+
+            Case clsGrafico.enuTipo.gDoublePlotEstatico
+                If enuGrupoEjes = clsGrafico.enuGrupoEjes.gEjesX Then
+                    ' Deshabilitamos las propiedades del 
+                    ' eje de tipo 1D Point
+                    chkOrdenInverso.Visible = False
+                    cntNumeroUnidades.Enabled = False
+                    cntUnidadFinal.Enabled = False
+                    cntUnidadInicial.Enabled = False
+                    cntFechaUnidadInicial.Enabled = False
+                    txtTitulo.Enabled = False
+                Else
+                    cntUnidadFinal.Enabled = True
+                    cntUnidadInicial.Enabled = True
+                    cntFechaUnidadInicial.Enabled = True
+                End If
+
+                ' Debido al redondeo, los ejes no tienen
+                ' precisión 
+                cntNumeroDigitosPrecision.Enabled = False
+                cntFechaIntervalo.Enabled = False
+                cntFechaIncremento.Enabled = False
+
+            Case clsGrafico.enuTipo.gDoublePlotDinamico
+                If enuGrupoEjes = clsGrafico.enuGrupoEjes.gEjesX Then
+                    ' Deshabilitamos las propiedades del 
+                    ' eje de tipo 2DPoint
+                    chkOrdenInverso.Visible = False
+                    cntNumeroUnidades.Enabled = False
+                    cntUnidadFinal.Enabled = False
+                    cntUnidadInicial.Enabled = False
+                    cntFechaUnidadInicial.Enabled = False
+                    txtTitulo.Enabled = False
+                Else
+                    cntUnidadFinal.Enabled = True
+                    cntUnidadInicial.Enabled = True
+                    cntFechaUnidadInicial.Enabled = True
+                End If
+
+                ' Debido al redondeo, los ejes no tienen
+                ' precisión 
+                cntNumeroDigitosPrecision.Enabled = False
+                cntFechaIntervalo.Enabled = False
+                cntFechaIncremento.Enabled = False
+        End Select
 
         ' The combo lists are only filled here. The index-based properties below depend on that
         ' content, so this call has to stay in the constructor.
