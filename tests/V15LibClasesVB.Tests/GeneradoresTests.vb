@@ -1,3 +1,4 @@
+Imports System.Linq
 Imports V15_LibClasesVB
 
 ' Valores de los tres generadores de funciones a lo largo de sus periodos
@@ -54,15 +55,13 @@ Public Class GeneradoresTests
 
         ' Con el diálogo abierto: nuevo trapecio 0-2-4-6-8, A0 = 2, A1 = 10, sin periodo, y Aceptar
         AddHandler tmrDialogo.Tick, Sub()
-                                        For Each frmAbierto As Form In Application.OpenForms
-                                            Dim frmLineal = TryCast(frmAbierto, frmGeneradorFuncionesLinealPropiedades)
-                                            If frmLineal Is Nothing Then Continue For
-                                            tmrDialogo.Stop()
-                                            frmLineal.prot4 = 8 : frmLineal.prot3 = 6 : frmLineal.prot2 = 4 : frmLineal.prot1 = 2 : frmLineal.prot0 = 0
-                                            frmLineal.proA0 = 2 : frmLineal.proA1 = 10 : frmLineal.proCiclicoActivo = False
-                                            blnVista = CType(frmLineal.Controls("pbFuncionGrafico"), PictureBox).Image IsNot Nothing
-                                            CType(frmLineal.Controls("bAceptar"), Button).PerformClick()
-                                        Next
+                                        Dim frmLineal = Application.OpenForms.OfType(Of frmGeneradorFuncionesLinealPropiedades).FirstOrDefault
+                                        If frmLineal Is Nothing Then Exit Sub
+                                        tmrDialogo.Stop()
+                                        frmLineal.prot4 = 8 : frmLineal.prot3 = 6 : frmLineal.prot2 = 4 : frmLineal.prot1 = 2 : frmLineal.prot0 = 0
+                                        frmLineal.proA0 = 2 : frmLineal.proA1 = 10 : frmLineal.proCiclicoActivo = False
+                                        blnVista = CType(frmLineal.Controls("pbFuncionGrafico"), PictureBox).Image IsNot Nothing
+                                        CType(frmLineal.Controls("bAceptar"), Button).PerformClick()
                                     End Sub
         tmrDialogo.Start()
         clsGenerador.subPropiedades(New clsError)
