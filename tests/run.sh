@@ -13,4 +13,4 @@ if [ -z "$DISPLAY" ]; then
 fi
 export LANG=es_ES.UTF-8 MONO_IOMAP=all
 dotnet build Neuronas.sln -nologo -v q
-dotnet test Neuronas.sln --no-build -nologo
+dotnet test Neuronas.sln --no-build -nologo -m:1
