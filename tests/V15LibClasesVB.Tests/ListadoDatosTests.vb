@@ -17,26 +17,12 @@ Public Class ListadoDatosTests
         Return Nothing
     End Function
 
-    ' Carpeta de iconos ICO16000..053 (la ventana pone tres en su menú)
-    Private Shared Function strCarpetaIconos() As String
-        Dim strCarpeta As String = Path.Combine(Path.GetTempPath(), "Iconos_" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(strCarpeta)
-        Using bmp As New Bitmap(16, 16), ico As Icon = Icon.FromHandle(bmp.GetHicon())
-            For intIcono As Integer = 0 To 53
-                Using fs As New FileStream(Path.Combine(strCarpeta, "ICO16" & intIcono.ToString("000") & ".ICO"), FileMode.Create)
-                    ico.Save(fs)
-                End Using
-            Next
-        End Using
-        Return strCarpeta
-    End Function
-
     <Fact>
     Public Sub Listado_GraficoEstaticoDosTrazos_ColumnasPorTrazoYExportacionTexto()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("es-ES")
         Dim clsError As New clsError
         Dim frmContenedor As New Form With {.ClientSize = New Size(600, 400)}
-        Dim objGrafico As New clsGrafico(clsError, New clsImagenes(strCarpetaIconos(), New clsError), frmContenedor, clsGrafico.enuTipo.gEstatico, 0, 0, 1, 1, True)
+        Dim objGrafico As New clsGrafico(clsError, New clsImagenes(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Iconos"), New clsError), frmContenedor, clsGrafico.enuTipo.gEstatico, 0, 0, 1, 1, True)
         Dim strFichero As String = Path.Combine(Path.GetTempPath(), "Listado_" & Guid.NewGuid().ToString("N") & ".txt")
         Dim strCeldas(,) As String = Nothing
         Dim strTitulos() As String = Nothing
