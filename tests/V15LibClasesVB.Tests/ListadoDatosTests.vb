@@ -5,6 +5,10 @@ Imports System.Linq
 Imports System.Threading
 Imports V15_LibClasesVB
 
+' Las pruebas con ventanas de este proyecto no pueden ir a la vez en Mono (una conexión X, una lista de
+' ventanas abiertas y una de impresoras para todo el proceso): se ejecutan una tras otra
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' "Listado Datos" de un gráfico: frmGraficoListadoDatos sobre la hoja AxTTF160.AxF1Book (stubs/TTF160)
 Public Class ListadoDatosTests
 
@@ -62,8 +66,9 @@ Public Class ListadoDatosTests
                                             mnuTexto.PerformClick()
                                             frm.Close()
                                         End Sub)
-                    ElseIf intPaso = 1 AndAlso frm.AcceptButton IsNot Nothing Then
-                        ' El nombre propuesto por el código está en el combo del nombre
+                    ElseIf intPaso = 1 AndAlso frm.AcceptButton IsNot Nothing AndAlso
+                            frm.Controls.OfType(Of ComboBox).Any(Function(c) c.Text = "DatosTexto") Then
+                        ' Diálogo Guardar: el nombre propuesto por el código está en el combo del nombre
                         Dim cboNombre As ComboBox = frm.Controls.OfType(Of ComboBox).First(Function(c) c.Text = "DatosTexto")
                         intPaso = 2
                         cboNombre.Text = strFichero
