@@ -245,7 +245,7 @@ Public MustInherit Class clsDispositivo
         ' from it. A Nothing acquisition object fails here.
         _clsAdquisicion = clsAdquision
         _enuTipo = enuTipo
-        _enuNivelLog = V15_LibClasesVB.enuNivelLog.gSinFiltro
+        _enuNivelLog = V15_LibClasesVB.enuNivelLog.gAlto
         proInstModo = enuModo.gNormal
         ' The buffer is sized to the signal counts as they stand at construction time.
         _udtInstDatoBuffer.subReserva(_clsAdquisicion.proSenalesAnalogicasActivasNumero, _clsAdquisicion.proSenalesDigitalesActivasNumero)
@@ -257,7 +257,7 @@ Public MustInherit Class clsDispositivo
         _clsInstTimerUnidadTiempo.proRetardo = 1
         ' Only the unit-time timer is switched to MULTIPLE. The sample timer keeps its default
         ' mode.
-        _clsInstTimerUnidadTiempo.Mode = V15_LibClasesC.enuTimerModo.MULTIPLE
+        _clsInstTimerUnidadTiempo.Mode = V15_LibClasesC.enuTimerModo.gRepeticion
 
         _clsInstTimerMuestraAltaVelocidad = New System.Windows.Forms.Timer()
         ' A Windows Forms timer needs a positive interval and ticks on the UI message loop, so 1

@@ -10,6 +10,7 @@ Partial Public Class clsRecorreBuffer
     Private Const CONST_ERR_5 As String = "clsRecBuf-Acceso al método: subFijaMuestraInicial"
     Private Const CONST_ERR_6 As String = "clsRecBuf-Acceso al método: enuMuestraSiguiente"
     Private Const CONST_ERR_7 As String = "clsRecBuf-Acceso al método: subLibera"
+    Private Const CONST_ERR_8 As String = "clsRecBuf-Acceso al método: subLeeParametrosBuffer"
 
     ''' <summary>
     ''' Starting value for the running average before any line has been read.
@@ -22,6 +23,9 @@ Partial Public Class clsRecorreBuffer
     Public Enum enuEstadoLectura
         gNada = 0
         gFinBuffer = 1
+        ' Otras grafías de los programas
+        Parada = gFinBuffer
+        EstadoLecturaFin = gFinBuffer
     End Enum
 
     Private _strFicheroConfiguracion As String
@@ -192,16 +196,16 @@ Partial Public Class clsRecorreBuffer
         Dim sngResultado As Single
         Try
             Select Case _enuBufferEscalaTemporal
-                Case V15_LibClasesVB.enuEscalaTemporal.gSegundo
+                Case V15_LibClasesVB.enuEscalaTemporal.gSegundos
                     sngResultado = 1000
 
-                Case V15_LibClasesVB.enuEscalaTemporal.gMinuto
+                Case V15_LibClasesVB.enuEscalaTemporal.gMinutos
                     sngResultado = 60000
 
-                Case V15_LibClasesVB.enuEscalaTemporal.gHora
+                Case V15_LibClasesVB.enuEscalaTemporal.gHoras
                     sngResultado = 3600000
 
-                Case V15_LibClasesVB.enuEscalaTemporal.gDia
+                Case V15_LibClasesVB.enuEscalaTemporal.gDias
                     sngResultado = 86400000
 
             End Select
@@ -278,23 +282,22 @@ Partial Public Class clsRecorreBuffer
                 udtDatoBuffer.intTiempo = _strValores(0)
             End If
 
-            ' This overload reads count + 1 values in each group, and digital fields start at
-            ' count + 2. For example, with 2 analog inputs, fields 1 to 3 are analog and digital
-            ' starts at field 4. The arrays must hold count + 1 elements.
-            If _intNumeroEntradasAnalogicas <> -1 Then
+            ' Same fields as the other overload: with 2 analog inputs, fields 1 to 2 are analog
+            ' and digital starts at field 3. The arrays hold the channel counts.
+            If _intNumeroEntradasAnalogicas > 0 Then
                 intContador = 0
                 Do
                     udtDatoBuffer.sngValores(intContador) = CDbl(_strValores(intContador + 1))
                     intContador += 1
-                Loop While _intNumeroEntradasAnalogicas + 1 > intContador
+                Loop While _intNumeroEntradasAnalogicas > intContador
             End If
 
-            If _intNumeroEntradasDigitales <> -1 Then
+            If _intNumeroEntradasDigitales > 0 Then
                 intContador = 0
                 Do
-                    udtDatoBuffer.shtValores(intContador) = CInt(_strValores(intContador + _intNumeroEntradasAnalogicas + 2))
+                    udtDatoBuffer.shtValores(intContador) = CInt(_strValores(intContador + _intNumeroEntradasAnalogicas + 1))
                     intContador += 1
-                Loop While _intNumeroEntradasDigitales + 1 > intContador
+                Loop While _intNumeroEntradasDigitales > intContador
             End If
 
 
@@ -668,6 +671,58 @@ Partial Public Class clsRecorreBuffer
     End Function
 
 #Region "Parámetros lectura buffer"
+
+    ''' <summary>
+    ''' Lee la cabecera del .BUF (secciones General y Datos Finales) y, en demanda, la fecha de la
+    ''' primera línea de datos del .DAT
+    ''' </summary>
+    ''' <param name="clsError">Salida del error</param>
+    Private Sub subLeeParametrosBuffer(ByRef clsError As V15_LibClasesVB.clsError)
+        Dim strLinea As String
+
+        Try
+            _enuModo = CInt(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI("General", "Modo", _strFicheroConfiguracion))
+            _strBufferFechaInicioGrabacion = V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI("General", "Fecha", _strFicheroConfiguracion)
+            _dtmBufferFechaInicioGrabacion = dtmFechaTextoBuffer(_strBufferFechaInicioGrabacion)
+            _strBufferFechaFinGrabacion = V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI("Datos Finales", "Fin Grabación", _strFicheroConfiguracion)
+            _dtmBufferFechaFinGrabacion = dtmFechaTextoBuffer(_strBufferFechaFinGrabacion)
+            _enuBufferEscalaTemporal = CInt(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI("General", "Escala", _strFicheroConfiguracion))
+            Select Case _enuBufferEscalaTemporal
+                Case V15_LibClasesVB.enuEscalaTemporal.gSegundos : _strBufferEscalaTexto = "Segundos"
+                Case V15_LibClasesVB.enuEscalaTemporal.gMinutos : _strBufferEscalaTexto = "Minutos"
+                Case V15_LibClasesVB.enuEscalaTemporal.gHoras : _strBufferEscalaTexto = "Horas"
+                Case V15_LibClasesVB.enuEscalaTemporal.gDias : _strBufferEscalaTexto = "Días"
+                Case V15_LibClasesVB.enuEscalaTemporal.gUnidades : _strBufferEscalaTexto = "Unidades"
+            End Select
+            _intBufferEscalaNumeroMuestras = CInt(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI("General", "Número Muestras Escala", _strFicheroConfiguracion))
+            _intNumeroEntradasAnalogicas = CInt(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI("General", "Número Entradas Analógicas", _strFicheroConfiguracion))
+            _intNumeroEntradasDigitales = CInt(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI("General", "Número Entradas Digitales", _strFicheroConfiguracion))
+            _strComentarios = V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI("General", "Comentario", _strFicheroConfiguracion)
+
+            If _enuModo = clsAdquisicion.enuModo.gDemanda Then
+                ' Primera línea tras [Datos]; su campo 0 es la fecha de la primera muestra
+                Using srDatos As New IO.StreamReader(New IO.FileStream(_strFicheroDatos, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite))
+                    Do
+                        strLinea = srDatos.ReadLine()
+                    Loop Until strLinea Is Nothing OrElse strLinea.Trim.ToUpper = "[DATOS]"
+                    strLinea = srDatos.ReadLine()
+                End Using
+                _dtmDemaFechaPimerDato = strLinea.Substring(0, strLinea.IndexOf(";"))
+                _dtmDemaDiaPimerDato = _dtmDemaFechaPimerDato.Date
+            End If
+
+        Catch ex As Exception
+            clsError.subAnadeMensaje(CONST_ERR_8 & " " & ex.Message & " Fichero:" & _strFicheroConfiguracion)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Fecha de un texto yyyy_MM_dd_HH_mm_ss de la cabecera
+    ''' </summary>
+    Private Function dtmFechaTextoBuffer(ByVal strFecha As String) As Date
+        Return New Date(CInt(strFecha.Substring(0, 4)), CInt(strFecha.Substring(5, 2)), CInt(strFecha.Substring(8, 2)), _
+                        CInt(strFecha.Substring(11, 2)), CInt(strFecha.Substring(14, 2)), CInt(strFecha.Substring(17, 2)))
+    End Function
 
 
     Public ReadOnly Property proFicheroConfiguracion As String

@@ -64,8 +64,8 @@ Public Class frmHerramientasAccess
 
         ' Imagenes
         Me.tabControl.ImageList = clsImagenes.proListaImagenes16
-        Me.tabGrabacionAccess.ImageIndex = CInt(enuImagen16.gGrabacionAccess)
-        Me.tabAccessGrabacion.ImageIndex = CInt(enuImagen16.gAccessGrabacion)
+        Me.tabGrabacionAccess.ImageIndex = CInt(clsImagenes.enuIconos16.gDispGrabacion)
+        Me.tabAccessGrabacion.ImageIndex = CInt(clsImagenes.enuIconos16.gAccess)
 
         Me.cmdEjecutar.Enabled = False
 
@@ -255,7 +255,7 @@ Public Class frmHerramientasAccess
             ' With errors, the _DAT table stays without a _BUF table or GRABACIONES row.
             If Not clsError.proHayErrores Then
 
-                iuMensaje = New frmMensaje("Atención", "Proceso finalizado con éxito", frmMensaje.enuTiposMensajes.gInformacion)
+                iuMensaje = New frmMensaje("Atención", "Proceso finalizado con éxito", frmMensaje.enuTiposMensajes.gAceptar)
                 iuMensaje.ShowDialog(Me)
 
                 ' Creamos el fichero de cabeceras si no termina el proceso con error
@@ -476,7 +476,7 @@ Public Class frmHerramientasAccess
 
                 pgbActividad.Visible = False
                 lblActividad.Visible = False
-                Dim iuMensaje As New frmMensaje("Atención", "Proceso finalizado con éxito", frmMensaje.enuTiposMensajes.gInformacion)
+                Dim iuMensaje As New frmMensaje("Atención", "Proceso finalizado con éxito", frmMensaje.enuTiposMensajes.gAceptar)
                 iuMensaje.ShowDialog(Me)
 
             End If

@@ -81,16 +81,16 @@ Public Class frmHerramientasAnalisisDatos
             ' correction is offered only then; with errors, correction is skipped and the errors
             ' are shown below.
             If clsError1.proHayErrores = False Then
-                frmMsg = New V15_LibClasesVB.frmMensaje("Utilidad de Integridad", "¿Desea realizar la corrección?", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gMensajeAdvertencia)
+                frmMsg = New V15_LibClasesVB.frmMensaje("Utilidad de Integridad", "¿Desea realizar la corrección?", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptarCancelar)
                 If frmMsg.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     _clsHerramientasFicheroDatos.subIntegridadCorreccion(clsError1)
-                    frmMsg = New V15_LibClasesVB.frmMensaje("Utilidad de Integridad", "Ficheros Corregidos", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gMensajeInformacion)
+                    frmMsg = New V15_LibClasesVB.frmMensaje("Utilidad de Integridad", "Ficheros Corregidos", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptar)
                     frmMsg.ShowDialog()
                 End If
             End If
         Else
             ' A False result means the test found nothing to correct.
-            frmMsg = New V15_LibClasesVB.frmMensaje("Utilidad de Integridad", "Ficheros Correctos", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gMensajeInformacion)
+            frmMsg = New V15_LibClasesVB.frmMensaje("Utilidad de Integridad", "Ficheros Correctos", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptar)
             frmMsg.ShowDialog()
         End If
         ' Runs after either branch, so errors from the test or from the correction are reported.

@@ -364,7 +364,7 @@ Public Class frmHerramientasAnalisisDatosCompactarDatos
 
             Else
 
-                Dim frmMensaje As New V15_LibClasesVB.frmMensaje("Atención", "La compactación se ha realizado con éxito", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gInformacion)
+                Dim frmMensaje As New V15_LibClasesVB.frmMensaje("Atención", "La compactación se ha realizado con éxito", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptar)
                 frmMensaje.ShowDialog()
 
                 'Copiar el fichero .BUF

@@ -178,14 +178,14 @@ Public Class frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion
 
         'Inicializamos las imágenes y los iconos
         tlbBarraHerramientas.ImageList = _clsHerramientasFicheroDatos.proImagenes.proListaImagenes16
-        cmdSalir.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.Cerrar
-        cmdPrincipio.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.PrimerRegistro
-        cmdAtras.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.RetrocedeRegistro
-        cmdDelante.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.AvanzaRegistro
+        cmdSalir.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gCerrar
+        cmdPrincipio.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gAtrasX
+        cmdAtras.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gAtras
+        cmdDelante.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gIniciaX
         cmdBuscarSecuencia.Image = _clsHerramientasFicheroDatos.proImagenes.proImgIcono16( _
-                                   V15_LibClasesVB.clsImagenes.enuIconos16.IniciarHerramienta)
+                                   V15_LibClasesVB.clsImagenes.enuIconos16.gInica)
         cmdBuscar.Image = _clsHerramientasFicheroDatos.proImagenes.proImgIcono16( _
-                                   V15_LibClasesVB.clsImagenes.enuIconos16.Buscar16)
+                                   V15_LibClasesVB.clsImagenes.enuIconos16.gBuscar)
 
 
         'Establecemos la fecha a inicio de búsqueda
@@ -717,7 +717,7 @@ Public Class frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion
 
             frmMensaje = _
                 New V15_LibClasesVB.frmMensaje("Atención", "¿Desea sobreescribir los ficheros originales?", _
-                                                V15_LibClasesVB.frmMensaje.enuTiposMensajes.ConfirmacionCancelar)
+                                                V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptarCancelar)
 
             If frmMensaje.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 tmrActividad.Enabled = True
@@ -763,7 +763,7 @@ Public Class frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion
                 End If
             Else
                 frmMensaje = New V15_LibClasesVB.frmMensaje("Atención", "¿Desea Mantener los ficheros temporales?", _
-                                                            V15_LibClasesVB.frmMensaje.enuTiposMensajes.ConfirmacionCancelar)
+                                                            V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptarCancelar)
                 ' Keeping the temporary files only cleans X_TMP_BUS.DAT. The originals are
                 ' untouched with either answer.
                 If frmMensaje.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -1112,7 +1112,7 @@ Public Class frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion
             End Try
 
             frmMensaje = New V15_LibClasesVB.frmMensaje("Atención", "La comprobación de la secuencia se ha realizado con éxito", _
-                                                        V15_LibClasesVB.frmMensaje.enuTiposMensajes.Informacion)
+                                                        V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptar)
             frmMensaje.ShowDialog()
             ' Me.Close does not end this method. The lines below, FileClose included, still run
             ' after the Closed handler.
@@ -1200,7 +1200,7 @@ Public Class frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion
                 pgbActividad.Visible = False
                 tmrActividad.Enabled = False
                 frmMensaje = New V15_LibClasesVB.frmMensaje("Atención", "No se ha encontrado la muestra", _
-                                                            V15_LibClasesVB.frmMensaje.enuTiposMensajes.Informacion)
+                                                            V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptar)
                 frmMensaje.ShowDialog()
                 Call subBusquedaRegistroInicial(clsError)
                 Exit Do

@@ -155,6 +155,43 @@ Partial Public Class frmRecorreBufferGrabaciones
         End If
 
     End Function
+    ''' <summary>
+    ''' Llena el árbol con las grabaciones (.BUF) del directorio, por orden de nombre. Cada nodo
+    ''' muestra en 73 caracteres las fechas, el modo y la escala, seguidos del nombre del fichero.
+    ''' </summary>
+    Private Sub subGrabacionesDisponibles(ByRef clsError As clsError)
+        Dim strFicheros() As String
+        Dim strFichero As String
+        Dim clsErrorGrabacion As clsError
+        Dim clsRecorreBuffer As clsRecorreBuffer
+        Dim strTexto As String
+
+        Try
+            treeGrabaciones.Nodes.Clear()
+            treeGrabaciones.Nodes.Add("Grabaciones")
+            If System.IO.Directory.Exists(_strDirectorioDatos) Then
+                strFicheros = System.IO.Directory.GetFiles(_strDirectorioDatos, "*.BUF")
+                Array.Sort(strFicheros)
+                For Each strFichero In strFicheros
+                    strFichero = System.IO.Path.GetFileName(strFichero)
+                    clsErrorGrabacion = New clsError
+                    clsRecorreBuffer = New clsRecorreBuffer(_strDirectorioDatos & "\" & strFichero, clsErrorGrabacion, _clsImagenes)
+                    strTexto = clsRecorreBuffer.strFechaGrabaccion(clsErrorGrabacion) & " " & _
+                               clsRecorreBuffer.proModoTexto.PadRight(12) & clsRecorreBuffer.proEscalaTemporalTexto
+                    clsRecorreBuffer.subLibera()
+                    If clsErrorGrabacion.proHayErrores Then
+                        clsError.subAnadeMensaje(CONST_ERR_1 & strFichero & ": " & clsErrorGrabacion.proTextoMensajes)
+                    Else
+                        treeGrabaciones.Nodes(0).Nodes.Add(strTexto.PadRight(73).Substring(0, 73) & strFichero)
+                    End If
+                Next
+            End If
+            treeGrabaciones.Nodes(0).Expand()
+        Catch ex As Exception
+            clsError.subAnadeMensaje(CONST_ERR_1 & ex.Message)
+        End Try
+
+    End Sub
     Private Sub subBorrarGrabacion()
 
         ' A fresh clsError is used for each deletion. It serves both the refresh and the error
@@ -171,7 +208,7 @@ Partial Public Class frmRecorreBufferGrabaciones
             If strFichero = "" Then
                 Exit Sub
             End If
-            frmMensaje = New frmMensaje("Borrado de grabación", "¿Desea borrar el archivo: " & strFichero & "?", frmMensaje.enuTiposMensajes.g_cteAceptarCancelar)
+            frmMensaje = New frmMensaje("Borrado de grabación", "¿Desea borrar el archivo: " & strFichero & "?", frmMensaje.enuTiposMensajes.gAceptarCancelar)
 
             If frmMensaje.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 
