@@ -1,0 +1,108 @@
+Imports System.IO
+Imports System.Linq
+Imports System.Reflection
+Imports V15_LibClasesVB
+Imports V15_LibreriaDispositivos
+
+' Herramientas de análisis y de Access sobre grabaciones hechas por el programa, por el código de
+' sus ventanas
+<Collection("Grabaciones")>
+Public Class HerramientasTests
+
+    ' Acepta los mensajes modales con que terminan las herramientas
+    Private Shared Function tmrAceptaMensajes() As Timer
+        Dim tmrMensajes As New Timer With {.Interval = 100}
+        AddHandler tmrMensajes.Tick, Sub()
+                                         For Each frmAbierto As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                             If TypeOf frmAbierto Is frmMensaje Then frmAbierto.DialogResult = DialogResult.OK
+                                         Next
+                                     End Sub
+        tmrMensajes.Start()
+        Return tmrMensajes
+    End Function
+
+    ' Ejecuta un procedimiento privado de la ventana con un clsError, como sus botones
+    Private Shared Function clsEjecuta(frmVentana As Form, strMetodo As String, Optional blnConError As Boolean = True) As clsError
+        Dim clsError As New clsError
+        Dim tmrMensajes As Timer = tmrAceptaMensajes()
+        Dim objArgumentos() As Object = If(blnConError, New Object() {clsError}, New Object() {Nothing, EventArgs.Empty})
+        frmVentana.GetType().GetMethod(strMetodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmVentana, objArgumentos)
+        tmrMensajes.Dispose()
+        Return clsError
+    End Function
+
+    Private Shared Sub subTexto(frmVentana As Form, strControl As String, strTexto As String)
+        frmVentana.Controls.Find(strControl, True)(0).Text = strTexto
+    End Sub
+
+    ' Lee todas las muestras de una grabación de demanda
+    Private Shared Function lstMuestras(strFichero As String, clsError As clsError) As List(Of String)
+        Dim lstLeidas As New List(Of String)
+        Dim udtDato As New clsAdquisicion.udtDatoBuffer
+        Dim clsRecorre As New clsRecorreBuffer(strFichero, clsError, Nothing)
+        udtDato.subReserva(clsRecorre.proNumeroEntradasAnalogicas, clsRecorre.proNumeroEntradasDigitales)
+        clsRecorre.enuDemaFijaIniciofichero(clsError)
+        Do
+            clsRecorre.subLeeDatoBuffer(clsError, udtDato)
+            lstLeidas.Add(clsRecorre.strEscribeDatoBufferCadena(clsError, udtDato))
+        Loop Until clsRecorre.enuMuestraSiguiente(clsError) = clsRecorreBuffer.enuEstadoLectura.gFinBuffer
+        clsRecorre.subLibera()
+        Return lstLeidas
+    End Function
+
+    <Fact>
+    Public Sub Compactacion_Demanda_MediaPorPeriodoElegido()
+        ' Una muestra por minuto de 10:00 a 10:20: el canal 0 vale 2, 4, 6 y 8 en cada tramo de 5 minutos
+        Dim udtMuestras As New List(Of clsAdquisicion.udtDatoBuffer)
+        For intMinuto As Integer = 0 To 20
+            udtMuestras.Add(GrabacionTests.udtMuestra(#1/29/2024 10:00:00 AM#.AddMinutes(intMinuto), 0, 2 * (1 + (Math.Max(intMinuto, 1) - 1) \ 5), 1, 0))
+        Next
+        Dim strFichero As String = GrabacionTests.strGraba(GrabacionTests.strCarpeta(), clsAdquisicion.enuModo.gDemanda, udtMuestras.ToArray(), True)
+        Dim clsError As New clsError
+        Dim clsHerramientas As New clsHerramientasFicheroDatos(strFichero, "", Nothing)
+
+        Dim frmCompacta As New frmHerramientasAnalisisDatosCompactarDatos(clsError, clsHerramientas)
+        subTexto(frmCompacta, "txtSalidaPeriodo", "5")
+        clsEjecuta(frmCompacta, "cmdCompacta_Click", False)
+        frmCompacta.Dispose()
+
+        Dim lstCompactadas As List(Of String) = lstMuestras(strFichero.Replace(".BUF", "_TMP_COM.BUF"), clsError)
+        Assert.Equal({"29/01/2024 10:05:00;2;1;0;", "29/01/2024 10:10:00;4;1;0;", "29/01/2024 10:15:00;6;1;0;", "29/01/2024 10:20:00;8;1;0;"}, lstCompactadas)
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+    End Sub
+
+    <Fact>
+    Public Sub Access_GrabacionABaseDeDatosYVuelta_MismaCabeceraYMuestras()
+        Dim udtMuestras() As clsAdquisicion.udtDatoBuffer = {GrabacionTests.udtMuestra(#1/29/2024 10:16:00 AM#, 0, 1.5, 2.25, 3), GrabacionTests.udtMuestra(#1/29/2024 10:17:00 AM#, 0, 1.6, 2.2, 4)}
+        Dim strFichero As String = GrabacionTests.strGraba(GrabacionTests.strCarpeta(), clsAdquisicion.enuModo.gDemanda, udtMuestras, True)
+        Dim strDirectorio As String = strFichero.Substring(0, strFichero.LastIndexOf("\"))
+        Dim strPlantillas As String = AppDomain.CurrentDomain.BaseDirectory & "Plantillas"
+        Dim clsImagenes As New clsImagenes(strDirectorio, New clsError)
+        Dim clsError As New clsError
+        Dim clsHerramientas As New clsHerramientasFicheroDatos(strDirectorio, Path.GetFileName(strFichero.Replace("\", "/")), strPlantillas, clsImagenes)
+        Dim frmAccess As New frmHerramientasAccess(clsError, clsHerramientas, clsImagenes)
+
+        ' Pestaña Grabación->Access, con los nombres que propone cmdFicheroDatos_Click
+        subTexto(frmAccess, "txtOrigenGrabacion", "2024_01_29_10_15_00_BufferMotor")
+        subTexto(frmAccess, "txtDestinoDB", "2024_01_29_10_15_00_BufferMotor_TMP_ACC")
+        clsError = clsEjecuta(frmAccess, "subGrabacionAccess")
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        ' Pestaña Access->Grabación hacia otra grabación
+        subTexto(frmAccess, "txtOrigenBD", "2024_01_29_10_15_00_BufferMotor_TMP_ACC")
+        subTexto(frmAccess, "txtDestinoGrabacion", "Vuelta")
+        clsError = clsEjecuta(frmAccess, "subAccessGrabacion")
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        frmAccess.Dispose()
+
+        Dim clsOriginal As New clsRecorreBuffer(strFichero, clsError, Nothing)
+        Dim clsVuelta As New clsRecorreBuffer(strDirectorio & "\Vuelta.BUF", clsError, Nothing)
+        For Each strPropiedad As String In {"proModo", "proFechaInicioGrabacion", "proFechaFinGrabacion", "proEscalaTemporal", "proNumeroMuestras", "proNumeroEntradasAnalogicas", "proNumeroEntradasDigitales"}
+            Assert.Equal(CallByName(clsOriginal, strPropiedad, CallType.Get), CallByName(clsVuelta, strPropiedad, CallType.Get))
+        Next
+        clsOriginal.subLibera()
+        clsVuelta.subLibera()
+        Assert.Equal(lstMuestras(strFichero, clsError), lstMuestras(strDirectorio & "\Vuelta.BUF", clsError))
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+    End Sub
+
+End Class
