@@ -2,7 +2,6 @@ Option Explicit On
 Option Strict On
 
 Imports V15_LibClasesC.ClsString
-Imports System.ComponentModel.INotifyPropertyChanged
 Imports V15_LibClasesC.ClsDecodificador_Fanuc
 Imports V15_LibClasesC.ClsFallosFanuc
 

@@ -42,8 +42,8 @@ Public Class frmDispositivoSeriePropiedades
         tabGeneral.TabPages(2).ImageIndex = 2
         'Icono del menú del árbol de eventos:
         treDemDemanda.ImageList = _clsAdquisicion.proImagenes.proListaImagenes16
-        mnuIniciar.Image = _clsAdquisicion.proImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.cr16_accion_play)
-        mnuParar.Image = _clsAdquisicion.proImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.cr16_accion_stop)
+        mnuIniciar.Image = _clsAdquisicion.proImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gInica)
+        mnuParar.Image = _clsAdquisicion.proImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gPara)
         '--------------------------------------------------------------------------------------------
         'COMPONENTES ESPECÍFICOS DEL FORMULARIO:-----------------------------------------------------
         'Valores iniciales de los componentes del modo General-General:
@@ -287,7 +287,7 @@ Public Class frmDispositivoSeriePropiedades
             'En este caso no se puede parar porque es la solicitud de datos
             frmMensaje = New V15_LibClasesVB.frmMensaje(CONST_ERR_2, _
                                                         "La primera tarea es para el próximo dato y no se puede parar", _
-                                                        V15_LibClasesVB.frmMensaje.enuTiposMensajes.Atencion)
+                                                        V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptar)
             frmMensaje.ShowDialog(Me)
         Else
             treDemDemanda.SelectedNode.Text = strDemaCreaTextoNodo(shtDemaIdEvento(strRuta), _

@@ -97,16 +97,16 @@ Public Class frmDispositivoSerieTest
 
         ' Ajusta las barras de herramientas
         mnuArcSalir.Image = clsDispositivoSerie.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gSalir)
-        mnuTestInicia.Image = clsDispositivoSerie.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gBotonEjecutaCon)
-        mnuTestPara.Image = clsDispositivoSerie.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gBotonEjecutaSin)
+        mnuTestInicia.Image = clsDispositivoSerie.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gInica)
+        mnuTestPara.Image = clsDispositivoSerie.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gPara)
 
         ' The ImageList must be set before the ImageIndex values below refer into it. The same
         ' enuIconos16 values index both proImgIcono16 and this list.
         tsBarraHerramientas.ImageList = clsDispositivoSerie.proAdquisicion.proImagenes.proListaImagenes16
         tsbSalir.ImageIndex = clsImagenes.enuIconos16.gSalir
-        tsbEjecucionInicia.ImageIndex = clsImagenes.enuIconos16.gBotonEjecutaCon
-        tsbEjecucionPara.ImageIndex = clsImagenes.enuIconos16.gBotonEjecutaSin
-        tsbVisualizaPropiedades.ImageIndex = clsImagenes.enuIconos16.gBotonPropiedades
+        tsbEjecucionInicia.ImageIndex = clsImagenes.enuIconos16.gInica
+        tsbEjecucionPara.ImageIndex = clsImagenes.enuIconos16.gPara
+        tsbVisualizaPropiedades.ImageIndex = clsImagenes.enuIconos16.gPropiedades
 
         ' Coloca el grafo y los controles en la posicion predeterminada.
         subAjustaValoresCombos(clsError)
@@ -373,7 +373,7 @@ Public Class frmDispositivoSerieTest
         '
 
         ' Crea el grafico donde visualiza los datos
-        _clsGrafico = New clsGrafico(clsError, _clsDispositivoSerie.proAdquisicion.proImagenes, pGrafico, clsGrafico.enuTipo.g2D, 0, 0, 1, 1, True)
+        _clsGrafico = New clsGrafico(clsError, _clsDispositivoSerie.proAdquisicion.proImagenes, pGrafico, clsGrafico.enuTipo.gDinamico, 0, 0, 1, 1, True)
 
         With _clsGrafico
             .proTitulo = " "
@@ -386,38 +386,38 @@ Public Class frmDispositivoSerieTest
             .proPintadoZonaTrazosMarcoColor = Color.White
 
             ' Ajusta el eje X
-            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gX, 0) = CShort(cntEscalaTemporal.strIdSelecionado)
-            .proEjeTitulo(clsGrafico.enuGrupoEjes.gX, 0) = cntEscalaTemporal.proTextoItem
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gX, 0) = 0
-            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gX, 0) = Color.White
-            .proEjeFondoColor(clsGrafico.enuGrupoEjes.gX, 0) = Color.Black
-            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gX, 0) = Color.White
-            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gX, 0) = Color.White
-            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gX, 0) = True
-            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gX, 0) = clsGraficoEje.enuGridTipo.gPuntos
-            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gX, 0) = Color.White
-            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gX, 0) = False
-            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gX, 0) = clsGraficoEje.enuGridTipo.gPuntos
+            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = CShort(cntEscalaTemporal.strIdSelecionado)
+            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesX, 0) = cntEscalaTemporal.proTextoItem
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX, 0) = 0
+            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = Color.White
+            .proEjeFondoColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = Color.Black
+            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjesX, 0) = Color.White
+            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = Color.White
+            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesX, 0) = True
+            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = Color.White
+            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesX, 0) = False
+            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
 
             ' Ajusta el eje Y
-            .proEjeTitulo(clsGrafico.enuGrupoEjes.gY, 0) = "Voltaje"
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gY, 0) = 0.0
-            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gY, 0) = 5
-            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gY, 0) = 5
-            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gY, 0) = Color.White
-            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gY, 0) = Color.White
-            .proEjeUnidadesVisible(clsGrafico.enuGrupoEjes.gY, 0) = True
-            .proEjeFondoColor(clsGrafico.enuGrupoEjes.gY, 0) = Color.Black
-            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gY, 0) = Color.White
-            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gY, 0) = 5
-            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gY, 0) = True
-            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gY, 0) = clsGraficoEje.enuGridTipo.gPuntos
-            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gY, 0) = Color.White
-            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gY, 0) = False
-            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gY, 0) = clsGraficoEje.enuGridTipo.gPuntos
+            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesY, 0) = "Voltaje"
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 0) = 0.0
+            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesY, 0) = 5
+            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 0) = 5
+            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.White
+            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.White
+            .proEjeUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = True
+            .proEjeFondoColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.Black
+            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.White
+            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 0) = 5
+            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = True
+            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.White
+            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = False
+            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
 
             ' Crea un trazo por defecto
-            .subTrazoAnade(clsError, clrNumeroColor(enuColores.gVerde), clsGraficoTrazo.enuTipo.gLineasTodas, clrNumeroColor(enuColores.gVerde), True, 5, 1, 1, True, clsGrafico.enuDatosInstantaneosPosicion.gDerecha)
+            .subTrazoAnade(clsError, clrNumeroColor(enuColores.gGREEN), clsGraficoTrazo.enuTipo.gLinea, clrNumeroColor(enuColores.gGREEN), True, 5, 1, 1, True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorDerecha)
 
             ' Pinta los grafos
             .subPintaActualiza(clsError)
@@ -627,13 +627,13 @@ Public Class frmDispositivoSerieTest
             For shtIndice = CONST_VALOR_0 To _shtNumeroTrazos - 1
 
                 ' Crea los trazos
-                .subTrazoAnade(clsError, clrNumeroColor(shtIndice), clsGraficoTrazo.enuTipo.gLineasTodas, clrNumeroColor(shtIndice), True, 5, 2, 1, True, clsGrafico.enuDatosInstantaneosPosicion.gDerecha)
+                .subTrazoAnade(clsError, clrNumeroColor(shtIndice), clsGraficoTrazo.enuTipo.gLinea, clrNumeroColor(shtIndice), True, 5, 2, 1, True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorDerecha)
             Next
 
             '   Ajusta el buffer
             .proBufferMuestrasUnidad = CShort(cntMuestras.strIdSelecionado)
             ' La escala se supone que vamos a reflejar cinco minutos
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gX) = 0
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX) = 0
             ' Inicializa el buffer
             .subBufferInicializa(clsError)
             ' Pinta los grafos

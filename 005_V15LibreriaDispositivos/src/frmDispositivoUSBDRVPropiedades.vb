@@ -25,13 +25,13 @@ Public Class frmDispositivoUSBDRVPropiedades
         _clsAdquisicion = clsAdquisicion
 
         tabGeneral.ImageList = clsAdquisicion.proImagenes.proListaImagenes32
-        tabGeneral.TabPages(0).ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos32.kAccessories
-        tabGeneral.TabPages(1).ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos32.kCountryFlags
-        tabGeneral.TabPages(2).ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos32.kDeviceChip
+        tabGeneral.TabPages(0).ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos32.gModoGeneral
+        tabGeneral.TabPages(1).ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos32.gModoInstantaneo
+        tabGeneral.TabPages(2).ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos32.gModoDemanda
 
         treDemDemanda.ImageList = clsAdquisicion.proImagenes.proListaImagenes16
-        mnuIniciar.Image = _clsAdquisicion.proImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.BotoneraVerde)
-        mnuParar.Image = _clsAdquisicion.proImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.BotoneraRoja)
+        mnuIniciar.Image = _clsAdquisicion.proImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gInica)
+        mnuParar.Image = _clsAdquisicion.proImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gPara)
 
         ' Se coloca la informacion
         subGeneralValoresComponentes()
@@ -223,8 +223,8 @@ Public Class frmDispositivoUSBDRVPropiedades
 
         nodNodo = New System.Windows.Forms.TreeNode
         nodNodo.Text = "Eventos"
-        nodNodo.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.CajaAbierto
-        nodNodo.SelectedImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.CajaAbierto
+        nodNodo.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gCarpeta
+        nodNodo.SelectedImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gCarpeta
         treDemDemanda.Nodes.Add(nodNodo)
 
         For shtEvento = 0 To _udtEventos.Length - 1
@@ -237,11 +237,11 @@ Public Class frmDispositivoUSBDRVPropiedades
                                                 _udtEventos(shtEvento).blnActivo, _
                                                  _udtEventos(shtEvento).btyDatosComando)
             If _udtEventos(shtEvento).blnActivo = True Then
-                nodNodo.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.BotoneraVerde
-                nodNodo.SelectedImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.BotoneraVerde
+                nodNodo.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gInica
+                nodNodo.SelectedImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gInica
             Else
-                nodNodo.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.BotoneraRoja
-                nodNodo.SelectedImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.BotoneraRoja
+                nodNodo.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gPara
+                nodNodo.SelectedImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gPara
             End If
             treDemDemanda.Nodes(0).Nodes.Add(nodNodo)
 
@@ -350,8 +350,8 @@ Public Class frmDispositivoUSBDRVPropiedades
                                                                shtDemaPeriodoEvento(strPath),
                                                                True,
                                                                bytDemaDatosEvento(strPath))
-        treDemDemanda.SelectedNode.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.BotoneraVerde
-        treDemDemanda.SelectedNode.SelectedImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.BotoneraVerde
+        treDemDemanda.SelectedNode.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gInica
+        treDemDemanda.SelectedNode.SelectedImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gInica
 
         mnuIniciar.Enabled = False
         ' Menu items are toggled here so they match the new state without the node being selected
@@ -368,7 +368,7 @@ Public Class frmDispositivoUSBDRVPropiedades
         ' Event 0 cannot be stopped. Starting, stopping and editing only rewrite the node text;
         ' nothing reaches _udtEventos until Aceptar.
         If shtDemaIdEvento(strPath) = 0 Then
-            Dim frmMensaje As New V15_LibClasesVB.frmMensaje(CONST_ERR_2, "La primera tarea es para el próximo dato y no se puede parar", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gError)
+            Dim frmMensaje As New V15_LibClasesVB.frmMensaje(CONST_ERR_2, "La primera tarea es para el próximo dato y no se puede parar", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptar)
             frmMensaje.ShowDialog(Me)
             Exit Sub
         End If
@@ -379,8 +379,8 @@ Public Class frmDispositivoUSBDRVPropiedades
                                                                shtDemaPeriodoEvento(strPath),
                                                                False,
                                                                bytDemaDatosEvento(strPath))
-        treDemDemanda.SelectedNode.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.BotoneraRoja
-        treDemDemanda.SelectedNode.SelectedImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.BotoneraRoja
+        treDemDemanda.SelectedNode.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gPara
+        treDemDemanda.SelectedNode.SelectedImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gPara
 
 
         mnuIniciar.Enabled = True
@@ -547,22 +547,22 @@ Public Class frmDispositivoUSBDRVPropiedades
 
         Set(ByVal Value As clsDispositivo.enuPropiedadesPermisos)
             Select Case Value
-                Case clsDispositivo.enuPropiedadesPermisos.gCompletoDemanda
+                Case clsDispositivo.enuPropiedadesPermisos.gDemanda
                     tabGeneral.Enabled = True
                     tabModoDemanda.Enabled = True
                     tabModoInstantaneo.Enabled = False
 
-                Case clsDispositivo.enuPropiedadesPermisos.gLecturaSoloLectura
+                Case clsDispositivo.enuPropiedadesPermisos.gGenerales
                     tabGeneral.Enabled = True
                     tabModoDemanda.Enabled = False
                     tabModoInstantaneo.Enabled = False
 
-                Case clsDispositivo.enuPropiedadesPermisos.gLecturaSoloInstantaneo
+                Case clsDispositivo.enuPropiedadesPermisos.gInstantaneo
                     tabGeneral.Enabled = True
                     tabModoDemanda.Enabled = False
                     tabModoInstantaneo.Enabled = True
                 ' No permissions leaves the tabs as they already are.
-                Case clsDispositivo.enuPropiedadesPermisos.gSinPermisos
+                Case clsDispositivo.enuPropiedadesPermisos.gSinLimitacion
 
             End Select
         End Set

@@ -24,13 +24,13 @@ Partial Public Class frmDispositivoUSBDRVTest
         lblDispositivoUSBHardware.Text = _clsDispositivoUSBDRV.proHardwareTexto
 
         mnuArcSalir.Image = _clsDispositivoUSBDRV.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gCancelar)
-        mnuTestInicia.Image = _clsDispositivoUSBDRV.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gEjecuta)
-        mnuTestPara.Image = _clsDispositivoUSBDRV.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gParar)
+        mnuTestInicia.Image = _clsDispositivoUSBDRV.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gInica)
+        mnuTestPara.Image = _clsDispositivoUSBDRV.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gPara)
 
         tsBarraHerramientas.ImageList = _clsDispositivoUSBDRV.proAdquisicion.proImagenes.proListaImagenes16
         tsbSalir.ImageIndex = clsImagenes.enuIconos16.gCancelar
-        tsbEjecucionInicia.ImageIndex = clsImagenes.enuIconos16.gEjecuta
-        tsbEjecucionPara.ImageIndex = clsImagenes.enuIconos16.gParar
+        tsbEjecucionInicia.ImageIndex = clsImagenes.enuIconos16.gInica
+        tsbEjecucionPara.ImageIndex = clsImagenes.enuIconos16.gPara
         tsbVisualizaPropiedades.ImageIndex = clsImagenes.enuIconos16.gPropiedades
 
         Call subAjustaValoresCombos(clsError)
@@ -267,7 +267,7 @@ Partial Public Class frmDispositivoUSBDRVTest
     ''' traces replace the initial one in subVisualizacionCreaTrazos.
     ''' </summary>
     Private Sub subVisualizacionCreaGrafico(ByRef clsError As clsError)
-        _clsGrafico = New clsGrafico(clsError, _clsDispositivoUSBDRV.proAdquisicion.proImagenes, pGrafico, clsGrafico.enuTipo.gDibujoLibre, 0, 0, 1, 1, True)
+        _clsGrafico = New clsGrafico(clsError, _clsDispositivoUSBDRV.proAdquisicion.proImagenes, pGrafico, clsGrafico.enuTipo.gDinamico, 0, 0, 1, 1, True)
         With _clsGrafico
             .proTitulo = " "
             .proTrazoGuardaValores = False
@@ -281,37 +281,37 @@ Partial Public Class frmDispositivoUSBDRVTest
             .proPintadoZonaTrazosMarcoColor = System.Drawing.Color.White
 
             ' The X axis takes its scale type and title from the time-scale selection.
-            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjeX, 0) = CShort(cntEscalaTemporal.strIdSelecionado)
-            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjeX, 0) = cntEscalaTemporal.proTextoItem
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjeX, 0) = 0
-            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjeX, 0) = System.Drawing.Color.White
-            .proEjeFondoColor(clsGrafico.enuGrupoEjes.gEjeX, 0) = System.Drawing.Color.Black
-            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjeX, 0) = System.Drawing.Color.White
-            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjeX, 0) = System.Drawing.Color.White
-            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjeX, 0) = True
-            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjeX, 0) = clsGraficoEje.enuGridTipo.gDiscontinua
-            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjeX, 0) = System.Drawing.Color.White
-            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjeX, 0) = False
-            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjeX, 0) = clsGraficoEje.enuGridTipo.gDiscontinua
+            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = CShort(cntEscalaTemporal.strIdSelecionado)
+            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesX, 0) = cntEscalaTemporal.proTextoItem
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX, 0) = 0
+            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = System.Drawing.Color.White
+            .proEjeFondoColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = System.Drawing.Color.Black
+            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjesX, 0) = System.Drawing.Color.White
+            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = System.Drawing.Color.White
+            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesX, 0) = True
+            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = System.Drawing.Color.White
+            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesX, 0) = False
+            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
 
-            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjeY, 0) = "Voltaje"
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjeY, 0) = 0
-            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjeY, 0) = 5
-            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjeY, 0) = 5
-            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjeY, 0) = System.Drawing.Color.White
-            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjeY, 0) = System.Drawing.Color.White
-            .proEjeUnidadesVisible(clsGrafico.enuGrupoEjes.gEjeY, 0) = True
-            .proEjeFondoColor(clsGrafico.enuGrupoEjes.gEjeY, 0) = System.Drawing.Color.Black
-            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjeY, 0) = System.Drawing.Color.White
-            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjeY, 0) = 5
-            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjeY, 0) = True
-            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjeY, 0) = clsGraficoEje.enuGridTipo.gDiscontinua
-            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjeY, 0) = System.Drawing.Color.White
-            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjeY, 0) = False
-            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjeY, 0) = clsGraficoEje.enuGridTipo.gDiscontinua
+            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesY, 0) = "Voltaje"
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 0) = 0
+            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesY, 0) = 5
+            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 0) = 5
+            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjesY, 0) = System.Drawing.Color.White
+            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = System.Drawing.Color.White
+            .proEjeUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = True
+            .proEjeFondoColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = System.Drawing.Color.Black
+            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = System.Drawing.Color.White
+            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 0) = 5
+            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = True
+            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = System.Drawing.Color.White
+            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = False
+            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
 
             ' This single yellow trace is only shown until a run creates one trace per channel.
-            Call .subTrazoAnade(clsError, clrNumeroColor(enuColores.gAmarillo), clsGraficoTrazo.enuTipo.gPinta, clrNumeroColor(enuColores.gAmarillo), True, 5, 1.0, 1.0, True, clsGrafico.enuDatosInstantaneosPosicion.gSuperiorIzquierda)
+            Call .subTrazoAnade(clsError, clrNumeroColor(enuColores.gYELLOW), clsGraficoTrazo.enuTipo.gLinea, clrNumeroColor(enuColores.gYELLOW), True, 5, 1.0, 1.0, True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorIzquierda)
 
             Call .subPintaActualiza(clsError)
         End With
@@ -352,12 +352,12 @@ Partial Public Class frmDispositivoUSBDRVTest
             ' failure of the trace creation that follows.
             Call clsError.subBorraMensajesError()
             For intIndice = 0 To _shtNumeroTrazos - 1 Step 1
-                Call .subTrazoAnade(clsError, clrNumeroColor(intIndice), clsGraficoTrazo.enuTipo.gPinta, clrNumeroColor(intIndice), True, 5, 2, 1.0, True, clsGrafico.enuDatosInstantaneosPosicion.gSuperiorIzquierda)
+                Call .subTrazoAnade(clsError, clrNumeroColor(intIndice), clsGraficoTrazo.enuTipo.gLinea, clrNumeroColor(intIndice), True, 5, 2, 1.0, True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorIzquierda)
             Next intIndice
             ' Samples per unit come from the sample-count selection, and the buffer is
             ' reinitialised after the traces are rebuilt.
             .proBufferMuestrasUnidad = CShort(cntMuestras.strIdSelecionado)
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjeX) = 0
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX) = 0
 
             Call .subBufferInicializa(clsError)
             Call .subPintaActualiza(clsError)
