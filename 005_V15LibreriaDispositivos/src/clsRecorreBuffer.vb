@@ -485,9 +485,8 @@ Partial Public Class clsRecorreBuffer
                 _strUltimaLineaFicheroLeida = strLineaFicheroBuffer(clsError)
             Loop While _strUltimaLineaFicheroLeida.Trim.ToUpper <> "[DATOS]"
 
-            ' Leaves the first data line as the last line read, ready for subLeeDatoBuffer. The
-            ' function returns gNada in every case.
-            _strUltimaLineaFicheroLeida = strLineaFicheroBuffer(clsError)
+            ' Leaves "[Datos]" as the last line read, so the callers' enuMuestraSiguiente reads the
+            ' first data line. The function returns gNada in every case.
 
 
         Catch ex As Exception

@@ -940,9 +940,10 @@ Public Class frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion
             ' with Append so earlier lines are kept. The file is closed at the end of every click.
             FileOpen(intFichero, _clsHerramientasFicheroDatos.proDirectorioDatos + "\" + _
                     _strFicheroDestino + ".DAT", OpenMode.Output)
-            ' "[Datos]" is the first pending line, so it becomes the first line written.
+            ' "[Datos]" is written first and the first record is the first pending line.
             ' "[/Datos]" closes the file when the end is reached.
-            _strLineasAnteriores(0) = "[Datos]"
+            PrintLine(intFichero, "[Datos]")
+            _strLineasAnteriores(0) = _clsRecorreBuffer.proUltimaLineaFicheroLeida
             ' The interval box stays locked from now on, because the expected dates kept in the
             ' Static locals were built with it.
             txtMinutosGrabacion.Enabled = False

@@ -2,7 +2,7 @@ Imports System.IO
 Imports V15_LibClasesVB
 Imports V15_LibreriaDispositivos
 
-' Grabaciones escritas con los escritores de clsDispositivo, leídas por clsRecorreBuffer y
+' Grabaciones escritas con los escritores del programa, leídas por clsRecorreBuffer y
 ' reproducidas por clsDispositivoGrabacion como lo hace Hamster
 <Collection("Grabaciones")>
 Public Class GrabacionTests
@@ -28,9 +28,9 @@ Public Class GrabacionTests
     ' Graba con un dispositivo de 2 entradas analógicas y 1 digital; devuelve la ruta del .BUF
     Friend Shared Function strGraba(strCarpetaDatos As String, enuModo As clsAdquisicion.enuModo, udtMuestras() As clsAdquisicion.udtDatoBuffer, blnCierra As Boolean) As String
         Dim clsError As New clsError
-        Dim clsAdquisicion As New clsAdquisicion(strCarpetaDatos, strCarpetaDatos & "\GrabacionesBuffer", strCarpetaDatos & "\Log", strCarpetaDatos, 2, 1, enuNivelLog.gNinguno, clsError, Nothing)
-        clsAdquisicion.proModo = enuModo
-        Dim clsDispositivo As New clsDispositivoPrueba(clsAdquisicion)
+        Dim clsAdq As New clsAdquisicion(strCarpetaDatos, strCarpetaDatos & "\GrabacionesBuffer", strCarpetaDatos & "\Log", strCarpetaDatos, 2, 1, enuNivelLog.gNinguno, clsError, Nothing)
+        clsAdq.proModo = enuModo
+        Dim clsDispositivo As New clsDispositivoPrueba(clsAdq)
         Dim strFichero As String = strCarpetaDatos & "\GrabacionesBuffer\2024_01_29_10_15_00_BufferMotor.BUF"
         clsDispositivo.subGraba(clsError, strFichero, udtMuestras, blnCierra)
         Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
@@ -84,10 +84,10 @@ Public Class GrabacionTests
         Dim strCarpetaDatos As String = strCarpeta()
         Dim strFichero As String = strGraba(strCarpetaDatos, clsAdquisicion.enuModo.gDemanda, udtMuestras, True)
         Dim clsError As New clsError
-        Dim clsAdquisicion As New clsAdquisicion(strCarpetaDatos, strCarpetaDatos & "\GrabacionesBuffer", strCarpetaDatos & "\Log", strCarpetaDatos, 6, 6, enuNivelLog.gNinguno, clsError, Nothing)
-        clsAdquisicion.subDispositivoAnade(clsError, New clsDispositivoGrabacion(clsAdquisicion))
-        clsAdquisicion.proDispositivoActualFijaId = clsAdquisicion.proDispositivoGrabacion.proId
-        Dim clsGrabacion As clsDispositivoGrabacion = clsAdquisicion.proDispositivoGrabacion
+        Dim clsAdq As New clsAdquisicion(strCarpetaDatos, strCarpetaDatos & "\GrabacionesBuffer", strCarpetaDatos & "\Log", strCarpetaDatos, 6, 6, enuNivelLog.gNinguno, clsError, Nothing)
+        clsAdq.subDispositivoAnade(clsError, New clsDispositivoGrabacion(clsAdq))
+        clsAdq.proDispositivoActualFijaId = clsAdq.proDispositivoGrabacion.proId
+        Dim clsGrabacion As clsDispositivoGrabacion = clsAdq.proDispositivoGrabacion
         Dim intLeidas As Integer
 
         ' frmPrincipal: subGrabacionDemaConfigura y subGrabacionManualColocaMarco
@@ -132,6 +132,36 @@ Public Class GrabacionTests
     End Sub
 
     <Fact>
+    Public Sub Grabaciones_ListaDetalleConComentarioYBorrado()
+        Dim udtMuestras() As clsAdquisicion.udtDatoBuffer = {udtMuestra(#1/29/2024 10:16:00 AM#, 0, 1.5, 2.25, 3)}
+        Dim strFichero As String = strGraba(strCarpeta(), clsAdquisicion.enuModo.gDemanda, udtMuestras, True)
+        Dim strDirectorio As String = strFichero.Substring(0, strFichero.LastIndexOf("\"))
+        Dim clsImagenes As clsImagenes = HerramientasTests.clsImagenesPrueba()
+        Dim clsError As New clsError
+        Dim frmGrabaciones As New frmRecorreBufferGrabaciones(frmRecorreBufferGrabaciones.enuTipoVentana.gSeleccion, strDirectorio, clsError, clsImagenes)
+        Dim treGrabaciones As TreeView = CType(frmGrabaciones.Controls.Find("treeGrabaciones", True)(0), TreeView)
+
+        Assert.Equal(1, treGrabaciones.Nodes(0).Nodes.Count)
+        treGrabaciones.SelectedNode = treGrabaciones.Nodes(0).Nodes(0)
+        Assert.Equal("2024_01_29_10_15_00_BufferMotor", frmGrabaciones.proNombreFichero)
+        Assert.StartsWith("29/01/2024 10:15:00->", frmGrabaciones.proTitulo)
+
+        ' Detalle: Aceptar guarda el comentario en la cabecera
+        Dim frmDetalle As New frmRecorreBufferGrabacionesDetalle(clsImagenes, strDirectorio, frmGrabaciones.proNombreFichero & ".BUF")
+        HerramientasTests.subTexto(frmDetalle, "txtComentario", "Jaula 1")
+        HerramientasTests.subEjecuta(frmDetalle, "cmdAceptar_Click", Nothing, EventArgs.Empty)
+        Dim clsRecorre As New clsRecorreBuffer(strFichero, clsError, Nothing)
+        Assert.Equal("Jaula 1", clsRecorre.proComentario)
+        clsRecorre.subLibera()
+
+        ' Borrar, tras aceptar el mensaje, quita los dos ficheros y la grabación de la lista
+        HerramientasTests.subEjecuta(frmGrabaciones, "subBorrarGrabacion")
+        Assert.Equal(0, treGrabaciones.Nodes(0).Nodes.Count)
+        Assert.Empty(Directory.GetFiles(strDirectorio.Replace("\", "/")))
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+    End Sub
+
+    <Fact>
     Public Sub EventoDemanda_PasaATextoYSeCargaIgual()
         Dim udtEvento As New clsAdquisicion.udtEventoDemanda
         Dim udtCargado As New clsAdquisicion.udtEventoDemanda
@@ -157,8 +187,9 @@ Public Class GrabacionTests
 
 End Class
 
-' Dispositivo mínimo que graba con los escritores de clsDispositivo, como un dispositivo real al
-' iniciar (cabecera), en cada muestra (línea de datos) y al parar ([Datos Finales])
+' Dispositivo mínimo que graba como un dispositivo real: la cabecera al iniciar y [Datos Finales]
+' al parar con los escritores de clsDispositivo; las líneas de datos con el de clsRecorreBuffer
+' (mismo formato que subInstGrabacionDato, cuyo número de fichero ha de abrirse en 005)
 Friend Class clsDispositivoPrueba
     Inherits clsDispositivo
 
@@ -177,9 +208,8 @@ Friend Class clsDispositivoPrueba
         intFichero = FreeFile()
         FileOpen(intFichero, strFichero.Replace(".BUF", ".DAT"), OpenMode.Output)
         PrintLine(intFichero, "[Datos]")
-        proInstGrabacionFicheroNumero = intFichero.ToString
         For Each udtMuestra As clsAdquisicion.udtDatoBuffer In udtMuestras
-            subInstGrabacionDato(udtMuestra)
+            PrintLine(intFichero, New clsRecorreBuffer().strEscribeDatoBufferCadena(clsError, udtMuestra, proAdquisicion.proModo))
         Next
         If blnCierra Then PrintLine(intFichero, "[/Datos]")
         FileClose(intFichero)

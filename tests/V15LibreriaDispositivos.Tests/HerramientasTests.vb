@@ -10,7 +10,7 @@ Imports V15_LibreriaDispositivos
 Public Class HerramientasTests
 
     ' Acepta los mensajes modales con que terminan las herramientas
-    Private Shared Function tmrAceptaMensajes() As Timer
+    Friend Shared Function tmrAceptaMensajes() As Timer
         Dim tmrMensajes As New Timer With {.Interval = 100}
         AddHandler tmrMensajes.Tick, Sub()
                                          For Each frmAbierto As Form In Application.OpenForms.Cast(Of Form).ToList()
@@ -21,17 +21,24 @@ Public Class HerramientasTests
         Return tmrMensajes
     End Function
 
-    ' Ejecuta un procedimiento privado de la ventana con un clsError, como sus botones
-    Private Shared Function clsEjecuta(frmVentana As Form, strMetodo As String, Optional blnConError As Boolean = True) As clsError
-        Dim clsError As New clsError
+    ' Imágenes de la aplicación (Recursos/Iconos junto a las pruebas)
+    Friend Shared Function clsImagenesPrueba() As clsImagenes
+        Return New clsImagenes(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Iconos"), New clsError)
+    End Function
+
+    ' Ejecuta un procedimiento privado de la ventana, como sus botones, aceptando sus mensajes
+    Friend Shared Sub subEjecuta(frmVentana As Form, strMetodo As String, ParamArray objArgumentos() As Object)
         Dim tmrMensajes As Timer = tmrAceptaMensajes()
-        Dim objArgumentos() As Object = If(blnConError, New Object() {clsError}, New Object() {Nothing, EventArgs.Empty})
         frmVentana.GetType().GetMethod(strMetodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmVentana, objArgumentos)
         tmrMensajes.Dispose()
+    End Sub
+    Friend Shared Function clsEjecuta(frmVentana As Form, strMetodo As String) As clsError
+        Dim clsError As New clsError
+        subEjecuta(frmVentana, strMetodo, clsError)
         Return clsError
     End Function
 
-    Private Shared Sub subTexto(frmVentana As Form, strControl As String, strTexto As String)
+    Friend Shared Sub subTexto(frmVentana As Form, strControl As String, strTexto As String)
         frmVentana.Controls.Find(strControl, True)(0).Text = strTexto
     End Sub
 
@@ -42,10 +49,10 @@ Public Class HerramientasTests
         Dim clsRecorre As New clsRecorreBuffer(strFichero, clsError, Nothing)
         udtDato.subReserva(clsRecorre.proNumeroEntradasAnalogicas, clsRecorre.proNumeroEntradasDigitales)
         clsRecorre.enuDemaFijaIniciofichero(clsError)
-        Do
+        Do While clsRecorre.enuMuestraSiguiente(clsError) = clsRecorreBuffer.enuEstadoLectura.gNada
             clsRecorre.subLeeDatoBuffer(clsError, udtDato)
             lstLeidas.Add(clsRecorre.strEscribeDatoBufferCadena(clsError, udtDato))
-        Loop Until clsRecorre.enuMuestraSiguiente(clsError) = clsRecorreBuffer.enuEstadoLectura.gFinBuffer
+        Loop
         clsRecorre.subLibera()
         Return lstLeidas
     End Function
@@ -63,7 +70,7 @@ Public Class HerramientasTests
 
         Dim frmCompacta As New frmHerramientasAnalisisDatosCompactarDatos(clsError, clsHerramientas)
         subTexto(frmCompacta, "txtSalidaPeriodo", "5")
-        clsEjecuta(frmCompacta, "cmdCompacta_Click", False)
+        subEjecuta(frmCompacta, "cmdCompacta_Click", Nothing, EventArgs.Empty)
         frmCompacta.Dispose()
 
         Dim lstCompactadas As List(Of String) = lstMuestras(strFichero.Replace(".BUF", "_TMP_COM.BUF"), clsError)
@@ -76,8 +83,8 @@ Public Class HerramientasTests
         Dim udtMuestras() As clsAdquisicion.udtDatoBuffer = {GrabacionTests.udtMuestra(#1/29/2024 10:16:00 AM#, 0, 1.5, 2.25, 3), GrabacionTests.udtMuestra(#1/29/2024 10:17:00 AM#, 0, 1.6, 2.2, 4)}
         Dim strFichero As String = GrabacionTests.strGraba(GrabacionTests.strCarpeta(), clsAdquisicion.enuModo.gDemanda, udtMuestras, True)
         Dim strDirectorio As String = strFichero.Substring(0, strFichero.LastIndexOf("\"))
-        Dim strPlantillas As String = AppDomain.CurrentDomain.BaseDirectory & "Plantillas"
-        Dim clsImagenes As New clsImagenes(strDirectorio, New clsError)
+        Dim strPlantillas As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Plantillas")
+        Dim clsImagenes As clsImagenes = clsImagenesPrueba()
         Dim clsError As New clsError
         Dim clsHerramientas As New clsHerramientasFicheroDatos(strDirectorio, Path.GetFileName(strFichero.Replace("\", "/")), strPlantillas, clsImagenes)
         Dim frmAccess As New frmHerramientasAccess(clsError, clsHerramientas, clsImagenes)
@@ -102,6 +109,50 @@ Public Class HerramientasTests
         clsOriginal.subLibera()
         clsVuelta.subLibera()
         Assert.Equal(lstMuestras(strFichero, clsError), lstMuestras(strDirectorio & "\Vuelta.BUF", clsError))
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+    End Sub
+
+    <Fact>
+    Public Sub Secuencia_HuecoRellenadoYPrimerRegistroConservado()
+        Dim udtMuestras As New List(Of clsAdquisicion.udtDatoBuffer)
+        For Each intMinuto As Integer In {0, 1, 2, 4}
+            udtMuestras.Add(GrabacionTests.udtMuestra(#1/29/2024 10:00:00 AM#.AddMinutes(intMinuto), 0, intMinuto, 1, 0))
+        Next
+        Dim strFichero As String = GrabacionTests.strGraba(GrabacionTests.strCarpeta(), clsAdquisicion.enuModo.gDemanda, udtMuestras.ToArray(), True)
+        Dim clsError As New clsError
+        Dim frmSecuencia As New frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion(clsError, New clsHerramientasFicheroDatos(strFichero, "", clsImagenesPrueba()), _
+                                                                                          frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion.enuOperaciones.gComprobarSecuencia)
+        subTexto(frmSecuencia, "txtMinutosGrabacion", "1")
+        ' El primer clic se para en el hueco de las 10:03; el segundo lo acepta y termina
+        subEjecuta(frmSecuencia, "cmdBuscarSecuencia_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("Registro Vacio", frmSecuencia.Controls.Find("lblMensaje", True)(0).Text)
+        subEjecuta(frmSecuencia, "cmdBuscarSecuencia_Click", Nothing, EventArgs.Empty)
+
+        Assert.Equal({"29/01/2024 10:00:00;0;1;0;", "29/01/2024 10:01:00;1;1;0;", "29/01/2024 10:02:00;2;1;0;", "29/01/2024 10:03:00;0;0;0;", "29/01/2024 10:04:00;4;1;0;"}, _
+                     lstMuestras(strFichero.Replace(".BUF", "_TMP_SEC.BUF"), clsError))
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+    End Sub
+
+    <Fact>
+    Public Sub ModificaDatos_ValorEditadoPasaALaGrabacion()
+        Dim udtMuestras() As clsAdquisicion.udtDatoBuffer = {GrabacionTests.udtMuestra(#1/29/2024 10:16:00 AM#, 0, 1.5, 2.25, 3), GrabacionTests.udtMuestra(#1/29/2024 10:17:00 AM#, 0, 1.6, 2.2, 4)}
+        Dim strFichero As String = GrabacionTests.strGraba(GrabacionTests.strCarpeta(), clsAdquisicion.enuModo.gDemanda, udtMuestras, True)
+        Dim clsError As New clsError
+        Dim frmModifica As New frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion(clsError, New clsHerramientasFicheroDatos(strFichero, "", clsImagenesPrueba()), _
+                                                                                         frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion.enuOperaciones.gBusquedaDatos)
+        Dim objHoja As Object = frmModifica.Controls.Find("AxF1Book", True)(0)
+        frmModifica.Show()
+        ' Primero: el registro 0 es la primera muestra; se edita su canal analógico 0 y se avanza
+        clsEjecuta(frmModifica, "subBusquedaRegistroInicial")
+        Assert.Equal("29/01/2024 10:16:00", objHoja.EntryRC(2, 5))
+        objHoja.TextRC(3, 5) = "7,5"
+        clsEjecuta(frmModifica, "subBusquedaRegistroSiguiente")
+        ' Al cerrar se aceptan los ficheros modificados en lugar de los originales
+        Dim tmrMensajes As Timer = tmrAceptaMensajes()
+        frmModifica.Close()
+        tmrMensajes.Dispose()
+
+        Assert.Equal({"29/01/2024 10:16:00;7,5;2,25;3;", "29/01/2024 10:17:00;1,6;2,2;4;"}, lstMuestras(strFichero, clsError))
         Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
     End Sub
 
