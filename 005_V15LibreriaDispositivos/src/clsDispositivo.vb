@@ -257,7 +257,7 @@ Public MustInherit Class clsDispositivo
         _clsInstTimerUnidadTiempo.proRetardo = 1
         ' Only the unit-time timer is switched to MULTIPLE. The sample timer keeps its default
         ' mode.
-        _clsInstTimerUnidadTiempo.Mode = V15_LibClasesC.enuTimerModo.gRepeticion
+        _clsInstTimerUnidadTiempo.Mode = V15_LibClasesC.enuTimerModo.MULTIPLE
 
         _clsInstTimerMuestraAltaVelocidad = New System.Windows.Forms.Timer()
         ' A Windows Forms timer needs a positive interval and ticks on the UI message loop, so 1
