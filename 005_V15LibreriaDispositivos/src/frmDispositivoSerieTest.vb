@@ -646,6 +646,89 @@ Public Class frmDispositivoSerieTest
 #End Region
 
     ''' <summary>
+    ''' Valores de los combos al abrir la ventana: el puerto y el hardware del dispositivo,
+    ''' segundos, 10 muestras, canal base 0, un canal y mensajes fijos.
+    ''' </summary>
+    Private Sub subAjustaValoresDefecto(ByRef clsError As clsError)
+        cntDispositivoSeriePuerto.subIdFija(_clsDispositivoSerie.proPuerto)
+        cntDidpositivoHard.subIdFija(_clsDispositivoSerie.proHardware)
+        cntEscalaTemporal.subIdFija(enuEscalaTemporal.gSegundos)
+        cntMuestras.subIdFija(10)
+        cntEntAnaCanalBase.subIdFija(0)
+        cntNumeroCanalesAnalogicos.subIdFija(1)
+        cntTipoMensajeLinea1.subIdFija(0)
+        cntTipoMensajeLinea2.subIdFija(0)
+        cntTiempoLinea1.SelectedIndex = 0
+        cntTiempoLinea2.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>
+    ''' Ejecuta el comando elegido. La lectura A/D y la de entradas digitales arrancan el modo
+    ''' instantáneo, que pinta cada muestra hasta subEjecucionPara; el resto de comandos se envían
+    ''' una vez (la lectura del buffer rellena sus 16 bytes).
+    ''' </summary>
+    Private Sub subEjecucionInicia(ByRef clsError As clsError)
+        Dim txtBytes() As TextBox = {txtByte0, txtByte1, txtByte2, txtByte3, txtByte4, txtByte5, txtByte6, txtByte7, _
+                                     txtByte8, txtByte9, txtByte10, txtByte11, txtByte12, txtByte13, txtByte14, txtByte15}
+        Try
+            _shtComado = CInt(cntComando.strIdSelecionado)
+            subVisualizacionCreaTrazos(clsError)
+
+            With _clsDispositivoSerie
+                .proPuerto = CInt(cntDispositivoSeriePuerto.strIdSelecionado)
+                .proInstEscalaTemporal = CInt(cntEscalaTemporal.strIdSelecionado)
+                .proInstMuestrasMaximas = CShort(cntMuestras.strIdSelecionado)
+                .proInstCanalBase = CShort(cntEntAnaCanalBase.strIdSelecionado)
+                .proInstNumeroCanales = CShort(cntNumeroCanalesAnalogicos.strIdSelecionado)
+                .proInstGrabacionActiva = False
+                .proInstMiliSegundoInicial = timeGetTime()
+                .proEmisionComando = _shtComado
+                .proEmisionNumeroDatos = 0
+                Select Case _shtComado
+                    Case clsDispositivoSerie.enuComandos.gADLeePuertoCanal
+                        .proEmisionNumeroDatos = 2
+                        .proEmisionDatos(0) = .proInstCanalBase
+                        .proEmisionDatos(1) = .proInstNumeroCanales
+                    Case clsDispositivoSerie.enuComandos.gDigSalidasEscribePuerto
+                        .proEmisionNumeroDatos = 1
+                        .proEmisionDatos(0) = _intSalidaDigital
+                    Case clsDispositivoSerie.enuComandos.gBufferEscribeByte
+                        .proEmisionNumeroDatos = 16
+                        For intByte As Integer = 0 To 15
+                            .proEmisionDatos(intByte) = CInt("&h" & txtBytes(intByte).Text)
+                        Next
+                    Case clsDispositivoSerie.enuComandos.gLCDEscribeTexto
+                        .proEmisionNumeroDatos = 84
+                        .proEmisionDatos(0) = CInt(cntTipoMensajeLinea1.strIdSelecionado)
+                        .proEmisionDatos(1) = CInt(cntTiempoLinea1.proTextoItem)
+                        .proEmisionDatos(2) = CInt(cntTipoMensajeLinea2.strIdSelecionado)
+                        .proEmisionDatos(3) = CInt(cntTiempoLinea2.proTextoItem)
+                        .subEmisionTexto(4, txtTextoLinea1.Text, 40)
+                        .subEmisionTexto(44, txtTextoLinea2.Text, 40)
+                End Select
+
+                Select Case _shtComado
+                    Case clsDispositivoSerie.enuComandos.gADLeePuertoCanal, clsDispositivoSerie.enuComandos.gDigEntradasLeePuerto
+                        .subInstInicia(clsError)
+                        If Not clsError.proHayErrores Then _enuTestEstado = enuTestEstado.gIniciado
+                    Case clsDispositivoSerie.enuComandos.gNada
+                    Case Else
+                        .subEjecutaComando(clsError)
+                        If _shtComado = clsDispositivoSerie.enuComandos.gBufferLeeByte And Not clsError.proHayErrores Then
+                            For intByte As Integer = 0 To 15
+                                txtBytes(intByte).Text = Hex(.proRecepcionDatos(2 * intByte) * 16 + .proRecepcionDatos(2 * intByte + 1)).PadLeft(2, "0"c)
+                            Next
+                        End If
+                End Select
+            End With
+
+            subVisualizacionAjustaEstado(clsError)
+        Catch ex As Exception
+            clsError.subAnadeMensaje(CONST_ERROR_1 & ": " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The state becomes gParado whatever subInstPara reports in clsError, so the form can be
     ''' closed after a failed stop.
     ''' </summary>

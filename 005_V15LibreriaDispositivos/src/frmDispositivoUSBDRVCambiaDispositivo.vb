@@ -18,10 +18,10 @@ Public Class frmDispositivoUSBDRVCambiaDispositivo
 
     Private Sub subInvocacionDespuesConstructor()
         cntHardware.Items.Clear()
-        cntHardware.subAddItem(clsDispositivoUSBDRV.enuHardware.completo, "Completo")
-        cntHardware.subAddItem(clsDispositivoUSBDRV.enuHardware.basico, "Básico")
+        cntHardware.subAddItem(clsDispositivoUSBDRV.enuHardware.gCompleto, "Completo")
+        cntHardware.subAddItem(clsDispositivoUSBDRV.enuHardware.gBasico, "Básico")
         ' Preselects full hardware so proHardware has a value if the caller never sets it.
-        cntHardware.subIdFija(clsDispositivoUSBDRV.enuHardware.completo)
+        cntHardware.subIdFija(clsDispositivoUSBDRV.enuHardware.gCompleto)
     End Sub
 
     Private Sub cmdAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAceptar.Click

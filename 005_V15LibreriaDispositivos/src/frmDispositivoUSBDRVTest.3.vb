@@ -486,6 +486,93 @@ Partial Public Class frmDispositivoUSBDRVTest
 
 
     ''' <summary>
+    ''' Valores de los combos al abrir la ventana: los del dispositivo (escala, muestras, canal
+    ''' base y número de canales), mensajes fijos y el primer tiempo.
+    ''' </summary>
+    Private Sub subAjustaValoresDefecto(ByRef clsError As clsError)
+        cntEscalaTemporal.subIdFija(_clsDispositivoUSBDRV.proInstEscalaTemporal)
+        cntMuestras.subIdFija(_clsDispositivoUSBDRV.proInstMuestrasMaximas)
+        cntCanalBase.subIdFija(_clsDispositivoUSBDRV.proInstCanalBase)
+        cntNumeroCanales.subIdFija(_clsDispositivoUSBDRV.proInstNumeroCanales)
+        cntTipoMensajeLinea1.SelectedIndex = 0
+        cntTipoMensajeLinea2.SelectedIndex = 0
+        cntTiempoLinea1.SelectedIndex = 0
+        cntTiempoLinea2.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>
+    ''' Ejecuta el comando elegido. La medida analógica y la lectura de entradas digitales arrancan
+    ''' el modo instantáneo, que pinta cada muestra hasta subEjecucionPara; el resto de comandos se
+    ''' envían una vez (la lectura de la RAM rellena sus 16 bytes).
+    ''' </summary>
+    Private Sub subEjecucionInicia(ByRef clsError As clsError)
+        Dim txtBytes() As TextBox = {txtByte0, txtByte1, txtByte2, txtByte3, txtByte4, txtByte5, txtByte6, txtByte7, _
+                                     txtByte8, txtByte9, txtByte10, txtByte11, txtByte12, txtByte13, txtByte14, txtByte15}
+        Try
+            _shtComado = CInt(cntComando.strIdSelecionado)
+            Call subVisualizacionCreaTrazos(clsError)
+
+            With _clsDispositivoUSBDRV
+                .proInstEscalaTemporal = CInt(cntEscalaTemporal.strIdSelecionado)
+                .proInstMuestrasMaximas = CShort(cntMuestras.strIdSelecionado)
+                .proInstCanalBase = CShort(cntCanalBase.strIdSelecionado)
+                .proInstNumeroCanales = CShort(cntNumeroCanales.strIdSelecionado)
+                .proInstGrabacionActiva = False
+                .proInstMiliSegundoInicial = timeGetTime()
+                .proEmisionComando = _shtComado
+                .proEmisionNumeroDatos = 0
+                Select Case _shtComado
+                    Case clsDispositivoUSBDRV.enuComandos.gMedida
+                        .proEmisionNumeroDatos = 3
+                        .proEmisionDatos(0) = 0
+                        .proEmisionDatos(1) = .proInstCanalBase
+                        .proEmisionDatos(2) = .proInstNumeroCanales
+                    Case clsDispositivoUSBDRV.enuComandos.gSalidaDigital
+                        .proEmisionNumeroDatos = 1
+                        .proEmisionDatos(0) = _intSalidaDigital
+                    Case clsDispositivoUSBDRV.enuComandos.gEscribeRAMLibre
+                        .proEmisionNumeroDatos = 16
+                        For intByte As Integer = 0 To 15
+                            .proEmisionDatos(intByte) = CInt("&h" & txtBytes(intByte).Text)
+                        Next
+                    Case clsDispositivoUSBDRV.enuComandos.gLCDEscribeTexto
+                        .proEmisionNumeroDatos = 81
+                        .proEmisionDatos(0) = IIf(chkLedLCD.Checked, 1, 0)
+                        .subEmisionTexto(1, txtLCDLinea1.Text, 20)
+                        .subEmisionTexto(21, txtLCDLinea2.Text, 20)
+                        .subEmisionTexto(41, txtLCDLinea3.Text, 20)
+                        .subEmisionTexto(61, txtLCDLinea4.Text, 20)
+                    Case clsDispositivoUSBDRV.enuComandos.gLCDEscribeMensajes
+                        .proEmisionNumeroDatos = 84
+                        .proEmisionDatos(0) = CInt(cntTipoMensajeLinea1.strIdSelecionado)
+                        .proEmisionDatos(1) = CInt(cntTiempoLinea1.proTextoItem)
+                        .proEmisionDatos(2) = CInt(cntTipoMensajeLinea2.strIdSelecionado)
+                        .proEmisionDatos(3) = CInt(cntTiempoLinea2.proTextoItem)
+                        .subEmisionTexto(4, txtTextoLinea1.Text, 40)
+                        .subEmisionTexto(44, txtTextoLinea2.Text, 40)
+                End Select
+
+                Select Case _shtComado
+                    Case clsDispositivoUSBDRV.enuComandos.gMedida, clsDispositivoUSBDRV.enuComandos.gEntradaDigital
+                        Call .subInstInicia(clsError)
+                        If Not clsError.proHayErrores Then _enuTestEstado = enuTestEstado.gIniciado
+                    Case Else
+                        Call .subEjecutaComando(clsError)
+                        If _shtComado = clsDispositivoUSBDRV.enuComandos.gLeeRAMLibre And Not clsError.proHayErrores Then
+                            For intByte As Integer = 0 To 15
+                                txtBytes(intByte).Text = Hex(.proRecepcionDatos(2 * intByte) * 16 + .proRecepcionDatos(2 * intByte + 1)).PadLeft(2, "0"c)
+                            Next
+                        End If
+                End Select
+            End With
+
+            Call subVisualizacionAjustaEstado(clsError)
+        Catch ex As Exception
+            clsError.subAnadeMensaje(CONST_ERROR_2 & ": " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The driver is stopped before the state becomes stopped, so the form cannot close while
     ''' acquisition is still active.
     ''' </summary>

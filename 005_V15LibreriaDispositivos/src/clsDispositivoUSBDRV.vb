@@ -1,0 +1,537 @@
+Imports V15_LibClasesVB.modModuloGeneral
+
+''' <summary>
+''' Dispositivo de adquisición USB con el controlador de Microchip (mpusbapi), manejado por
+''' V15_LibreriaDispositivosC.clsDispositivoUSBDRVManejo.
+''' </summary>
+''' <remarks>
+''' Cada orden se escribe en un paquete de CONST_USB_PAQUETE bytes que lleva la trama de petición
+''' del dispositivo serie (ver clsDispositivoSerie) rellenada con ceros; la placa contesta con un
+''' paquete del mismo largo que lleva la trama de respuesta. Datos de cada comando (petición => respuesta):
+''' - gMedida: reservado, canal base, número de canales N => N valores del A/D
+''' - gEntradaDigital: nada => 1 valor, el byte de entradas
+''' - gSalidaDigital: byte de salidas => nada
+''' - gLeeRAMLibre: nada => 16 valores, los bytes de la RAM
+''' - gEscribeRAMLibre: 16 bytes => nada
+''' - gLCDEscribeTexto: luz de fondo (0/1), 4 líneas de 20 caracteres => nada
+''' - gLCDEscribeMensajes: tipo y tiempo de la línea 1, tipo y tiempo de la línea 2, 40 + 40 caracteres => nada
+''' - AdquisicionInstantaneaConfigura: periódico (0/1), ritmo, canal base, N => N valores del A/D
+''' </remarks>
+Public Class clsDispositivoUSBDRV
+    Inherits clsDispositivo
+
+#Region "Enumerados"
+    Enum enuHardware
+        gCompleto = 0
+        gBasico = 1
+        gBasicoCanales = 2
+    End Enum
+    ''' <summary>
+    ''' Comandos de la placa; los que comparte con la placa serie llevan su mismo número
+    ''' </summary>
+    Enum enuComandos
+        gMedida = 1
+        gEntradaDigital = 2
+        gSalidaDigital = 3
+        gLeeRAMLibre = 4
+        gEscribeRAMLibre = 5
+        gLCDEscribeTexto = 6
+        AdquisicionInstantaneaConfigura = 7
+        gLCDEscribeMensajes = 10
+    End Enum
+#End Region
+#Region "Constantes"
+    Private Const CONST_USB_PAQUETE As Integer = 128            ' Largo de cada paquete
+    Private Const CONST_USB_ENDPOINT As String = "\MCHP_EP1"
+    Private Const CONST_TIEMPO_ESPERA As Integer = 1000         ' ms de espera de la respuesta
+    Private Const CONST_MANEJADOR_CERRADO As Integer = -1       ' INVALID_HANDLE_VALUE
+    Private Const CONST_ENTRADAS_DIGITALES As Integer = 8       ' Bits del puerto de entradas
+    Private Const CONST_SECCION As String = "Dispositivo USBDRV"
+#End Region
+#Region "Variables"
+    Private _strMatchVID As String = "04D8"
+    Private _strMatchPID As String = "000C"
+    Private _intInstancia As Integer = 0
+    Private _enuHardware As enuHardware = enuHardware.gBasico
+    Private _blnInstEntradasAD As Boolean = True
+    Private _blnInstEntradasIO As Boolean = False
+    Private _shtInstCanalBase As Int16 = 0
+    Private _shtInstNumeroCanales As Int16
+    Private _enuEmisionComando As enuComandos
+    Private _intEmisionNumeroDatos As Integer
+    Private _btyEmisionDatos(254) As Byte
+    Private _enuRecepcionComando As enuComandos
+    Private _intRecepcionNumeroDatos As Integer
+    Private _btyRecepcionDatos(254) As Byte
+    Private _clsManejo As New V15_LibreriaDispositivosC.clsDispositivoUSBDRVManejo
+    Private _intManejadorEscritura As Integer = CONST_MANEJADOR_CERRADO
+    Private _intManejadorLectura As Integer = CONST_MANEJADOR_CERRADO
+    Private _blnInstActivo As Boolean = False
+#End Region
+#Region "Eventos"
+    Public Event evtInstProximoDato(ByVal sender As Object, ByVal e As EventArgs, ByVal clsError As V15_LibClasesVB.clsError, ByVal udtBuffer As clsAdquisicion.udtDatoBuffer)
+    Public Event evtInstUnidadTiempo(ByVal sender As Object, ByVal e As EventArgs)
+#End Region
+
+#Region "Dispositivo"
+    Public Sub New(ByRef clsAdquisicion As clsAdquisicion)
+        MyBase.New(enuTipo.gUSBDRV, clsAdquisicion)
+        proInstEscalaTemporal = V15_LibClasesVB.enuEscalaTemporal.gSegundos
+        proInstMuestrasMaximas = 10
+        proInstNumeroCanales = proAdquisicion.proSenalesAnalogicasActivasNumero
+        proDemaEventos = strDemaEventosDefecto()
+    End Sub
+
+    Public Overrides ReadOnly Property proTexto() As String
+        Get
+            Return "USBDRV"
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Eventos de demanda sin configuración: una medida de los canales activos cada 10 segundos y
+    ''' su grabación, parada (operación, comando, canal base, número de canales).
+    ''' </summary>
+    Private Function strDemaEventosDefecto() As String
+        Dim udtMedida As New clsAdquisicion.udtEventoDemanda
+        Dim udtGraba As New clsAdquisicion.udtEventoDemanda
+
+        udtMedida.subReserva(0, 18)
+        udtMedida.strNombre = "Medida"
+        udtMedida.shtPeriodo = 10
+        udtMedida.blnActivo = True
+        udtMedida.btyDatosComando(0) = clsAdquisicion.enuTipo.gAdquiere
+        udtMedida.btyDatosComando(1) = enuComandos.gMedida
+        udtMedida.btyDatosComando(2) = 0
+        udtMedida.btyDatosComando(3) = CByte(proAdquisicion.proSenalesAnalogicasActivasNumero)
+        udtGraba.subReserva(1, 18)
+        udtGraba.strNombre = "Graba"
+        udtGraba.shtPeriodo = 10
+        udtGraba.blnActivo = False
+        udtGraba.btyDatosComando(0) = clsAdquisicion.enuTipo.gGraba
+        Return udtMedida.strPasaEventoTexto() & "~" & udtGraba.strPasaEventoTexto()
+    End Function
+
+    ''' <summary>
+    ''' Abre el enlace USB con el dispositivo
+    ''' </summary>
+    Public Overrides Sub subIniciaProtocolo()
+        Dim clsError As New V15_LibClasesVB.clsError
+        subInstAdd(clsError)
+        If clsError.proHayErrores Then Throw New Exception(clsError.proTextoMensajes)
+    End Sub
+
+    ''' <summary>
+    ''' Abre las tuberías de escritura y lectura del dispositivo VID/PID/instancia
+    ''' </summary>
+    Public Sub subInstAdd(ByRef clsError As V15_LibClasesVB.clsError)
+        Dim strVIDPID As String = "vid_" & _strMatchVID.ToLower & "&pid_" & _strMatchPID.ToLower
+
+        Try
+            subInstCierra()
+            If _clsManejo.MPUSBGetDeviceCount(strVIDPID) <= _intInstancia Then
+                clsError.subAnadeMensaje(proTexto & ": no está conectado el dispositivo " & strVIDPID & " instancia " & _intInstancia)
+                Exit Sub
+            End If
+            _intManejadorEscritura = _clsManejo.MPUSBOpen(_intInstancia, strVIDPID, CONST_USB_ENDPOINT, 0, 0)
+            _intManejadorLectura = _clsManejo.MPUSBOpen(_intInstancia, strVIDPID, CONST_USB_ENDPOINT, 1, 0)
+            If _intManejadorEscritura = CONST_MANEJADOR_CERRADO Or _intManejadorLectura = CONST_MANEJADOR_CERRADO Then
+                subInstCierra()
+                clsError.subAnadeMensaje(proTexto & ": no se puede abrir el dispositivo " & strVIDPID)
+            End If
+        Catch ex As Exception
+            clsError.subAnadeMensaje(ex)
+        End Try
+    End Sub
+
+    Private Sub subInstCierra()
+        If _intManejadorEscritura <> CONST_MANEJADOR_CERRADO Then _clsManejo.MPUSBClose(_intManejadorEscritura)
+        If _intManejadorLectura <> CONST_MANEJADOR_CERRADO Then _clsManejo.MPUSBClose(_intManejadorLectura)
+        _intManejadorEscritura = CONST_MANEJADOR_CERRADO
+        _intManejadorLectura = CONST_MANEJADOR_CERRADO
+    End Sub
+
+    ''' <summary>
+    ''' Elige otro dispositivo USB (VID, PID, instancia y hardware); el enlace se abre de nuevo en
+    ''' la siguiente orden.
+    ''' </summary>
+    Public Sub subCambiaDispositivo()
+        Dim frmCambia As New frmDispositivoUSBDRVCambiaDispositivo
+
+        frmCambia.proMatchVID = _strMatchVID
+        frmCambia.proMatchPID = _strMatchPID
+        frmCambia.proInstancia = _intInstancia
+        frmCambia.proHardware = _enuHardware
+        If frmCambia.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            subInstCierra()
+            proMatchVID = frmCambia.proMatchVID
+            proMatchPID = frmCambia.proMatchPID
+            proInstancia = frmCambia.proInstancia
+            proHardware = frmCambia.proHardware
+        End If
+    End Sub
+
+    Public Overrides Sub subPropiedades(ByVal enuPermisos As enuPropiedadesPermisos)
+        Dim frmPropiedades As New frmDispositivoUSBDRVPropiedades(proAdquisicion)
+
+        With frmPropiedades
+            .proMatchVID = proMatchVID
+            .proMatchPID = proMatchPID
+            .proInstancia = proInstancia
+            .cntEscalaTemporal.subIdFija(proInstEscalaTemporal)
+            .proInstMuestrasMaximas = proInstMuestrasMaximas
+            .proInstEntradasAD = proInstEntradasAD
+            .proInstEntradasIO = proInstEntradasIO
+            .proHardware = proHardware
+            .proInstCanalBase = proInstCanalBase
+            .proInstNumeroCanales = proInstNumeroCanales
+            .proDemaEventos = proDemaEventos
+            .proPropiedadesPermisos = enuPermisos
+            If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                If .proMatchVID <> proMatchVID Or .proMatchPID <> proMatchPID Or .proInstancia <> proInstancia Then subInstCierra()
+                proMatchVID = .proMatchVID
+                proMatchPID = .proMatchPID
+                proInstancia = .proInstancia
+                proHardware = .proHardware
+                proInstEscalaTemporal = .proInstEscalaTemporal
+                proInstMuestrasMaximas = .proInstMuestrasMaximas
+                proInstEntradasAD = .proInstEntradasAD
+                proInstEntradasIO = .proInstEntradasIO
+                proInstCanalBase = .proInstCanalBase
+                proInstNumeroCanales = .proInstNumeroCanales
+                proDemaEventos = .proDemaEventos
+            End If
+        End With
+    End Sub
+
+    Public Overrides Sub subDispositivoTest(ByRef clsError As V15_LibClasesVB.clsError, ByRef frmFomulario As System.Windows.Forms.IWin32Window)
+        Dim frmTest As New frmDispositivoUSBDRVTest(Me, clsError)
+        frmTest.ShowDialog(frmFomulario)
+    End Sub
+#End Region
+
+#Region "Configuración"
+    Public Overrides Sub subLeeConfiguracionDispositivo(ByVal strFichero As String, ByVal clsError As V15_LibClasesVB.clsError)
+        Try
+            If strLeeClave("VID", strFichero) <> "" Then proMatchVID = strLeeClave("VID", strFichero)
+            If strLeeClave("PID", strFichero) <> "" Then proMatchPID = strLeeClave("PID", strFichero)
+            If strLeeClave("Instancia", strFichero) <> "" Then proInstancia = CInt(strLeeClave("Instancia", strFichero))
+            If strLeeClave("Hardware", strFichero) <> "" Then proHardware = CInt(strLeeClave("Hardware", strFichero))
+            If strLeeClave("Escala Temporal", strFichero) <> "" Then proInstEscalaTemporal = CInt(strLeeClave("Escala Temporal", strFichero))
+            If strLeeClave("Muestras", strFichero) <> "" Then proInstMuestrasMaximas = CShort(strLeeClave("Muestras", strFichero))
+            If strLeeClave("Entradas AD", strFichero) <> "" Then proInstEntradasAD = CBool(strLeeClave("Entradas AD", strFichero))
+            If strLeeClave("Entradas IO", strFichero) <> "" Then proInstEntradasIO = CBool(strLeeClave("Entradas IO", strFichero))
+            If strLeeClave("Canal Base", strFichero) <> "" Then proInstCanalBase = CShort(strLeeClave("Canal Base", strFichero))
+            If strLeeClave("Número Canales", strFichero) <> "" Then proInstNumeroCanales = CShort(strLeeClave("Número Canales", strFichero))
+            If strLeeClave("Eventos", strFichero) <> "" Then proDemaEventos = strLeeClave("Eventos", strFichero)
+        Catch ex As Exception
+            clsError.subAnadeMensaje(ex)
+        End Try
+    End Sub
+
+    Private Function strLeeClave(ByVal strClave As String, ByVal strFichero As String) As String
+        Return fntLeeParametroFicheroINI(CONST_SECCION, strClave, strFichero)
+    End Function
+
+    Public Overrides Sub subEscribeConfiguracionDispositivo(ByVal intNumeroFichero As Integer, ByVal clsError As V15_LibClasesVB.clsError)
+        Try
+            PrintLine(intNumeroFichero, "[" & CONST_SECCION & "]")
+            PrintLine(intNumeroFichero, "VID=" & proMatchVID)
+            PrintLine(intNumeroFichero, "PID=" & proMatchPID)
+            PrintLine(intNumeroFichero, "Instancia=" & proInstancia)
+            PrintLine(intNumeroFichero, "Hardware=" & CInt(proHardware))
+            PrintLine(intNumeroFichero, "Escala Temporal=" & CInt(proInstEscalaTemporal))
+            PrintLine(intNumeroFichero, "Muestras=" & proInstMuestrasMaximas)
+            PrintLine(intNumeroFichero, "Entradas AD=" & proInstEntradasAD)
+            PrintLine(intNumeroFichero, "Entradas IO=" & proInstEntradasIO)
+            PrintLine(intNumeroFichero, "Canal Base=" & proInstCanalBase)
+            PrintLine(intNumeroFichero, "Número Canales=" & proInstNumeroCanales)
+            PrintLine(intNumeroFichero, "Eventos=" & proDemaEventos)
+            PrintLine(intNumeroFichero, "")
+        Catch ex As Exception
+            clsError.subAnadeMensaje(ex)
+        End Try
+    End Sub
+#End Region
+
+#Region "Protocolo"
+    ''' <summary>
+    ''' Escribe el paquete de petición de proEmisionComando con sus datos, lee el paquete de
+    ''' respuesta y deja su contenido en proRecepcion*. Un estado de recepción no correcto se añade
+    ''' a clsError.
+    ''' </summary>
+    Public Sub subEjecutaComando(ByRef clsError As V15_LibClasesVB.clsError)
+        Dim btyTrama() As Byte
+        Dim btyPaquete(CONST_USB_PAQUETE - 1) As Byte
+
+        proOcupado = True
+        proRecepcionEstado = enuRecepcionEstados.gEsperandoRespuesta
+        Try
+            If _intManejadorEscritura = CONST_MANEJADOR_CERRADO Then subInstAdd(clsError)
+            If _intManejadorEscritura <> CONST_MANEJADOR_CERRADO Then
+                btyTrama = clsDispositivoSerie.btyTramaCrea(_enuEmisionComando, _intEmisionNumeroDatos, _btyEmisionDatos)
+                btyTrama.CopyTo(btyPaquete, 0)
+                If _clsManejo.MPUSBWrite(_intManejadorEscritura, btyPaquete, CONST_USB_PAQUETE, CONST_TIEMPO_ESPERA) <> 1 OrElse _
+                   _clsManejo.MPUSBRead(_intManejadorLectura, btyPaquete, CONST_USB_PAQUETE, CONST_TIEMPO_ESPERA) <> 1 Then
+                    proRecepcionEstado = enuRecepcionEstados.gDispositivoApagado
+                Else
+                    proRecepcionEstado = clsDispositivoSerie.enuTramaLee(btyPaquete, _enuEmisionComando, _intRecepcionNumeroDatos, _btyRecepcionDatos)
+                    If proRecepcionEstado = enuRecepcionEstados.gCorrecto Then _enuRecepcionComando = _enuEmisionComando
+                End If
+            Else
+                proRecepcionEstado = enuRecepcionEstados.gDispositivoApagado
+            End If
+        Catch ex As Exception
+            proRecepcionEstado = enuRecepcionEstados.gErrorNoDefinido
+            clsError.subAnadeMensaje(ex)
+        Finally
+            proOcupado = False
+        End Try
+        If proRecepcionEstado <> enuRecepcionEstados.gCorrecto Then
+            clsError.subAnadeMensaje(proTexto & " comando " & CInt(_enuEmisionComando) & ": " & strRecepcionEstadoUltimoPaquete())
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Coloca un texto en los datos de emisión desde intPosicion, con intLargo caracteres
+    ''' (se rellena con espacios o se corta)
+    ''' </summary>
+    Friend Sub subEmisionTexto(ByVal intPosicion As Integer, ByVal strTexto As String, ByVal intLargo As Integer)
+        strTexto = (strTexto & Space(intLargo)).Substring(0, intLargo)
+        For intIndice As Integer = 0 To intLargo - 1
+            _btyEmisionDatos(intPosicion + intIndice) = CByte(AscW(strTexto.Chars(intIndice)) And &HFF)
+        Next
+    End Sub
+#End Region
+
+#Region "Instantáneos"
+    ''' <summary>
+    ''' Arranca el muestreo: en cada tick del timer de muestras se ejecuta proEmisionComando y se
+    ''' lanza evtInstProximoDato; evtInstUnidadTiempo marca cada unidad de la escala temporal.
+    ''' </summary>
+    Public Overrides Sub subInstInicia(ByRef clsError As V15_LibClasesVB.clsError)
+        Try
+            subInstGrabacionFicheroConfiguracionInicia(clsError)
+            _blnInstActivo = True
+            subInstTimerMuestraArranca()
+            If intInstRetardoEscala() > 0 Then
+                _clsInstTimerUnidadTiempo.proRetardo = intInstRetardoEscala()
+                _clsInstTimerUnidadTiempo.Start()
+            End If
+            subLogEntradaLinea("Inicia instantáneo, comando " & CInt(_enuEmisionComando))
+        Catch ex As Exception
+            clsError.subAnadeMensaje(ex)
+        End Try
+    End Sub
+
+    Public Overrides Sub subInstPara(ByRef clsError As V15_LibClasesVB.clsError)
+        Try
+            _blnInstActivo = False
+            _clsInstTimerMuestra.Stop()
+            _clsInstTimerMuestraAltaVelocidad.Enabled = False
+            _clsInstTimerUnidadTiempo.Stop()
+            If _clsInstTimerMuestra.proBufferGrabacionFicheroAbierto Then
+                PrintLine(CInt(proInstGrabacionFicheroNumero), "[/Datos]")
+                FileClose(CInt(proInstGrabacionFicheroNumero))
+                _clsInstTimerMuestra.proBufferGrabacionFicheroAbierto = False
+                subInstGrabacionFicheroConfiguracionFinaliza(clsError)
+            End If
+            subLogEntradaLinea("Para instantáneo")
+        Catch ex As Exception
+            clsError.subAnadeMensaje(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Modo normal: timer de muestras con el retardo de la escala; alta velocidad: timer de 1 ms
+    ''' </summary>
+    Private Sub subInstTimerMuestraArranca()
+        If proInstModo = enuModo.gAltaVelocidad Then
+            _clsInstTimerMuestraAltaVelocidad.Enabled = True
+        Else
+            _clsInstTimerMuestra.proRetardo = intInstRetardoMuestra()
+            _clsInstTimerMuestra.Start()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Una muestra por tick; el timer se para mientras dura el intercambio con la placa. Los
+    ''' valores del A/D (10 bits) pasan a voltios.
+    ''' </summary>
+    Private Sub subInstTimerMuestra_Tick() Handles _clsInstTimerMuestra.Tick, _clsInstTimerMuestraAltaVelocidad.Tick
+        Dim clsError As New V15_LibClasesVB.clsError
+        Dim udtDato As New clsAdquisicion.udtDatoBuffer
+        Dim intValores As Integer
+
+        _clsInstTimerMuestra.Stop()
+        _clsInstTimerMuestraAltaVelocidad.Enabled = False
+        If Not _blnInstActivo Then Exit Sub
+        Try
+            subEjecutaComando(clsError)
+            If Not clsError.proHayErrores Then intValores = _intRecepcionNumeroDatos \ 2
+            If _enuRecepcionComando = enuComandos.gEntradaDigital Then
+                ' La ventana de test pinta un trazo por bit de entrada en sngValores
+                udtDato.subReserva(Math.Max(proAdquisicion.proSenalesAnalogicasActivasNumero, CONST_ENTRADAS_DIGITALES), proAdquisicion.proSenalesDigitalesActivasNumero)
+                If intValores > 0 Then udtDato.shtValores(0) = _btyRecepcionDatos(0) * 16 + _btyRecepcionDatos(1)
+            Else
+                udtDato.subReserva(Math.Max(proAdquisicion.proSenalesAnalogicasActivasNumero, intValores), proAdquisicion.proSenalesDigitalesActivasNumero)
+                For intIndice As Integer = 0 To intValores - 1
+                    udtDato.sngValores(intIndice) = (_btyRecepcionDatos(2 * intIndice) * 16 + _btyRecepcionDatos(2 * intIndice + 1)) / 1023 * 5
+                Next
+            End If
+            udtDato.intTiempo = timeGetTime() - proInstMiliSegundoInicial
+            udtDato.dtmFecha = Now
+            proDatoBuffer = udtDato
+
+            If proInstGrabacionActiva And Not clsError.proHayErrores Then
+                ' Primera muestra: se abre el fichero de datos de la grabación
+                If Not _clsInstTimerMuestra.proBufferGrabacionFicheroAbierto Then
+                    proInstGrabacionFicheroNumero = FreeFile()
+                    FileOpen(CInt(proInstGrabacionFicheroNumero), proInstGrabacionFichero.Replace(".BUF", ".DAT"), OpenMode.Output, OpenAccess.Write, OpenShare.LockWrite)
+                    PrintLine(CInt(proInstGrabacionFicheroNumero), "[Datos]")
+                    _clsInstTimerMuestra.proBufferGrabacionFicheroAbierto = True
+                End If
+                subInstGrabacionDato(udtDato)
+            End If
+        Catch ex As Exception
+            clsError.subAnadeMensaje(ex)
+        End Try
+
+        RaiseEvent evtInstProximoDato(Me, EventArgs.Empty, clsError, udtDato)
+        If _blnInstActivo Then subInstTimerMuestraArranca()
+    End Sub
+
+    Private Sub subInstTimerUnidadTiempo_Tick() Handles _clsInstTimerUnidadTiempo.Tick
+        RaiseEvent evtInstUnidadTiempo(Me, EventArgs.Empty)
+    End Sub
+#End Region
+
+#Region "Propiedades"
+    ''' <summary>
+    ''' VID del dispositivo, 4 dígitos hexadecimales
+    ''' </summary>
+    Public Property proMatchVID() As String
+        Get
+            Return _strMatchVID
+        End Get
+        Set(ByVal value As String)
+            _strMatchVID = value
+        End Set
+    End Property
+    ''' <summary>
+    ''' PID del dispositivo, 4 dígitos hexadecimales
+    ''' </summary>
+    Public Property proMatchPID() As String
+        Get
+            Return _strMatchPID
+        End Get
+        Set(ByVal value As String)
+            _strMatchPID = value
+        End Set
+    End Property
+    ''' <summary>
+    ''' Instancia entre los dispositivos con el mismo VID/PID
+    ''' </summary>
+    Public Property proInstancia() As Integer
+        Get
+            Return _intInstancia
+        End Get
+        Set(ByVal value As Integer)
+            _intInstancia = value
+        End Set
+    End Property
+    Public Property proHardware() As enuHardware
+        Get
+            Return _enuHardware
+        End Get
+        Set(ByVal value As enuHardware)
+            _enuHardware = value
+        End Set
+    End Property
+    ''' <summary>
+    ''' Texto del hardware como lo muestran las ventanas: "[0] Completo", "[1] Básico"...
+    ''' </summary>
+    Public ReadOnly Property proHardwareTexto() As String
+        Get
+            Select Case _enuHardware
+                Case enuHardware.gCompleto : Return "[0] Completo"
+                Case enuHardware.gBasico : Return "[1] Básico"
+                Case enuHardware.gBasicoCanales : Return "[2] Básico Canales"
+            End Select
+            Return ""
+        End Get
+    End Property
+    Public Property proInstEntradasAD() As Boolean
+        Get
+            Return _blnInstEntradasAD
+        End Get
+        Set(ByVal value As Boolean)
+            _blnInstEntradasAD = value
+        End Set
+    End Property
+    Public Property proInstEntradasIO() As Boolean
+        Get
+            Return _blnInstEntradasIO
+        End Get
+        Set(ByVal value As Boolean)
+            _blnInstEntradasIO = value
+        End Set
+    End Property
+    Public Property proInstCanalBase() As Int16
+        Get
+            Return _shtInstCanalBase
+        End Get
+        Set(ByVal value As Int16)
+            _shtInstCanalBase = value
+        End Set
+    End Property
+    Public Property proInstNumeroCanales() As Int16
+        Get
+            Return _shtInstNumeroCanales
+        End Get
+        Set(ByVal value As Int16)
+            _shtInstNumeroCanales = value
+        End Set
+    End Property
+    Public Property proEmisionComando() As enuComandos
+        Get
+            Return _enuEmisionComando
+        End Get
+        Set(ByVal value As enuComandos)
+            _enuEmisionComando = value
+        End Set
+    End Property
+    Public Property proEmisionNumeroDatos() As Integer
+        Get
+            Return _intEmisionNumeroDatos
+        End Get
+        Set(ByVal value As Integer)
+            _intEmisionNumeroDatos = value
+        End Set
+    End Property
+    Public Property proEmisionDatos(ByVal intIndice As Integer) As Byte
+        Get
+            Return _btyEmisionDatos(intIndice)
+        End Get
+        Set(ByVal value As Byte)
+            _btyEmisionDatos(intIndice) = value
+        End Set
+    End Property
+    Public ReadOnly Property proRecepcionComando() As enuComandos
+        Get
+            Return _enuRecepcionComando
+        End Get
+    End Property
+    Public ReadOnly Property proRecepcionNumeroDatos() As Integer
+        Get
+            Return _intRecepcionNumeroDatos
+        End Get
+    End Property
+    Public ReadOnly Property proRecepcionDatos(ByVal intIndice As Integer) As Byte
+        Get
+            Return _btyRecepcionDatos(intIndice)
+        End Get
+    End Property
+#End Region
+
+End Class
