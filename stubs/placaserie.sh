@@ -14,7 +14,7 @@ bits=${3:-10}
 [ -x "$stubs/bin/placaserie" ] || make -s -C "$stubs" bin/placaserie
 cd "$carpeta"
 if [ -f "COM$n.pid" ]; then kill "$(cat "COM$n.pid")" 2>/dev/null || true; rm -f "COM$n.pid"; fi
-socat "PTY,link=COM$n,raw,echo=0" "EXEC:$stubs/bin/placaserie $bits" 2>"COM$n.log" &
+socat "PTY,link=COM$n,raw,echo=0" "EXEC:$stubs/bin/placaserie $bits" </dev/null >/dev/null 2>"COM$n.log" &
 echo $! > "COM$n.pid"
 for i in $(seq 1 50); do [ -e "COM$n" ] && break; sleep 0.1; done
 cat "COM$n.pid"

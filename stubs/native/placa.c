@@ -80,9 +80,10 @@ int placa_responde(const unsigned char *peticion, unsigned char *respuesta, int 
     case 5: /* escribe la RAM */
         memcpy(ram, d, n < 16 ? n : 16);
         break;
-    case 6: /* texto del LCD */
-    case 10: /* mensajes del LCD (USB) */
-        fprintf(stderr, "LCD: %.*s\n", n, (const char *)d);
+    case 6: /* texto del LCD: serie [tipo, tiempo, tipo, tiempo, 2 x 40], USB [luz, 4 x 20] */
+    case 10: /* mensajes del LCD (USB): [tipo, tiempo, tipo, tiempo, 2 x 40] */
+        k = (usb && comando == 6) ? 1 : 4;
+        if (n > k) fprintf(stderr, "LCD: %.*s\n", n - k, (const char *)d + k);
         break;
     case 8: /* los 6 contadores: el k avanza uno cada k + 1 segundos */
         for (k = 0; k < 6; k++) pon(r, k, (int)(segundos() / (k + 1)) & 0xFFF);
