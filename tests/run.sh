@@ -13,4 +13,5 @@ if [ -z "$DISPLAY" ]; then
 fi
 export LANG=es_ES.UTF-8 MONO_IOMAP=all
 dotnet build Neuronas.sln -nologo -v q
-dotnet test Neuronas.sln --no-build -nologo -m:1
+# Serial-port tests open the board stand-in's pty: Mono's SerialPort needs libptyioctl.so preloaded
+LD_PRELOAD="$PWD/stubs/bin/libptyioctl.so" dotnet test Neuronas.sln --no-build -nologo -m:1
