@@ -349,8 +349,12 @@ Public Class clsDispositivoSerie
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Para el muestreo y cierra la grabación (datos y fin en la cabecera); sin muestreo activo no hace nada.
+    ''' </summary>
     Public Overrides Sub subInstPara(ByRef clsError As V15_LibClasesVB.clsError)
         Try
+            If Not _blnInstActivo Then Exit Sub
             _blnInstActivo = False
             _clsInstTimerMuestra.Stop()
             _clsInstTimerMuestraAltaVelocidad.Enabled = False
@@ -359,8 +363,8 @@ Public Class clsDispositivoSerie
                 PrintLine(CInt(proInstGrabacionFicheroNumero), "[/Datos]")
                 FileClose(CInt(proInstGrabacionFicheroNumero))
                 _clsInstTimerMuestra.proBufferGrabacionFicheroAbierto = False
-                subInstGrabacionFicheroConfiguracionFinaliza(clsError)
             End If
+            subInstGrabacionFicheroConfiguracionFinaliza(clsError)
             subLogEntradaLinea("Para instantáneo")
         Catch ex As Exception
             clsError.subAnadeMensaje(ex)

@@ -162,6 +162,36 @@ Public Class DispositivoSerieTests
         Next
     End Sub
 
+    ' Grabación en modo instantáneo (como 002): cabecera .BUF, datos .DAT y fin, leídos por clsRecorreBuffer
+    <Fact>
+    Public Sub InstantaneoGrabando_GrabacionLeidaPorRecorreBuffer()
+        Dim clsError As New clsError
+        Dim clsPlaca As clsDispositivoSerie = clsSerie(PlacaSerie.CONST_PUERTO)
+        Dim strFichero As String = strCarpetaNueva() & "\2024_01_29_10_15_00_BufferMotor.BUF"
+        Dim intMuestras As Integer = 0
+        AddHandler clsPlaca.evtInstProximoDato, Sub(s As Object, e As EventArgs, clsErrorMuestra As clsError, udtBuffer As clsAdquisicion.udtDatoBuffer) intMuestras += 1
+
+        clsPlaca.proEmisionComando = clsDispositivoSerie.enuComandos.proxy_LEE_REGISTRO_DATOS_ADC
+        clsPlaca.proEmisionNumeroDatos = 0
+        clsPlaca.proInstMuestrasMaximas = 50
+        clsPlaca.proInstGrabacionFichero = strFichero
+        clsPlaca.proInstGrabacionActiva = True
+        clsPlaca.proInstMiliSegundoInicial = modModuloGeneral.timeGetTime()
+        clsPlaca.subInstInicia(clsError)
+        subEspera(Function() intMuestras >= 3, 10000)
+        clsPlaca.subInstPara(clsError)
+
+        Dim udtLeido As New clsAdquisicion.udtDatoBuffer
+        udtLeido.subReserva(6, 6)
+        Dim clsRecorre As New clsRecorreBuffer(strFichero, clsError, Nothing)
+        clsRecorre.subLeeDatoBuffer(clsError, udtLeido)
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        Assert.Equal(6, clsRecorre.proNumeroEntradasAnalogicas)
+        Assert.Equal(19, clsRecorre.proFechaFinGrabacion.Length)
+        Assert.InRange(udtLeido.sngValores(5), 0.0F, 5.0F)
+        clsRecorre.subLibera()
+    End Sub
+
     ' Deja correr los timers (bucle de mensajes) hasta que se cumple la condición o pasa el tiempo
     Friend Shared Sub subEspera(fnCondicion As Func(Of Boolean), intMilisegundos As Integer)
         Dim dtmFin As Date = Now.AddMilliseconds(intMilisegundos)
