@@ -245,7 +245,7 @@ Public MustInherit Class clsDispositivo
         ' from it. A Nothing acquisition object fails here.
         _clsAdquisicion = clsAdquision
         _enuTipo = enuTipo
-        _enuNivelLog = V15_LibClasesVB.enuNivelLog.gSinFiltro
+        _enuNivelLog = V15_LibClasesVB.enuNivelLog.gAlto
         proInstModo = enuModo.gNormal
         ' The buffer is sized to the signal counts as they stand at construction time.
         _udtInstDatoBuffer.subReserva(_clsAdquisicion.proSenalesAnalogicasActivasNumero, _clsAdquisicion.proSenalesDigitalesActivasNumero)
