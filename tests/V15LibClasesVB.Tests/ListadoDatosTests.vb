@@ -5,10 +5,6 @@ Imports System.Linq
 Imports System.Threading
 Imports V15_LibClasesVB
 
-' Las pruebas con ventanas de este proyecto no pueden ir a la vez en Mono (una conexión X, una lista de
-' ventanas abiertas y una de impresoras para todo el proceso): se ejecutan una tras otra
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ' "Listado Datos" de un gráfico: frmGraficoListadoDatos sobre la hoja AxTTF160.AxF1Book (stubs/TTF160)
 Public Class ListadoDatosTests
 
