@@ -477,7 +477,7 @@ Partial Class frmHijoNeuronaPagina
         Me.cntPISP_2.proModoIconoMinimizado = False
         Me.cntPISP_2.proNumeroSinapsis = 4
         Me.cntPISP_2.proPropiedadesActivas = True
-        Me.cntPISP_2.proTipo = V11_LibNeuronasVB.cntSinapsis.enuSinapsisTipos.gPISP
+        Me.cntPISP_2.proTipo = V11_LibNeuronasVB.cntSinapsis.enuSinapsisTipos.PIPS
         Me.cntPISP_2.proTitulo = "S 4"
         Me.cntPISP_2.Size = New System.Drawing.Size(172, 152)
         Me.cntPISP_2.TabIndex = 23
@@ -496,7 +496,7 @@ Partial Class frmHijoNeuronaPagina
         Me.CntPESP_2.proModoIconoMinimizado = False
         Me.CntPESP_2.proNumeroSinapsis = 3
         Me.CntPESP_2.proPropiedadesActivas = True
-        Me.CntPESP_2.proTipo = V11_LibNeuronasVB.cntSinapsis.enuSinapsisTipos.gPESP
+        Me.CntPESP_2.proTipo = V11_LibNeuronasVB.cntSinapsis.enuSinapsisTipos.PEPS
         Me.CntPESP_2.proTitulo = "S 3"
         Me.CntPESP_2.Size = New System.Drawing.Size(172, 152)
         Me.CntPESP_2.TabIndex = 25
@@ -515,7 +515,7 @@ Partial Class frmHijoNeuronaPagina
         Me.cntPESP_1.proModoIconoMinimizado = False
         Me.cntPESP_1.proNumeroSinapsis = 1
         Me.cntPESP_1.proPropiedadesActivas = True
-        Me.cntPESP_1.proTipo = V11_LibNeuronasVB.cntSinapsis.enuSinapsisTipos.gPESP
+        Me.cntPESP_1.proTipo = V11_LibNeuronasVB.cntSinapsis.enuSinapsisTipos.PEPS
         Me.cntPESP_1.proTitulo = "S 1"
         Me.cntPESP_1.Size = New System.Drawing.Size(172, 152)
         Me.cntPESP_1.TabIndex = 22
@@ -534,7 +534,7 @@ Partial Class frmHijoNeuronaPagina
         Me.cntPISP_1.proModoIconoMinimizado = False
         Me.cntPISP_1.proNumeroSinapsis = 2
         Me.cntPISP_1.proPropiedadesActivas = True
-        Me.cntPISP_1.proTipo = V11_LibNeuronasVB.cntSinapsis.enuSinapsisTipos.gPISP
+        Me.cntPISP_1.proTipo = V11_LibNeuronasVB.cntSinapsis.enuSinapsisTipos.PIPS
         Me.cntPISP_1.proTitulo = "S 2"
         Me.cntPISP_1.Size = New System.Drawing.Size(172, 152)
         Me.cntPISP_1.TabIndex = 24
