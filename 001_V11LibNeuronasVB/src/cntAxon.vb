@@ -116,7 +116,7 @@ Public Class cntAxon
 
         clsgrafico1 = CntGrafico1.proGrafico(0)
 
-        clsgrafico1.subTrazoAnade(clsError, Color.Red, V15_LibClasesVB.clsGraficoTrazo.enuTipo.ValoresDinamicos, _
+        clsgrafico1.subTrazoAnade(clsError, Color.Red, V15_LibClasesVB.clsGraficoTrazo.enuTipo.gLinea, _
                                 Color.Brown, True, CInt(CONST_FORMATO_EJEX_UNIDADES), CONST_FORMATO_GROSOR_TRAZO, 1, True)
 
         clsgrafico1.proTituloColor = Color.Brown
@@ -143,7 +143,7 @@ Public Class cntAxon
         clsgrafico1.proEjeTituloTipoLetra(0, 0) = New Font("Tahoma", CONST_FORMATO_GROSOR_TRAZO * 7)
         clsgrafico1.proEjeTituloTipoLetra(1, 0) = New Font("Tahoma", CONST_FORMATO_GROSOR_TRAZO * 7)
 
-        clsgrafico1.proEjeEscalaTipo(0, 0) = V15_LibClasesVB.clsGraficoEje.enuEscalaTipo.LinealInvertido
+        clsgrafico1.proEjeEscalaTipo(0, 0) = V15_LibClasesVB.clsGraficoEje.enuEscalaTipo.gUnidades
         clsgrafico1.proEjeTitulo(0, 0) = "msg"
         clsgrafico1.proEjeTitulo(1, 0) = "Pulso"
 
@@ -165,7 +165,7 @@ Public Class cntAxon
         ' Buffer of 500 samples per unit at reset. subIniciaSimulacion raises it to 1000.
         clsgrafico1.proBufferMuestrasUnidad = 500
         clsgrafico1.proMenuContextualActivo = False
-        clsgrafico1.proDinamicoScrollTipo = V15_LibClasesVB.clsGrafico.enuScrollTipo.Scroll
+        clsgrafico1.proDinamicoScrollTipo = V15_LibClasesVB.clsGrafico.enuScrollTipo.gContinuo
 
         clsgrafico1 = Nothing
 

@@ -188,41 +188,41 @@ Partial Public Class cntGenerador
             'Reiniciamos valores por defecto, iremos obteniendo los datos del formulario de diseño del usuario
 
             '1.- Preparamos el gráfico para ver pulsos
-            With CntGraficoPagina1.proGrafico()
+            With CntGraficoPagina1.proGrafico(0)
                 .proTitulo = "G " & _intNumeroGenerador.ToString
                 .proTituloTipoLetra = New Font("Tahoma", 10, FontStyle.Bold)
                 'EjeX
-                .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.proEjeX) = True
-                .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.proEjeX) = False
-                .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.proEjeX) = clsGraficoEje.enuGridTipo.puntos
-                .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.proEjeX) = clsGraficoEje.enuGridTipo.puntos
-                .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.proEjeX) = Color.LightGray
-                .proEjeEscalaTipoLetra(clsGrafico.enuGrupoEjes.proEjeX) = New Font("Tahoma", 7)
-                .proEjeTitulo(clsGrafico.enuGrupoEjes.proEjeX) = "msg"
-                .proEjeTituloTipoLetra(clsGrafico.enuGrupoEjes.proEjeX) = New Font("Tahoma", 7)
-                .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.proEjeX) = 0
-                .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.proEjeX) = clsGraficoEje.enuEscalaTipo.PartiendoDeCero
-                .proEjeUnidadesNumeroMarcasEntreUnidades(clsGrafico.enuGrupoEjes.proEjeX) = 2
-                .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.proEjeX) = 5
-                .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.proEjeX) = 0
+                .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesX, 0) = True
+                .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesX, 0) = False
+                .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+                .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+                .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = Color.LightGray
+                .proEjeEscalaTipoLetra(clsGrafico.enuGrupoEjes.gEjesX, 0) = New Font("Tahoma", 7)
+                .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesX, 0) = "msg"
+                .proEjeTituloTipoLetra(clsGrafico.enuGrupoEjes.gEjesX, 0) = New Font("Tahoma", 7)
+                .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gEjesX, 0) = 0
+                .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuEscalaTipo.gUnidades
+                .proEjeUnidadesNumeroMarcasEntreUnidades(clsGrafico.enuGrupoEjes.gEjesX, 0) = 2
+                .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesX, 0) = 5
+                .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX) = 0
                 ' Set on the chart directly and not through proEjeXUnidadFinal, so _sngUnidadFinal
                 ' stays unchanged here. subIniciaSimulacion later applies the stored fields over
                 ' this range.
-                .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.proEjeX) = 75
+                .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesX) = 75
                 'EjeY
-                .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.proEjeY) = True
-                .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.proEjeY) = False
-                .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.proEjeY) = clsGraficoEje.enuGridTipo.puntos
-                .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.proEjeY) = clsGraficoEje.enuGridTipo.puntos
-                .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.proEjeY) = Color.LightGray
-                .proEjeEscalaTipoLetra(clsGrafico.enuGrupoEjes.proEjeY) = New Font("Tahoma", 7)
-                .proEjeTitulo(clsGrafico.enuGrupoEjes.proEjeY) = "Pulso"
-                .proEjeTituloTipoLetra(clsGrafico.enuGrupoEjes.proEjeY) = New Font("Tahoma", 7)
-                .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.proEjeY) = -1
-                .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.proEjeY) = 0
-                .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.proEjeY) = 1
-                .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.proEjeY) = 0
-                .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.proEjeY) = 1
+                .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = True
+                .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = False
+                .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+                .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+                .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = Color.LightGray
+                .proEjeEscalaTipoLetra(clsGrafico.enuGrupoEjes.gEjesY, 0) = New Font("Tahoma", 7)
+                .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesY, 0) = "Pulso"
+                .proEjeTituloTipoLetra(clsGrafico.enuGrupoEjes.gEjesY, 0) = New Font("Tahoma", 7)
+                .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY) = -1
+                .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gEjesY, 0) = 0
+                .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 0) = 1
+                .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY) = 0
+                .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesY) = 1
 
                 'Objeto Gráfico
                 .proCursorActivo = False
@@ -232,15 +232,15 @@ Partial Public Class cntGenerador
                 .proTrazoGrosor(CONST_TIPO_OBJETO) = CONST_FORMATO_GROSOR_TRAZO
 
                 'Modo Dinámico
-                .proDinamicoScrollTipo = clsGrafico.enuScrollTipo.Deshabilitado
+                .proDinamicoScrollTipo = clsGrafico.enuScrollTipo.gSaltos
 
             End With
             Me.CntGraficoPagina1.Refresh()
 
             'Los diferentes objetos del control
-            Me.gMarco01.ForeColor = CntGraficoPagina1.proGrafico.proTituloColor
+            Me.gMarco01.ForeColor = CntGraficoPagina1.proGrafico(0).proTituloColor
             Me.lblActividad.BackColor = Color.White
-            Me.chkInhibeSalida1.BackColor = CntGraficoPagina1.proGrafico.proMarcoColor
+            Me.chkInhibeSalida1.BackColor = CntGraficoPagina1.proGrafico(0).proMarcoColor
 
 
             '2.- Generamos los pulsos
@@ -268,13 +268,13 @@ Partial Public Class cntGenerador
     Public Sub subIniciaSimulacion()
         Dim clsError As New clsError
         With CntGraficoPagina1
-            .proGrafico.proBufferMuestrasUnidad = 1000
+            .proGrafico(0).proBufferMuestrasUnidad = 1000
             ' These fields hold only what was set through proEjeXUnidadInicial and
             ' proEjeXUnidadFinal, the dialog or the file. Otherwise they still hold 0.
-            .proGrafico.proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.proEjeX) = _sngUnidadInicial
-            .proGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.proEjeX) = _sngUnidadFinal
-            .proGrafico.subBufferInicializa(clsError)
-            .proGrafico.subPintaActualiza(clsError)
+            .proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX) = _sngUnidadInicial
+            .proGrafico(0).proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesX) = _sngUnidadFinal
+            .proGrafico(0).subBufferInicializa(clsError)
+            .proGrafico(0).subPintaActualiza(clsError)
             CntGraficoPagina1.Refresh()
 
             'Iniciamos el primer ciclo de dos eventos
@@ -352,12 +352,12 @@ Partial Public Class cntGenerador
         End If
         ' The indicator lights only when the output equals the high level exactly.
         If _dblSalidaValor = proPulsosLargoAltoEnUnidades Then
-            lblActividad.BackColor = CntGraficoPagina1.proGrafico.proTrazoColor(CONST_TIPO_OBJETO)
+            lblActividad.BackColor = CntGraficoPagina1.proGrafico(0).proTrazoColor(CONST_TIPO_OBJETO)
         Else
             lblActividad.BackColor = Color.White
         End If
         'Dibujamos el punto en el gráfico
-        CntGraficoPagina1.proGrafico.subTrazoPintaValorDinamico(clsError, CONST_TIPO_OBJETO, dblTiempoValorActual * 1000, _dblSalidaValor)
+        CntGraficoPagina1.proGrafico(0).subTrazoPintaValorDinamico(clsError, CONST_TIPO_OBJETO, dblTiempoValorActual * 1000, _dblSalidaValor)
     End Sub
 
     Public Sub subActualiza()
@@ -541,11 +541,11 @@ Partial Public Class cntGenerador
     <Category("Neuronas-Formato"), Description("Título del generador"), ToolboxItem(True)> _
     Public Property proTitulo() As String
         Get
-            Return Me.CntGraficoPagina1.proGrafico.proTitulo
+            Return Me.CntGraficoPagina1.proGrafico(0).proTitulo
         End Get
         Set(ByVal Value As String)
             ' The frame text is set too, so the minimized view shows the same title.
-            Me.CntGraficoPagina1.proGrafico.proTitulo = Value
+            Me.CntGraficoPagina1.proGrafico(0).proTitulo = Value
             Me.gMarco01.Text = Value
             'Forzamos a que se vuelva a dibujar
             Me.Invalidate()
@@ -556,10 +556,10 @@ Partial Public Class cntGenerador
     <Category("Neuronas-Formato"), Description("Color Trazo"), ToolboxItem(True)> _
     Public Property proColorTrazo() As System.Drawing.Color
         Get
-            Return CntGraficoPagina1.proGrafico.proTrazoColor(CONST_TIPO_OBJETO)
+            Return CntGraficoPagina1.proGrafico(0).proTrazoColor(CONST_TIPO_OBJETO)
         End Get
         Set(ByVal Value As System.Drawing.Color)
-            CntGraficoPagina1.proGrafico.proTrazoColor(CONST_TIPO_OBJETO) = Value
+            CntGraficoPagina1.proGrafico(0).proTrazoColor(CONST_TIPO_OBJETO) = Value
             'Forzamos a que se vuelva a dibujar
             Me.Invalidate()
             Me.CntGraficoPagina1.Refresh()
@@ -572,7 +572,7 @@ Partial Public Class cntGenerador
             Return _sngUnidadInicial
         End Get
         Set(ByVal Value As Single)
-            CntGraficoPagina1.proGrafico.proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.proEjeX) = Value
+            CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX) = Value
             _sngUnidadInicial = Value
             'Forzamos a que se vuelva a dibujar
             Me.Invalidate()
@@ -583,11 +583,11 @@ Partial Public Class cntGenerador
     <Category("Neuronas-Formato"), Description("Eje X: Unidad Final"), ToolboxItem(True)> _
     Public Property proEjeXUnidadFinal() As Single
         Get
-            Return CntGraficoPagina1.proGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.proEjeX)
+            Return CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesX, 0)
         End Get
         Set(ByVal Value As Single)
             _sngUnidadFinal = Value
-            CntGraficoPagina1.proGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.proEjeX) = Value
+            CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesX) = Value
             'Forzamos a que se vuelva a dibujar
             Me.Invalidate()
             Me.CntGraficoPagina1.Refresh()
@@ -597,11 +597,11 @@ Partial Public Class cntGenerador
     <Category("Neuronas-Formato"), Description("Eje X: Marcas"), ToolboxItem(True)> _
     Public Property proEjeXMarcas() As Integer
         Get
-            Return CntGraficoPagina1.proGrafico.proEjeUnidadesNumeroMarcasEntreUnidades(clsGrafico.enuGrupoEjes.proEjeX)
+            Return CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumeroMarcasEntreUnidades(clsGrafico.enuGrupoEjes.gEjesX, 0)
         End Get
         Set(ByVal Value As Integer)
             ' CShort throws OverflowException for values outside the Short range.
-            CntGraficoPagina1.proGrafico.proEjeUnidadesNumeroMarcasEntreUnidades(clsGrafico.enuGrupoEjes.proEjeX) = CShort(Value)
+            CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumeroMarcasEntreUnidades(clsGrafico.enuGrupoEjes.gEjesX, 0) = CShort(Value)
             'Forzamos a que se vuelva a dibujar
             Me.Invalidate()
             Me.CntGraficoPagina1.Refresh()

@@ -181,52 +181,52 @@ Public Class cntRegistro
         Me.CntGraficoPagina1.proGrafico(0).proTituloTipoLetra = New System.Drawing.Font("Tahoma", 10, System.Drawing.FontStyle.Bold)
 
         ' EJE X
-        Me.CntGraficoPagina1.proGrafico(0).proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjeX) = True
-        Me.CntGraficoPagina1.proGrafico(0).proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjeX) = False
+        Me.CntGraficoPagina1.proGrafico(0).proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesX, 0) = True
+        Me.CntGraficoPagina1.proGrafico(0).proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesX, 0) = False
 
-        Me.CntGraficoPagina1.proGrafico(0).proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjeX) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
-        Me.CntGraficoPagina1.proGrafico(0).proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjeX) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+        Me.CntGraficoPagina1.proGrafico(0).proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+        Me.CntGraficoPagina1.proGrafico(0).proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
 
-        Me.CntGraficoPagina1.proGrafico(0).proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjeX) = System.Drawing.Color.LightGray
+        Me.CntGraficoPagina1.proGrafico(0).proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = System.Drawing.Color.LightGray
 
-        Me.CntGraficoPagina1.proGrafico(0).proEjeEscalaTipoLetra(clsGrafico.enuGrupoEjes.gEjeX) = New System.Drawing.Font("Tahoma", 7)
+        Me.CntGraficoPagina1.proGrafico(0).proEjeEscalaTipoLetra(clsGrafico.enuGrupoEjes.gEjesX, 0) = New System.Drawing.Font("Tahoma", 7)
 
-        Me.CntGraficoPagina1.proGrafico(0).proEjeTitulo(clsGrafico.enuGrupoEjes.gEjeX) = "msg"
-        Me.CntGraficoPagina1.proGrafico(0).proEjeTituloTipoLetra(clsGrafico.enuGrupoEjes.gEjeX) = New System.Drawing.Font("Tahoma", 7)
+        Me.CntGraficoPagina1.proGrafico(0).proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesX, 0) = "msg"
+        Me.CntGraficoPagina1.proGrafico(0).proEjeTituloTipoLetra(clsGrafico.enuGrupoEjes.gEjesX, 0) = New System.Drawing.Font("Tahoma", 7)
 
-        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjeX) = 0
-        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gEjeX) = 0
-        Me.CntGraficoPagina1.proGrafico(0).proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjeX) = clsGraficoEje.enuEscalaTipo.gNumerica
+        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX) = 0
+        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gEjesX, 0) = 0
+        Me.CntGraficoPagina1.proGrafico(0).proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuEscalaTipo.gUnidades
 
-        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumeroMarcasEntreUnidades(clsGrafico.enuGrupoEjes.gEjeX) = 2
-        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjeX) = CONST_FORMATO_EJEX_UNIDADES
-        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjeX) = 0
+        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumeroMarcasEntreUnidades(clsGrafico.enuGrupoEjes.gEjesX, 0) = 2
+        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesX, 0) = CONST_FORMATO_EJEX_UNIDADES
+        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX) = 0
 
         ' This range only shows until subIniciaSimulacion, which replaces it with
         ' _sngUnidadInicial and _sngUnidadFinal.
-        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjeX) = 75
+        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesX) = 75
 
         ' EJE Y
-        Me.CntGraficoPagina1.proGrafico(0).proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjeY) = True
-        Me.CntGraficoPagina1.proGrafico(0).proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjeY) = False
+        Me.CntGraficoPagina1.proGrafico(0).proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = True
+        Me.CntGraficoPagina1.proGrafico(0).proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = False
 
-        Me.CntGraficoPagina1.proGrafico(0).proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjeY) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
-        Me.CntGraficoPagina1.proGrafico(0).proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjeY) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+        Me.CntGraficoPagina1.proGrafico(0).proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+        Me.CntGraficoPagina1.proGrafico(0).proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
 
-        Me.CntGraficoPagina1.proGrafico(0).proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjeY) = System.Drawing.Color.LightGray
+        Me.CntGraficoPagina1.proGrafico(0).proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = System.Drawing.Color.LightGray
 
-        Me.CntGraficoPagina1.proGrafico(0).proEjeEscalaTipoLetra(clsGrafico.enuGrupoEjes.gEjeY) = New System.Drawing.Font("Tahoma", 7)
-        Me.CntGraficoPagina1.proGrafico(0).proEjeTitulo(clsGrafico.enuGrupoEjes.gEjeY) = "mV"
-        Me.CntGraficoPagina1.proGrafico(0).proEjeTituloTipoLetra(clsGrafico.enuGrupoEjes.gEjeY) = New System.Drawing.Font("Tahoma", 7)
+        Me.CntGraficoPagina1.proGrafico(0).proEjeEscalaTipoLetra(clsGrafico.enuGrupoEjes.gEjesY, 0) = New System.Drawing.Font("Tahoma", 7)
+        Me.CntGraficoPagina1.proGrafico(0).proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesY, 0) = "mV"
+        Me.CntGraficoPagina1.proGrafico(0).proEjeTituloTipoLetra(clsGrafico.enuGrupoEjes.gEjesY, 0) = New System.Drawing.Font("Tahoma", 7)
 
-        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjeY) = CONST_TENSION_VALOR_INICIAL_ESCALA
-        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gEjeY) = 0
-        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjeY) = 5
+        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY) = CONST_TENSION_VALOR_INICIAL_ESCALA
+        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gEjesY, 0) = 0
+        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 0) = 5
         '
-        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjeY) = CONST_TENSION_VALOR_INICIAL_ESCALA
+        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY) = CONST_TENSION_VALOR_INICIAL_ESCALA
         ' The activity colour in subProximoDato measures from CONST_TENSION_VALOR_INICIAL_ESCALA,
         ' so the axis start and that constant must stay equal.
-        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjeY) = -15
+        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesY) = -15
 
         ' 
         ' Trazo
@@ -238,11 +238,11 @@ Public Class cntRegistro
         ' Datos instantáneos
         Me.CntGraficoPagina1.proGrafico(0).proDatosInstantaneosActivo = True
         Me.CntGraficoPagina1.proGrafico(0).proDatosInstantaneosTipoLetra = New System.Drawing.Font("Tahoma", 6, System.Drawing.FontStyle.Bold)
-        Me.CntGraficoPagina1.proGrafico(0).proDatosInstantaneosPintado = clsGrafico.enuDatosInstantaneosPintado.gFigura
-        Me.CntGraficoPagina1.proGrafico(0).proDatosInstantaneosPosicion = clsGrafico.enuDatosInstantaneosPosicion.gSuperiorIzquierda
+        Me.CntGraficoPagina1.proGrafico(0).proDatosInstantaneosPintado = clsGrafico.enuDatosInstantaneosPintado.gVertical
+        Me.CntGraficoPagina1.proGrafico(0).proDatosInstantaneosPosicion = clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorIzquierda
         '
         ' Scroll
-        Me.CntGraficoPagina1.proGrafico(0).proDinamicoScrollTipo = clsGrafico.enuScrollTipo.gVertical
+        Me.CntGraficoPagina1.proGrafico(0).proDinamicoScrollTipo = clsGrafico.enuScrollTipo.gSaltos
 
         '
         ' 
@@ -279,8 +279,8 @@ Public Class cntRegistro
         Me.CntGraficoPagina1.proGrafico(0).proBufferMuestrasUnidad = 1000
         ' Set before subBufferInicializa and subPintaActualiza below, which prepare the buffer and
         ' the background grid from the current axis settings.
-        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjeX) = _sngUnidadInicial
-        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjeX) = _sngUnidadFinal
+        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX) = _sngUnidadInicial
+        Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesX) = _sngUnidadFinal
 
         '
         ' Inicializar buffer
@@ -318,7 +318,7 @@ Public Class cntRegistro
 
         ' Actualizo la más fácil y sutil señal indicadora del registro: el SEVO de salida en la dendrita
         ' Grosor real del eje en unidades visibles
-        Dim dblGrosorUnidadesReales As Double = Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjeY) * Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesEvIncrementoUnidad(clsGrafico.enuGrupoEjes.gEjeY)
+        Dim dblGrosorUnidadesReales As Double = Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 0) * Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesEvIncrementoUnidad(clsGrafico.enuGrupoEjes.gEjesY, 0)
         ' En unidades de color
         Dim intValorColorFondo As Integer
         ' Scales the value into 0..255 from the bottom of the Y axis. For example, if the Y span
@@ -570,12 +570,12 @@ Public Class cntRegistro
         '
         Get
             '
-            Return Me.CntGraficoPagina1.proGrafico(0).proTrazoColor(clsGrafico.enuTrazo.gTrazo01)
+            Return Me.CntGraficoPagina1.proGrafico(0).proTrazoColor(0)
             '
         End Get
         Set(ByVal Value As System.Drawing.Color)
             '
-            Me.CntGraficoPagina1.proGrafico(0).proTrazoColor(clsGrafico.enuTrazo.gTrazo01) = Value
+            Me.CntGraficoPagina1.proGrafico(0).proTrazoColor(0) = Value
             '
             Me.Invalidate()
             Call Me.CntGraficoPagina1.Refresh()
@@ -599,7 +599,7 @@ Public Class cntRegistro
             proEjeXUnidadInicial = CInt(_sngUnidadInicial)
         End Get
         Set(ByVal Value As Integer)
-            Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjeX) = Value
+            Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX) = Value
             _sngUnidadInicial = Value
             ' 
             Me.Invalidate()
@@ -620,7 +620,7 @@ Public Class cntRegistro
         End Get
         Set(ByVal Value As Single)
             _sngUnidadFinal = Value
-            Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjeX) = Value
+            Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesX) = Value
             '
             Me.Invalidate()
             Call Me.CntGraficoPagina1.Refresh()
@@ -635,10 +635,10 @@ Public Class cntRegistro
         Get
             ' Unlike the other X properties, this reads straight from the chart, so it always
             ' matches what is drawn.
-            proEjeXMarcas = CInt(Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumeroMarcasEntreUnidades(clsGrafico.enuGrupoEjes.gEjeX))
+            proEjeXMarcas = CInt(Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumeroMarcasEntreUnidades(clsGrafico.enuGrupoEjes.gEjesX, 0))
         End Get
         Set(ByVal Value As Integer)
-            Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumeroMarcasEntreUnidades(clsGrafico.enuGrupoEjes.gEjeX) = Value
+            Me.CntGraficoPagina1.proGrafico(0).proEjeUnidadesNumeroMarcasEntreUnidades(clsGrafico.enuGrupoEjes.gEjesX, 0) = Value
             Me.Invalidate()
             Call Me.CntGraficoPagina1.Refresh()
         End Set

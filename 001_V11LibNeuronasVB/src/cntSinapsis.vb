@@ -177,41 +177,41 @@ Public Class cntSinapsis
             .proTituloTipoLetra = New Font("Tahoma", 10, FontStyle.Bold)
 
             'Formato del eje de tiempos 
-            .proEjeGridEntreUnidadesTipo(enuGrupoEjes.gEjeX, 0) = clsGraficoEje.enuGridTipo.gPuntos
-            .proEjeGridUnidadesTipo(enuGrupoEjes.gEjeX, 0) = clsGraficoEje.enuGridTipo.gPuntos
-            .proEjeGridUnidadesColor(enuGrupoEjes.gEjeX, 0) = Color.LightGray
-            .proEjeGridUnidadesVisible(enuGrupoEjes.gEjeX, 0) = True
-            .proEjeGridEntreUnidadesVisible(enuGrupoEjes.gEjeX, 0) = False
+            .proEjeGridEntreUnidadesTipo(enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+            .proEjeGridUnidadesTipo(enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+            .proEjeGridUnidadesColor(enuGrupoEjes.gEjesX, 0) = Color.LightGray
+            .proEjeGridUnidadesVisible(enuGrupoEjes.gEjesX, 0) = True
+            .proEjeGridEntreUnidadesVisible(enuGrupoEjes.gEjesX, 0) = False
             'Formato del eje de tiempos
-            .proEjeEscalaTipoLetra(enuGrupoEjes.gEjeX, 0) = New Font("Tahoma", 7)
-            .proEjeTitulo(enuGrupoEjes.gEjeX, 0) = "msg"
-            .proEjeTituloTipoLetra(enuGrupoEjes.gEjeX, 0) = New Font("Tahoma", 7)
-            .proEjeUnidadesNumeroDigitosPrecision(enuGrupoEjes.gEjeX, 0) = 0
-            .proEjeEscalaTipo(enuGrupoEjes.gEjeX, 0) = clsGraficoEje.enuEscalaTipo.gUnidadesMarcasEntreUnidades
-            .proEjeUnidadesNumeroMarcasEntreUnidades(enuGrupoEjes.gEjeX, 0) = 2
-            .proEjeUnidadesNumero(enuGrupoEjes.gEjeX, 0) = 5
+            .proEjeEscalaTipoLetra(enuGrupoEjes.gEjesX, 0) = New Font("Tahoma", 7)
+            .proEjeTitulo(enuGrupoEjes.gEjesX, 0) = "msg"
+            .proEjeTituloTipoLetra(enuGrupoEjes.gEjesX, 0) = New Font("Tahoma", 7)
+            .proEjeUnidadesNumeroDigitosPrecision(enuGrupoEjes.gEjesX, 0) = 0
+            .proEjeEscalaTipo(enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuEscalaTipo.gUnidades
+            .proEjeUnidadesNumeroMarcasEntreUnidades(enuGrupoEjes.gEjesX, 0) = 2
+            .proEjeUnidadesNumero(enuGrupoEjes.gEjesX, 0) = 5
  
             'Punto inicial y final del eje de tiempos
-            .proEjeUnidadesUnidadInicial(enuGrupoEjes.gEjeX) = 0
-            .proEjeUnidadesUnidadFinal(enuGrupoEjes.gEjeX) = 75
+            .proEjeUnidadesUnidadInicial(enuGrupoEjes.gEjesX) = 0
+            .proEjeUnidadesUnidadFinal(enuGrupoEjes.gEjesX) = 75
 
             'Formato del eje de potenciales
-            .proEjeGridEntreUnidadesTipo(enuGrupoEjes.gEjeY, 0) = clsGraficoEje.enuGridTipo.gPuntos
-            .proEjeGridUnidadesTipo(enuGrupoEjes.gEjeY, 0) = clsGraficoEje.enuGridTipo.gPuntos
-            .proEjeGridUnidadesVisible(enuGrupoEjes.gEjeY, 0) = True
-            .proEjeGridEntreUnidadesVisible(enuGrupoEjes.gEjeY, 0) = False
-            .proEjeEscalaTipoLetra(enuGrupoEjes.gEjeY, 0) = New Font("Tahoma", 7)
-            .proEjeUnidadesNumeroDigitosPrecision(enuGrupoEjes.gEjeY, 0) = 0
-            .proEjeTituloTipoLetra(enuGrupoEjes.gEjeY, 0) = New Font("Tahoma", 7)
-            .proEjeTitulo(enuGrupoEjes.gEjeY, 0) = "mV"
-            .proEjeGridUnidadesColor(enuGrupoEjes.gEjeY, 0) = Color.LightGray
-            .proEjeUnidadesNumero(enuGrupoEjes.gEjeY, 0) = 4
+            .proEjeGridEntreUnidadesTipo(enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+            .proEjeGridUnidadesTipo(enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+            .proEjeGridUnidadesVisible(enuGrupoEjes.gEjesY, 0) = True
+            .proEjeGridEntreUnidadesVisible(enuGrupoEjes.gEjesY, 0) = False
+            .proEjeEscalaTipoLetra(enuGrupoEjes.gEjesY, 0) = New Font("Tahoma", 7)
+            .proEjeUnidadesNumeroDigitosPrecision(enuGrupoEjes.gEjesY, 0) = 0
+            .proEjeTituloTipoLetra(enuGrupoEjes.gEjesY, 0) = New Font("Tahoma", 7)
+            .proEjeTitulo(enuGrupoEjes.gEjesY, 0) = "mV"
+            .proEjeGridUnidadesColor(enuGrupoEjes.gEjesY, 0) = Color.LightGray
+            .proEjeUnidadesNumero(enuGrupoEjes.gEjesY, 0) = 4
             'Punto inicial y final del eje de potenciales
-            .proEjeUnidadesUnidadInicial(enuGrupoEjes.gEjeY, 0) = CONST_TENSION_VALOR_INICIAL_ESCALA
+            .proEjeUnidadesUnidadInicial(enuGrupoEjes.gEjesY, 0) = CONST_TENSION_VALOR_INICIAL_ESCALA
             ' The Y axis covers -100 to -100 + 40 = -60 mV.
-            .proEjeUnidadesUnidadFinal(enuGrupoEjes.gEjeY, 0) = CONST_TENSION_VALOR_INICIAL_ESCALA + (CONST_TENSION_VALOR_INICIAL_ESCALA * -0.4)
+            .proEjeUnidadesUnidadFinal(enuGrupoEjes.gEjesY, 0) = CONST_TENSION_VALOR_INICIAL_ESCALA + (CONST_TENSION_VALOR_INICIAL_ESCALA * -0.4)
 
-            .proEjeUnidadesUnidadInicial(enuGrupoEjes.gEjeY) = CONST_TENSION_VALOR_INICIAL_ESCALA
+            .proEjeUnidadesUnidadInicial(enuGrupoEjes.gEjesY) = CONST_TENSION_VALOR_INICIAL_ESCALA
 
             .proCursorActivo = False
 
@@ -225,10 +225,10 @@ Public Class cntSinapsis
 
             .proDatosInstantaneosActivo = True
             .proDatosInstantaneosTipoLetra = New Font("Tahoma", 6, FontStyle.Bold)
-            .proDatosInstantaneosPintado = clsGrafico.enuDatosInstantaneosPintado.gLineaHorizontal
-            .proDatosInstantaneosPosicion = clsGrafico.enuDatosInstantaneosPosicion.gArriba
+            .proDatosInstantaneosPintado = clsGrafico.enuDatosInstantaneosPintado.gHorizontal
+            .proDatosInstantaneosPosicion = clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorDerecha
 
-            .proDinamicoScrollTipo = clsGrafico.enuScrollTipo.gContinuoDerechaIzquierda
+            .proDinamicoScrollTipo = clsGrafico.enuScrollTipo.gContinuo
             
         End With
         CntGrafico1.Refresh()
@@ -250,8 +250,8 @@ Public Class cntSinapsis
 
         'Buffer de muestras
         CntGrafico1.proGrafico(0).proBufferMuestrasUnidad = 1000 'Saco en el eje de ordenadas 1000 muestras por segundo
-        CntGrafico1.proGrafico(0).proEjeUnidadesUnidadInicial(enuGrupoEjes.gEjeX, 0) = _sngUnidadInicial
-        CntGrafico1.proGrafico(0).proEjeUnidadesUnidadFinal(enuGrupoEjes.gEjeX, 0) = _sngUnidadFinal
+        CntGrafico1.proGrafico(0).proEjeUnidadesUnidadInicial(enuGrupoEjes.gEjesX, 0) = _sngUnidadInicial
+        CntGrafico1.proGrafico(0).proEjeUnidadesUnidadFinal(enuGrupoEjes.gEjesX, 0) = _sngUnidadFinal
 
         'Buffer de datos
         CntGrafico1.proGrafico(0).subBufferInicializa(clsError)
@@ -395,7 +395,7 @@ Public Class cntSinapsis
                 ' The inhibitory trace is mirrored. The computed rise is drawn as a fall, offset
                 ' by the top of the Y axis. If the axis top is -60, a value of -80 stays at -80,
                 ' and -70 is drawn as -90.
-                _dblSalidaValor = ((-1 * vlg_dblUnidadValor) - (+1 * (100 - ((CntGrafico1.proGrafico(0).proEjeUnidadesNumero(enuGrupoEjes.gEjeY, 0) * CntGrafico1.proGrafico(0).proEjeUnidadesEvIncrementoUnidad(enuGrupoEjes.gEjeY, 0)) + CONST_TENSION_VALOR_INICIAL_ESCALA))))
+                _dblSalidaValor = ((-1 * vlg_dblUnidadValor) - (+1 * (100 - ((CntGrafico1.proGrafico(0).proEjeUnidadesNumero(enuGrupoEjes.gEjesY, 0) * CntGrafico1.proGrafico(0).proEjeUnidadesEvIncrementoUnidad(enuGrupoEjes.gEjesY, 0)) + CONST_TENSION_VALOR_INICIAL_ESCALA))))
 
                 'Pinto el dato proximo
                 CntGrafico1.proGrafico(0).subTrazoPintaValorDinamico(clsError, 0, dblTiempoValorActual * 1000, _dblSalidaValor)
@@ -409,7 +409,7 @@ Public Class cntSinapsis
 
         ' Half the Y span is the level that gives full opacity. For example, with a 40 mV span, an
         ' offset of 10 gives about 127.
-        Dim dblPotencialDefinicion As Double = (CntGrafico1.proGrafico(0).proEjeUnidadesNumero(enuGrupoEjes.gEjeY, 0) * CntGrafico1.proGrafico(0).proEjeUnidadesEvIncrementoUnidad(enuGrupoEjes.gEjeY, 0)) / 2
+        Dim dblPotencialDefinicion As Double = (CntGrafico1.proGrafico(0).proEjeUnidadesNumero(enuGrupoEjes.gEjesY, 0) * CntGrafico1.proGrafico(0).proEjeUnidadesEvIncrementoUnidad(enuGrupoEjes.gEjesY, 0)) / 2
         Dim intValorColor As Integer = (_dblSalidaValorInterno / dblPotencialDefinicion) * 255
         ' Color.FromArgb rejects alpha outside 0 to 255, so the value is clamped. It can go
         ' negative when the offset is below the baseline.
@@ -636,7 +636,7 @@ Public Class cntSinapsis
         End Get
         Set(ByVal Value As Single)
             _sngUnidadInicial = Value
-            CntGrafico1.proGrafico(0).proEjeUnidadesUnidadInicial(enuGrupoEjes.gEjeX, 0) = Value
+            CntGrafico1.proGrafico(0).proEjeUnidadesUnidadInicial(enuGrupoEjes.gEjesX, 0) = Value
             CntGrafico1.Refresh()
         End Set
     End Property
@@ -649,7 +649,7 @@ Public Class cntSinapsis
         End Get
         Set(ByVal Value As Single)
             _sngUnidadFinal = Value
-            CntGrafico1.proGrafico(0).proEjeUnidadesUnidadFinal(enuGrupoEjes.gEjeX, 0) = Value
+            CntGrafico1.proGrafico(0).proEjeUnidadesUnidadFinal(enuGrupoEjes.gEjesX, 0) = Value
             CntGrafico1.Refresh()
         End Set
     End Property
@@ -658,10 +658,10 @@ Public Class cntSinapsis
      System.ComponentModel.Description("Eje X: Marcas")> _
     Public Property proEjeXMarcas() As Integer
         Get
-            Return CntGrafico1.proGrafico(0).proEjeUnidadesNumeroMarcasEntreUnidades(enuGrupoEjes.gEjeX, 0)
+            Return CntGrafico1.proGrafico(0).proEjeUnidadesNumeroMarcasEntreUnidades(enuGrupoEjes.gEjesX, 0)
         End Get
         Set(ByVal Value As Integer)
-            CntGrafico1.proGrafico(0).proEjeUnidadesNumeroMarcasEntreUnidades(enuGrupoEjes.gEjeX, 0) = Value
+            CntGrafico1.proGrafico(0).proEjeUnidadesNumeroMarcasEntreUnidades(enuGrupoEjes.gEjesX, 0) = Value
             CntGrafico1.Refresh()
         End Set
     End Property
