@@ -295,6 +295,7 @@ Public Class cntAxon
                 proEjeXUnidadInicial = .proEjeXUnidadInicial
                 proEjeXUnidadFinal = .proEjeXUnidadFinal
                 proGeneralUmbralEntrada = .proGeneralUmbralEntrada
+                RaiseEvent evtCambio(CONST_TIPO_OBJETO, _intNumeroAxon, enuTipoAccion.gPropiedades)
             End If
         End With
     End Sub
@@ -346,6 +347,7 @@ Public Class cntAxon
             proEjeXUnidadFinal = CSng(CDbl(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI(strArchivoDatos, "EjeX Unidad Final", strFichero)))
             proEjeXMarcas = CInt(CDbl(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI(strArchivoDatos, "EjeX Marcas", strFichero)))
             proEjeXUnidadInicial = CSng(CDbl(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI(strArchivoDatos, "EjeX Unidad Inicial", strFichero)))
+            proGeneralUmbralEntrada = CDbl(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI(strArchivoDatos, "Umbral Entrada", strFichero))
             proModoIconoMinimizado = CBool(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI(strArchivoDatos, "Modo Icono Minimizado", strFichero))
             proPulsosAnchoEnSg = CDbl(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI(strArchivoDatos, "Pulsos Ancho En Sg", strFichero))
             proPulsosLargoAltoEnUnidades = CDbl(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI(strArchivoDatos, "Pulsos Largo Alto En Unidades", strFichero))

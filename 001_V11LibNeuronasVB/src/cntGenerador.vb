@@ -391,6 +391,7 @@ Partial Public Class cntGenerador
                 proPulsosRetardoPrimerPulsoEnSg = .proPulsosRetardoPrimerPulsoSg
                 'Calculamos como hay q ir generando los pulsos
                 subPulsosGenera()
+                RaiseEvent evtCambio(CONST_TIPO_OBJETO, _intNumeroGenerador, enuTipoAccion.gPropiedades)
             End If
             Me.CntGraficoPagina1.Refresh()
         End With

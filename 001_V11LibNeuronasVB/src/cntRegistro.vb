@@ -374,6 +374,7 @@ Public Class cntRegistro
                 ' applied at once.
                 _sngUnidadInicial = .proEjeXUnidadInicial
                 Me.proEjeXUnidadFinal = .proEjeXUnidadFinal
+                RaiseEvent evtCambio(CONST_TIPO_OBJETO, _intNumeroRegistro, enuTipoAccion.gPropiedades)
             End If
         End With
 

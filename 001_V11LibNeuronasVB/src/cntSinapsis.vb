@@ -464,6 +464,7 @@ Public Class cntSinapsis
 
                 proConstanteMembranaSubida = .proConstanteMembranaSubida
                 proConstanteMembranaBajada = .proConstanteMembranaBajada
+                RaiseEvent evtCambio(CONST_TIPO_OBJETO, _intNumeroSinapsis, enuTipoAccion.gPropiedades)
 
             Else
                 'No ha pulsado "OK" así que no hago nada
