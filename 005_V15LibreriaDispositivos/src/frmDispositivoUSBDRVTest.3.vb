@@ -24,13 +24,13 @@ Partial Public Class frmDispositivoUSBDRVTest
         lblDispositivoUSBHardware.Text = _clsDispositivoUSBDRV.proHardwareTexto
 
         mnuArcSalir.Image = _clsDispositivoUSBDRV.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gCancelar)
-        mnuTestInicia.Image = _clsDispositivoUSBDRV.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gEjecuta)
-        mnuTestPara.Image = _clsDispositivoUSBDRV.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gParar)
+        mnuTestInicia.Image = _clsDispositivoUSBDRV.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gInica)
+        mnuTestPara.Image = _clsDispositivoUSBDRV.proAdquisicion.proImagenes.proImgIcono16(clsImagenes.enuIconos16.gPara)
 
         tsBarraHerramientas.ImageList = _clsDispositivoUSBDRV.proAdquisicion.proImagenes.proListaImagenes16
         tsbSalir.ImageIndex = clsImagenes.enuIconos16.gCancelar
-        tsbEjecucionInicia.ImageIndex = clsImagenes.enuIconos16.gEjecuta
-        tsbEjecucionPara.ImageIndex = clsImagenes.enuIconos16.gParar
+        tsbEjecucionInicia.ImageIndex = clsImagenes.enuIconos16.gInica
+        tsbEjecucionPara.ImageIndex = clsImagenes.enuIconos16.gPara
         tsbVisualizaPropiedades.ImageIndex = clsImagenes.enuIconos16.gPropiedades
 
         Call subAjustaValoresCombos(clsError)
@@ -267,7 +267,7 @@ Partial Public Class frmDispositivoUSBDRVTest
     ''' traces replace the initial one in subVisualizacionCreaTrazos.
     ''' </summary>
     Private Sub subVisualizacionCreaGrafico(ByRef clsError As clsError)
-        _clsGrafico = New clsGrafico(clsError, _clsDispositivoUSBDRV.proAdquisicion.proImagenes, pGrafico, clsGrafico.enuTipo.gDibujoLibre, 0, 0, 1, 1, True)
+        _clsGrafico = New clsGrafico(clsError, _clsDispositivoUSBDRV.proAdquisicion.proImagenes, pGrafico, clsGrafico.enuTipo.gDinamico, 0, 0, 1, 1, True)
         With _clsGrafico
             .proTitulo = " "
             .proTrazoGuardaValores = False
@@ -281,37 +281,37 @@ Partial Public Class frmDispositivoUSBDRVTest
             .proPintadoZonaTrazosMarcoColor = System.Drawing.Color.White
 
             ' The X axis takes its scale type and title from the time-scale selection.
-            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjeX, 0) = CShort(cntEscalaTemporal.strIdSelecionado)
-            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjeX, 0) = cntEscalaTemporal.proTextoItem
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjeX, 0) = 0
-            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjeX, 0) = System.Drawing.Color.White
-            .proEjeFondoColor(clsGrafico.enuGrupoEjes.gEjeX, 0) = System.Drawing.Color.Black
-            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjeX, 0) = System.Drawing.Color.White
-            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjeX, 0) = System.Drawing.Color.White
-            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjeX, 0) = True
-            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjeX, 0) = clsGraficoEje.enuGridTipo.gDiscontinua
-            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjeX, 0) = System.Drawing.Color.White
-            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjeX, 0) = False
-            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjeX, 0) = clsGraficoEje.enuGridTipo.gDiscontinua
+            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = CShort(cntEscalaTemporal.strIdSelecionado)
+            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesX, 0) = cntEscalaTemporal.proTextoItem
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX, 0) = 0
+            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = System.Drawing.Color.White
+            .proEjeFondoColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = System.Drawing.Color.Black
+            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjesX, 0) = System.Drawing.Color.White
+            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = System.Drawing.Color.White
+            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesX, 0) = True
+            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = System.Drawing.Color.White
+            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesX, 0) = False
+            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
 
-            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjeY, 0) = "Voltaje"
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjeY, 0) = 0
-            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjeY, 0) = 5
-            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjeY, 0) = 5
-            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjeY, 0) = System.Drawing.Color.White
-            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjeY, 0) = System.Drawing.Color.White
-            .proEjeUnidadesVisible(clsGrafico.enuGrupoEjes.gEjeY, 0) = True
-            .proEjeFondoColor(clsGrafico.enuGrupoEjes.gEjeY, 0) = System.Drawing.Color.Black
-            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjeY, 0) = System.Drawing.Color.White
-            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjeY, 0) = 5
-            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjeY, 0) = True
-            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjeY, 0) = clsGraficoEje.enuGridTipo.gDiscontinua
-            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjeY, 0) = System.Drawing.Color.White
-            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjeY, 0) = False
-            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjeY, 0) = clsGraficoEje.enuGridTipo.gDiscontinua
+            .proEjeTitulo(clsGrafico.enuGrupoEjes.gEjesY, 0) = "Voltaje"
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 0) = 0
+            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesY, 0) = 5
+            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 0) = 5
+            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gEjesY, 0) = System.Drawing.Color.White
+            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = System.Drawing.Color.White
+            .proEjeUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = True
+            .proEjeFondoColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = System.Drawing.Color.Black
+            .proEjeTituloColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = System.Drawing.Color.White
+            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesY, 0) = 5
+            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = True
+            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
+            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gEjesY, 0) = System.Drawing.Color.White
+            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gEjesY, 0) = False
+            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gEjesY, 0) = clsGraficoEje.enuGridTipo.gLineaDiscontinua
 
             ' This single yellow trace is only shown until a run creates one trace per channel.
-            Call .subTrazoAnade(clsError, clrNumeroColor(enuColores.gAmarillo), clsGraficoTrazo.enuTipo.gPinta, clrNumeroColor(enuColores.gAmarillo), True, 5, 1.0, 1.0, True, clsGrafico.enuDatosInstantaneosPosicion.gSuperiorIzquierda)
+            Call .subTrazoAnade(clsError, clrNumeroColor(enuColores.gYELLOW), clsGraficoTrazo.enuTipo.gLinea, clrNumeroColor(enuColores.gYELLOW), True, 5, 1.0, 1.0, True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorIzquierda)
 
             Call .subPintaActualiza(clsError)
         End With
@@ -352,12 +352,12 @@ Partial Public Class frmDispositivoUSBDRVTest
             ' failure of the trace creation that follows.
             Call clsError.subBorraMensajesError()
             For intIndice = 0 To _shtNumeroTrazos - 1 Step 1
-                Call .subTrazoAnade(clsError, clrNumeroColor(intIndice), clsGraficoTrazo.enuTipo.gPinta, clrNumeroColor(intIndice), True, 5, 2, 1.0, True, clsGrafico.enuDatosInstantaneosPosicion.gSuperiorIzquierda)
+                Call .subTrazoAnade(clsError, clrNumeroColor(intIndice), clsGraficoTrazo.enuTipo.gLinea, clrNumeroColor(intIndice), True, 5, 2, 1.0, True, clsGrafico.enuDatosInstantaneosPosicion.gEsquinaSuperiorIzquierda)
             Next intIndice
             ' Samples per unit come from the sample-count selection, and the buffer is
             ' reinitialised after the traces are rebuilt.
             .proBufferMuestrasUnidad = CShort(cntMuestras.strIdSelecionado)
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjeX) = 0
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX) = 0
 
             Call .subBufferInicializa(clsError)
             Call .subPintaActualiza(clsError)
@@ -484,6 +484,93 @@ Partial Public Class frmDispositivoUSBDRVTest
 
 #Region "Ejecución"
 
+
+    ''' <summary>
+    ''' Valores de los combos al abrir la ventana: los del dispositivo (escala, muestras, canal
+    ''' base y número de canales), mensajes fijos y el primer tiempo.
+    ''' </summary>
+    Private Sub subAjustaValoresDefecto(ByRef clsError As clsError)
+        cntEscalaTemporal.subIdFija(_clsDispositivoUSBDRV.proInstEscalaTemporal)
+        cntMuestras.subIdFija(_clsDispositivoUSBDRV.proInstMuestrasMaximas)
+        cntCanalBase.subIdFija(_clsDispositivoUSBDRV.proInstCanalBase)
+        cntNumeroCanales.subIdFija(_clsDispositivoUSBDRV.proInstNumeroCanales)
+        cntTipoMensajeLinea1.SelectedIndex = 0
+        cntTipoMensajeLinea2.SelectedIndex = 0
+        cntTiempoLinea1.SelectedIndex = 0
+        cntTiempoLinea2.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>
+    ''' Ejecuta el comando elegido. La medida analógica y la lectura de entradas digitales arrancan
+    ''' el modo instantáneo, que pinta cada muestra hasta subEjecucionPara; el resto de comandos se
+    ''' envían una vez (la lectura de la RAM rellena sus 16 bytes).
+    ''' </summary>
+    Private Sub subEjecucionInicia(ByRef clsError As clsError)
+        Dim txtBytes() As TextBox = {txtByte0, txtByte1, txtByte2, txtByte3, txtByte4, txtByte5, txtByte6, txtByte7, _
+                                     txtByte8, txtByte9, txtByte10, txtByte11, txtByte12, txtByte13, txtByte14, txtByte15}
+        Try
+            _shtComado = CInt(cntComando.strIdSelecionado)
+            Call subVisualizacionCreaTrazos(clsError)
+
+            With _clsDispositivoUSBDRV
+                .proInstEscalaTemporal = CInt(cntEscalaTemporal.strIdSelecionado)
+                .proInstMuestrasMaximas = CShort(cntMuestras.strIdSelecionado)
+                .proInstCanalBase = CShort(cntCanalBase.strIdSelecionado)
+                .proInstNumeroCanales = CShort(cntNumeroCanales.strIdSelecionado)
+                .proInstGrabacionActiva = False
+                .proInstMiliSegundoInicial = timeGetTime()
+                .proEmisionComando = _shtComado
+                .proEmisionNumeroDatos = 0
+                Select Case _shtComado
+                    Case clsDispositivoUSBDRV.enuComandos.gMedida
+                        .proEmisionNumeroDatos = 3
+                        .proEmisionDatos(0) = 0
+                        .proEmisionDatos(1) = .proInstCanalBase
+                        .proEmisionDatos(2) = .proInstNumeroCanales
+                    Case clsDispositivoUSBDRV.enuComandos.gSalidaDigital
+                        .proEmisionNumeroDatos = 1
+                        .proEmisionDatos(0) = _intSalidaDigital
+                    Case clsDispositivoUSBDRV.enuComandos.gEscribeRAMLibre
+                        .proEmisionNumeroDatos = 16
+                        For intByte As Integer = 0 To 15
+                            .proEmisionDatos(intByte) = CInt("&h" & txtBytes(intByte).Text)
+                        Next
+                    Case clsDispositivoUSBDRV.enuComandos.gLCDEscribeTexto
+                        .proEmisionNumeroDatos = 81
+                        .proEmisionDatos(0) = IIf(chkLedLCD.Checked, 1, 0)
+                        .subEmisionTexto(1, txtLCDLinea1.Text, 20)
+                        .subEmisionTexto(21, txtLCDLinea2.Text, 20)
+                        .subEmisionTexto(41, txtLCDLinea3.Text, 20)
+                        .subEmisionTexto(61, txtLCDLinea4.Text, 20)
+                    Case clsDispositivoUSBDRV.enuComandos.gLCDEscribeMensajes
+                        .proEmisionNumeroDatos = 84
+                        .proEmisionDatos(0) = CInt(cntTipoMensajeLinea1.strIdSelecionado)
+                        .proEmisionDatos(1) = CInt(cntTiempoLinea1.proTextoItem)
+                        .proEmisionDatos(2) = CInt(cntTipoMensajeLinea2.strIdSelecionado)
+                        .proEmisionDatos(3) = CInt(cntTiempoLinea2.proTextoItem)
+                        .subEmisionTexto(4, txtTextoLinea1.Text, 40)
+                        .subEmisionTexto(44, txtTextoLinea2.Text, 40)
+                End Select
+
+                Select Case _shtComado
+                    Case clsDispositivoUSBDRV.enuComandos.gMedida, clsDispositivoUSBDRV.enuComandos.gEntradaDigital
+                        Call .subInstInicia(clsError)
+                        If Not clsError.proHayErrores Then _enuTestEstado = enuTestEstado.gIniciado
+                    Case Else
+                        Call .subEjecutaComando(clsError)
+                        If _shtComado = clsDispositivoUSBDRV.enuComandos.gLeeRAMLibre And Not clsError.proHayErrores Then
+                            For intByte As Integer = 0 To 15
+                                txtBytes(intByte).Text = Hex(.proRecepcionDatos(2 * intByte) * 16 + .proRecepcionDatos(2 * intByte + 1)).PadLeft(2, "0"c)
+                            Next
+                        End If
+                End Select
+            End With
+
+            Call subVisualizacionAjustaEstado(clsError)
+        Catch ex As Exception
+            clsError.subAnadeMensaje(CONST_ERROR_2 & ": " & ex.Message)
+        End Try
+    End Sub
 
     ''' <summary>
     ''' The driver is stopped before the state becomes stopped, so the form cannot close while
