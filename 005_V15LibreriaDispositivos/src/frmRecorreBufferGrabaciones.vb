@@ -25,6 +25,9 @@ Partial Public Class frmRecorreBufferGrabaciones
     'DATOS
     Private _strDirectorioDatos As String
     Private _clsImagenes As clsImagenes
+    ' Nodo elegido: Mono pierde SelectedNode al cerrar el diálogo, y los llamadores leen la
+    ' grabación después de ShowDialog
+    Private _nodGrabacion As TreeNode
 
 
     Public Sub New(ByVal enuTipoVentana As enuTipoVentana, ByVal strDirectorioDatos As String, ByRef clsError As clsError, ByRef clsImagenes As clsImagenes)
@@ -136,13 +139,13 @@ Partial Public Class frmRecorreBufferGrabaciones
         Dim strFichero As String
 
         'Compruebo si hay un elemento seleccionado
-        If IsNothing(treeGrabaciones.SelectedNode) Then
+        If IsNothing(_nodGrabacion) Then
             strFicheroGrabacion = ""
             Exit Function
         End If
 
         'Recupera el nombre del archivo de grabación
-        strMatriz = treeGrabaciones.SelectedNode.FullPath.Split(treeGrabaciones.PathSeparator)
+        strMatriz = _nodGrabacion.FullPath.Split(treeGrabaciones.PathSeparator)
         ' FullPath is split on the "~" PathSeparator. Fewer than two parts means a top-level node
         ' is selected, which names no recording. Deeper nodes still use segment 1.
         If strMatriz.Length < 2 Then
@@ -167,6 +170,7 @@ Partial Public Class frmRecorreBufferGrabaciones
         Dim strTexto As String
 
         Try
+            _nodGrabacion = Nothing
             treeGrabaciones.Nodes.Clear()
             treeGrabaciones.Nodes.Add("Grabaciones")
             If System.IO.Directory.Exists(_strDirectorioDatos) Then
@@ -251,6 +255,8 @@ Partial Public Class frmRecorreBufferGrabaciones
     End Sub
 
     Private Sub treeGrabaciones_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles treeGrabaciones.AfterSelect
+
+        _nodGrabacion = e.Node
 
         lblFicheroGrabacion.Text = strFicheroGrabacion()
         ' The prefix is for display only. The file name is always reread from the tree, never from

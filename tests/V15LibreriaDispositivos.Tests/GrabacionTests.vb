@@ -141,8 +141,16 @@ Public Class GrabacionTests
         Dim frmGrabaciones As New frmRecorreBufferGrabaciones(frmRecorreBufferGrabaciones.enuTipoVentana.gSeleccion, strDirectorio, clsError, clsImagenes)
         Dim treGrabaciones As TreeView = CType(frmGrabaciones.Controls.Find("treeGrabaciones", True)(0), TreeView)
 
+        ' Se elige la grabación y se acepta; los llamadores la leen tras ShowDialog
+        Dim tmrElige As New Timer With {.Interval = 100}
+        AddHandler tmrElige.Tick, Sub()
+                                      tmrElige.Stop()
+                                      treGrabaciones.SelectedNode = treGrabaciones.Nodes(0).Nodes(0)
+                                      CType(frmGrabaciones.Controls.Find("cmdBoton1", True)(0), Button).PerformClick()
+                                  End Sub
+        tmrElige.Start()
         Assert.Equal(1, treGrabaciones.Nodes(0).Nodes.Count)
-        treGrabaciones.SelectedNode = treGrabaciones.Nodes(0).Nodes(0)
+        Assert.Equal(DialogResult.OK, frmGrabaciones.ShowDialog())
         Assert.Equal("2024_01_29_10_15_00_BufferMotor", frmGrabaciones.proNombreFichero)
         Assert.StartsWith("29/01/2024 10:15:00->", frmGrabaciones.proTitulo)
 
