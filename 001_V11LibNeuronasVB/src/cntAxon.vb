@@ -116,7 +116,7 @@ Public Class cntAxon
 
         clsgrafico1 = CntGrafico1.proGrafico(0)
 
-        clsgrafico1.subTrazoAnade(clsError, Color.Red, V15_LibClasesVB.clsGraficoTrazo.enuTipo.ValoresDinamicos, _
+        clsgrafico1.subTrazoAnade(clsError, Color.Red, V15_LibClasesVB.clsGraficoTrazo.enuTipo.gLinea, _
                                 Color.Brown, True, CInt(CONST_FORMATO_EJEX_UNIDADES), CONST_FORMATO_GROSOR_TRAZO, 1, True)
 
         clsgrafico1.proTituloColor = Color.Brown
@@ -143,7 +143,7 @@ Public Class cntAxon
         clsgrafico1.proEjeTituloTipoLetra(0, 0) = New Font("Tahoma", CONST_FORMATO_GROSOR_TRAZO * 7)
         clsgrafico1.proEjeTituloTipoLetra(1, 0) = New Font("Tahoma", CONST_FORMATO_GROSOR_TRAZO * 7)
 
-        clsgrafico1.proEjeEscalaTipo(0, 0) = V15_LibClasesVB.clsGraficoEje.enuEscalaTipo.LinealInvertido
+        clsgrafico1.proEjeEscalaTipo(0, 0) = V15_LibClasesVB.clsGraficoEje.enuEscalaTipo.gUnidades
         clsgrafico1.proEjeTitulo(0, 0) = "msg"
         clsgrafico1.proEjeTitulo(1, 0) = "Pulso"
 
@@ -165,7 +165,7 @@ Public Class cntAxon
         ' Buffer of 500 samples per unit at reset. subIniciaSimulacion raises it to 1000.
         clsgrafico1.proBufferMuestrasUnidad = 500
         clsgrafico1.proMenuContextualActivo = False
-        clsgrafico1.proDinamicoScrollTipo = V15_LibClasesVB.clsGrafico.enuScrollTipo.Scroll
+        clsgrafico1.proDinamicoScrollTipo = V15_LibClasesVB.clsGrafico.enuScrollTipo.gContinuo
 
         clsgrafico1 = Nothing
 
@@ -295,6 +295,7 @@ Public Class cntAxon
                 proEjeXUnidadInicial = .proEjeXUnidadInicial
                 proEjeXUnidadFinal = .proEjeXUnidadFinal
                 proGeneralUmbralEntrada = .proGeneralUmbralEntrada
+                RaiseEvent evtCambio(CONST_TIPO_OBJETO, _intNumeroAxon, enuTipoAccion.gPropiedades)
             End If
         End With
     End Sub
@@ -346,6 +347,7 @@ Public Class cntAxon
             proEjeXUnidadFinal = CSng(CDbl(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI(strArchivoDatos, "EjeX Unidad Final", strFichero)))
             proEjeXMarcas = CInt(CDbl(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI(strArchivoDatos, "EjeX Marcas", strFichero)))
             proEjeXUnidadInicial = CSng(CDbl(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI(strArchivoDatos, "EjeX Unidad Inicial", strFichero)))
+            proGeneralUmbralEntrada = CDbl(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI(strArchivoDatos, "Umbral Entrada", strFichero))
             proModoIconoMinimizado = CBool(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI(strArchivoDatos, "Modo Icono Minimizado", strFichero))
             proPulsosAnchoEnSg = CDbl(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI(strArchivoDatos, "Pulsos Ancho En Sg", strFichero))
             proPulsosLargoAltoEnUnidades = CDbl(V15_LibClasesVB.modModuloGeneral.fntLeeParametroFicheroINI(strArchivoDatos, "Pulsos Largo Alto En Unidades", strFichero))
