@@ -2,8 +2,6 @@ Imports System.IO
 Imports System.Reflection
 Imports V15_LibClasesVB
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Hamster arrancado como lo hace Sub Main (modPrincipal.frmPrincipalInicia), bajo un HOME temporal
 ''' (Hamster.runsettings). Los diálogos modales se atienden con un temporizador del propio hilo.
