@@ -50,7 +50,7 @@ Public Class AdquisicionSerie
                     Next
                 Next
             Next
-            strGrabacion = Directory.GetFiles(Path.Combine(H.strDirectorioDatos(), "GrabacionesBuffer"), "*.BUF").Single()
+            strGrabacion = Path.Combine(H.strDirectorioDatos(), "GrabacionesBuffer", CStr(H.objMiembro(_frm, "_strAdquisicionDemandaNombreFicheroGrabacionActual")) & ".BUF")
         Finally
             _frm.Dispose()
         End Try

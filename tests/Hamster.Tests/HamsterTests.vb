@@ -3,8 +3,9 @@ Imports System.Reflection
 Imports V15_LibClasesVB
 
 ''' <summary>
-''' Hamster arrancado como lo hace Sub Main (modPrincipal.frmPrincipalInicia), bajo un HOME temporal
-''' (Hamster.runsettings). Los diálogos modales se atienden con un temporizador del propio hilo.
+''' Hamster arrancado como lo hace Sub Main (modPrincipal.frmPrincipalInicia), bajo el HOME de las pruebas
+''' (bin/hamster-home, en el runsettings que escribe el proyecto). Los diálogos modales se atienden
+''' con un temporizador del propio hilo.
 ''' </summary>
 Public Class HamsterTests
 
@@ -15,7 +16,7 @@ Public Class HamsterTests
 
     Friend Shared Function strDirectorioDatos() As String
         Dim strDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "Prácticas Datos", "Hamster V3.0")
-        Assert.StartsWith(Path.GetTempPath(), strDir)
+        Assert.Contains("hamster-home", strDir)
         Return strDir
     End Function
 
