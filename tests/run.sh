@@ -6,10 +6,7 @@ cd "$(dirname "$0")/.."
 [ -f stubs/Makefile ] && make -s -C stubs
 bash stubs/impresora.sh
 if [ -z "$DISPLAY" ]; then
-  Xvfb :97 -screen 0 1280x1024x24 >/dev/null 2>&1 &
-  trap "kill $! 2>/dev/null" EXIT
-  export DISPLAY=:97
-  sleep 1
+  exec xvfb-run -a -s "-screen 0 1280x1024x24" bash "$0" "$@"
 fi
 export LANG=es_ES.UTF-8 MONO_IOMAP=all
 dotnet build Neuronas.sln -nologo -v q
