@@ -6,11 +6,9 @@ cd "$(dirname "$0")/.."
 [ -f stubs/Makefile ] && make -s -C stubs
 bash stubs/impresora.sh
 if [ -z "$DISPLAY" ]; then
-  Xvfb :97 -screen 0 1280x1024x24 >/dev/null 2>&1 &
-  trap "kill $! 2>/dev/null" EXIT
-  export DISPLAY=:97
-  sleep 1
+  exec xvfb-run -a -s "-screen 0 1280x1024x24" bash "$0" "$@"
 fi
 export LANG=es_ES.UTF-8 MONO_IOMAP=all
 dotnet build Neuronas.sln -nologo -v q
-dotnet test Neuronas.sln --no-build -nologo
+# Serial-port tests open the board stand-in's pty: Mono's SerialPort needs libptyioctl.so preloaded
+LD_PRELOAD="$PWD/stubs/bin/libptyioctl.so" dotnet test Neuronas.sln --no-build -nologo -m:1

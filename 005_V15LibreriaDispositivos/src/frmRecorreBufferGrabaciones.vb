@@ -25,6 +25,9 @@ Partial Public Class frmRecorreBufferGrabaciones
     'DATOS
     Private _strDirectorioDatos As String
     Private _clsImagenes As clsImagenes
+    ' Nodo elegido: Mono pierde SelectedNode al cerrar el diálogo, y los llamadores leen la
+    ' grabación después de ShowDialog
+    Private _nodGrabacion As TreeNode
 
 
     Public Sub New(ByVal enuTipoVentana As enuTipoVentana, ByVal strDirectorioDatos As String, ByRef clsError As clsError, ByRef clsImagenes As clsImagenes)
@@ -136,13 +139,13 @@ Partial Public Class frmRecorreBufferGrabaciones
         Dim strFichero As String
 
         'Compruebo si hay un elemento seleccionado
-        If IsNothing(treeGrabaciones.SelectedNode) Then
+        If IsNothing(_nodGrabacion) Then
             strFicheroGrabacion = ""
             Exit Function
         End If
 
         'Recupera el nombre del archivo de grabación
-        strMatriz = treeGrabaciones.SelectedNode.FullPath.Split(treeGrabaciones.PathSeparator)
+        strMatriz = _nodGrabacion.FullPath.Split(treeGrabaciones.PathSeparator)
         ' FullPath is split on the "~" PathSeparator. Fewer than two parts means a top-level node
         ' is selected, which names no recording. Deeper nodes still use segment 1.
         If strMatriz.Length < 2 Then
@@ -155,6 +158,44 @@ Partial Public Class frmRecorreBufferGrabaciones
         End If
 
     End Function
+    ''' <summary>
+    ''' Llena el árbol con las grabaciones (.BUF) del directorio, por orden de nombre. Cada nodo
+    ''' muestra en 73 caracteres las fechas, el modo y la escala, seguidos del nombre del fichero.
+    ''' </summary>
+    Private Sub subGrabacionesDisponibles(ByRef clsError As clsError)
+        Dim strFicheros() As String
+        Dim strFichero As String
+        Dim clsErrorGrabacion As clsError
+        Dim clsRecorreBuffer As clsRecorreBuffer
+        Dim strTexto As String
+
+        Try
+            _nodGrabacion = Nothing
+            treeGrabaciones.Nodes.Clear()
+            treeGrabaciones.Nodes.Add("Grabaciones")
+            If System.IO.Directory.Exists(_strDirectorioDatos) Then
+                strFicheros = System.IO.Directory.GetFiles(_strDirectorioDatos, "*.BUF")
+                Array.Sort(strFicheros)
+                For Each strFichero In strFicheros
+                    strFichero = System.IO.Path.GetFileName(strFichero)
+                    clsErrorGrabacion = New clsError
+                    clsRecorreBuffer = New clsRecorreBuffer(_strDirectorioDatos & "\" & strFichero, clsErrorGrabacion, _clsImagenes)
+                    strTexto = clsRecorreBuffer.strFechaGrabaccion(clsErrorGrabacion) & " " & _
+                               clsRecorreBuffer.proModoTexto.PadRight(12) & clsRecorreBuffer.proEscalaTemporalTexto
+                    clsRecorreBuffer.subLibera()
+                    If clsErrorGrabacion.proHayErrores Then
+                        clsError.subAnadeMensaje(CONST_ERR_1 & strFichero & ": " & clsErrorGrabacion.proTextoMensajes)
+                    Else
+                        treeGrabaciones.Nodes(0).Nodes.Add(strTexto.PadRight(73).Substring(0, 73) & strFichero)
+                    End If
+                Next
+            End If
+            treeGrabaciones.Nodes(0).Expand()
+        Catch ex As Exception
+            clsError.subAnadeMensaje(CONST_ERR_1 & ex.Message)
+        End Try
+
+    End Sub
     Private Sub subBorrarGrabacion()
 
         ' A fresh clsError is used for each deletion. It serves both the refresh and the error
@@ -171,7 +212,7 @@ Partial Public Class frmRecorreBufferGrabaciones
             If strFichero = "" Then
                 Exit Sub
             End If
-            frmMensaje = New frmMensaje("Borrado de grabación", "¿Desea borrar el archivo: " & strFichero & "?", frmMensaje.enuTiposMensajes.g_cteAceptarCancelar)
+            frmMensaje = New frmMensaje("Borrado de grabación", "¿Desea borrar el archivo: " & strFichero & "?", frmMensaje.enuTiposMensajes.gAceptarCancelar)
 
             If frmMensaje.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 
@@ -214,6 +255,8 @@ Partial Public Class frmRecorreBufferGrabaciones
     End Sub
 
     Private Sub treeGrabaciones_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles treeGrabaciones.AfterSelect
+
+        _nodGrabacion = e.Node
 
         lblFicheroGrabacion.Text = strFicheroGrabacion()
         ' The prefix is for display only. The file name is always reread from the tree, never from

@@ -15,10 +15,6 @@ Partial Public Class frmPrincipal
 
 #Region "Estructuras.Válidas.Contadores.Apertura/Cierre"
 
-''' <summary>
-''' Temperature shown for a reading of 5.
-''' </summary>
-Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
 
 #End Region 'Estructuras.Válidas.Contadores.Apertura/Cierre
 
@@ -44,8 +40,8 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
 
 #Region "Eventos.Adquisición.ParaVisualización"
     ''' <summary>
-    ''' This blinks the status icon on every tick while acquisition has not finished: icon 14 when
-    ''' initialized, 15 when started, then no icon on the next tick. blnVisible is Static, so it
+    ''' This blinks the status icon on every tick while acquisition has not stopped: icon 14 in
+    ''' Espera, 15 in Retardo, then no icon on the next tick. blnVisible is Static, so it
     ''' keeps its value between ticks.
     ''' </summary>
     Private Sub tmrAdquisicionDemandaTemporizadorActividad_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrAdquisicionDemandaTemporizadorActividad.Tick
@@ -54,12 +50,12 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
         ' Without the acquisition licence the icon is never changed.
         If Not gblnLicenciaAdquisicionDisponible Then Exit Sub
 
-        If _clsAdquisicion.proEstado <> enuEstado.gFinalizada Then
+        If _clsAdquisicion.proEstado <> enuEstado.Operativo Then
             If blnVisible Then
-                If (_clsAdquisicion.proEstado = enuEstado.gInicializada) Then
+                If (_clsAdquisicion.proEstado = enuEstado.Espera) Then
                     tsslAdquisicionEstado.ImageIndex = 14
                 End If
-                If (_clsAdquisicion.proEstado = enuEstado.gIniciada) Then
+                If (_clsAdquisicion.proEstado = enuEstado.Retardo) Then
                     tsslAdquisicionEstado.ImageIndex = 15
                 End If
             Else
@@ -166,7 +162,7 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
 
         tsslAdquisicionDemamandaProximoDato.Text = _dtmAdquisicionDemandaFechaInicio
         ' This loop polls until another handler, reached through DoEvents, sets the state to
-        ' gFinalizada.
+        ' Operativo (subAdqPara).
         Do
             dtmFecha = Now
             ' Only the events parsed from the string are visited.
@@ -203,7 +199,7 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
                 ' stop request arrive.
                 System.Windows.Forms.Application.DoEvents()
             Next j
-        Loop Until _clsAdquisicion.proEstado = enuEstado.gFinalizada
+        Loop Until _clsAdquisicion.proEstado = enuEstado.Operativo
 
         ' The data section is closed first. The .BUF file is then reopened in Append mode so the
         ' header written earlier is kept.
@@ -239,7 +235,7 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
             Select Case .proTipo
                 Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gGrabacion
                     Call subGrabacionDemaConfigura(clsError)
-                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gAdquisicionSerie
+                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gSerie
                     Call subSerieDemaConfigura(clsError)
             End Select
         End With
@@ -252,7 +248,7 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
                                                         ByRef udtEventoDemanda As V15_LibreriaDispositivos.clsAdquisicion.udtEventoDemanda)
         With _clsAdquisicion.proDispositivoActual
             Select Case .proTipo
-                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gAdquisicionSerie
+                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gSerie
                     Call subSerieDemaOperacionAdquiere(clsError, udtEventoDemanda)
             End Select
         End With
@@ -261,7 +257,7 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
                                                         ByRef udtEventoDemanda As V15_LibreriaDispositivos.clsAdquisicion.udtEventoDemanda)
         With _clsAdquisicion.proDispositivoActual
             Select Case .proTipo
-                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gAdquisicionSerie
+                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gSerie
                     Call subSerieDemaOperacionVisualiza(clsError, udtEventoDemanda)
             End Select
         End With
@@ -271,7 +267,7 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
                                                     ByVal intNumeroFichero As Integer)
         With _clsAdquisicion.proDispositivoActual
             Select Case .proTipo
-                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gAdquisicionSerie
+                Case V15_LibreriaDispositivos.clsDispositivo.enuTipo.gSerie
                     Call subSerieDemaOperacionGraba(clsError, udtEventoDemanda, intNumeroFichero)
             End Select
         End With
@@ -318,6 +314,8 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
             _shtVisualizaSenalesNumeroUnidades = 5
             _shtVisualizaSenalesGridEjeY = 0
             _shtVisualizaSenalesZoomEjeY = 0
+            _sngVisualizaContadoresEjeYMinimo = 0
+            _sngVisualizaContadoresEjeYMaximo = 100
             With _udtVisualizaJaulaDatos(0)
                 ' Cage 1 uses channels 0–2 and cage 2 uses channels 3–5, in the same order: food,
                 ' wheel, drink and temperature, light, humidity.
@@ -336,7 +334,7 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
             Call subVisualizaLeeArchivoConfiguracion()
 
             _clsVisualizaGraficoPaginaGrupo = New clsGraficoPaginaGrupo(clsError, gclsImagenes, CONST_VISUALIZA_NOMBRE_GRAFICO, System.IO.Directory.GetCurrentDirectory)
-            Call _clsVisualizaGraficoPaginaGrupo.subPaginaAnade(clsError, tpContadores, enuDistribucionGraficos.gDosColumnas)
+            Call _clsVisualizaGraficoPaginaGrupo.subPaginaAnade(clsError, tpContadores, enuDistribucionGraficos.gLongitud)
 
             ' Page 0 is the counters page because it is added first. The signals page added later
             ' is page 1.
@@ -345,8 +343,8 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
                 .proTitulo = "V3.0-Hamster-Contadores"
                 .proGraficosNumeroPaginaImpresa = 1
                 With _clsVisualizaGraficoPaginaContadores
-                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gContadores, 0, 0, 0.3, 0.3)
-                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gContadores, 0, 0, 0.3, 0.3)
+                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gDinamico, 0, 0, 0.3, 0.3)
+                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gDinamico, 0, 0, 0.3, 0.3)
                 End With
             End With
             ' Graph 0 belongs to cage 1 and graph 1 to cage 2, following the order of the
@@ -363,14 +361,14 @@ Private Const COSNT_CONVERSION_TEMPERATURA_MAXIMO As Single = 50
             _clsVisualizaJaulaGraficoContadores(0).proTitulo = "Jaula 1-Contadores"
             _clsVisualizaJaulaGraficoContadores(1).proTitulo = "Jaula 2-Contadores"
 
-            Call _clsVisualizaGraficoPaginaGrupo.subPaginaAnade(clsError, tpSenales, enuDistribucionGraficos.gDosColumnas)
+            Call _clsVisualizaGraficoPaginaGrupo.subPaginaAnade(clsError, tpSenales, enuDistribucionGraficos.gLongitud)
             _clsVisualizaGraficoPaginaSenales = _clsVisualizaGraficoPaginaGrupo.proPagina(1)
             With _clsVisualizaGraficoPaginaSenales
                 .proTitulo = "V3.0-Hamster-Señales"
                 .proGraficosNumeroPaginaImpresa = 1
                 With _clsVisualizaGraficoPaginaGrupo.proPagina(1)
-                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gSenales, 0, 0, 0.3, 0.3)
-                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gSenales, 0, 0, 0.3, 0.3)
+                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gDinamico, 0, 0, 0.3, 0.3)
+                    .subGraficoAnade(clsError, clsGrafico.enuTipo.gDinamico, 0, 0, 0.3, 0.3)
                 End With
             End With
             _clsVisualizaJaulaGraficoSenales(0) = _clsVisualizaGraficoPaginaGrupo.proPagina(1).proGrafico(0)

@@ -5,10 +5,6 @@ Partial Public Class frmPrincipal
 
 #Region " Declaraciones "
 
-  ''' <summary>
-  ''' Title shown when errors are reported after saving the configuration.
-  ''' </summary>
-  Private Const CONST_ERROR_6 As String = "frmPrin-Error al grabar la configuración"
 
 #End Region
 
@@ -50,8 +46,12 @@ Partial Public Class frmPrincipal
       clsError.subAnadeMensaje("Versión no válida del archivo de Configuracion")
       clsError.subAnadeMensaje("Se genera un fichero por nuevo fichero por defecto")
       frmError.enuMuestraError("frmPrin subVisualizaLeeArchivoConfiguracion", clsError)
+      ' a la salida se escribe el fichero con los valores por defecto
+      proGuardaDatos = True
 
     Else
+      ' una clave que falta deja los valores por defecto desde ella y se informa del error
+      Try
 
       proAutoIniciado = fntLeeParametroFicheroINI("Visualiza-General", "Auto Iniciado", strFicheroConfiguracion)
       proGuardaDatos = fntLeeParametroFicheroINI("Visualiza-General", "Guarda Configuración", strFicheroConfiguracion)
@@ -107,6 +107,22 @@ Partial Public Class frmPrincipal
       _udtVisualizaJaulaDatos(1).cLuzColor = Color.FromArgb(fntLeeParametroFicheroINI("Visualiza-Jaula2", "Luz Color", strFicheroConfiguracion))
       _udtVisualizaJaulaDatos(1).cHumedadColor = Color.FromArgb(fntLeeParametroFicheroINI("Visualiza-Jaula2", "Humedad Color", strFicheroConfiguracion))
 
+      ' canales de cada jaula (los escribe subVisualizaFinaliza)
+      For intJaula As Integer = 0 To 1
+        With _udtVisualizaJaulaDatos(intJaula)
+          .shtContadorComidaCanal = CShort(fntLeeParametroFicheroINI("Visualiza-Jaula" & (intJaula + 1), "Contador Comida Canal", strFicheroConfiguracion))
+          .shtContadorRuedaCanal = CShort(fntLeeParametroFicheroINI("Visualiza-Jaula" & (intJaula + 1), "Contador Rueda Canal", strFicheroConfiguracion))
+          .shtContadorBebidaCanal = CShort(fntLeeParametroFicheroINI("Visualiza-Jaula" & (intJaula + 1), "Contador Bebida Canal", strFicheroConfiguracion))
+          .shtTemperaturaCanal = CShort(fntLeeParametroFicheroINI("Visualiza-Jaula" & (intJaula + 1), "Temperatura Canal", strFicheroConfiguracion))
+          .shtLuzCanal = CShort(fntLeeParametroFicheroINI("Visualiza-Jaula" & (intJaula + 1), "Luz Canal", strFicheroConfiguracion))
+          .shtHumedadCanal = CShort(fntLeeParametroFicheroINI("Visualiza-Jaula" & (intJaula + 1), "Humedad Canal", strFicheroConfiguracion))
+        End With
+      Next
+
+      Catch ex As Exception
+        clsError.subAnadeMensaje("frmPrin subVisualizaLeeArchivoConfiguracion: " & ex.Message)
+      End Try
+
       If clsError.proHayErrores = True Then
         frmError.enuMuestraError("frmPrin subVisualizaLeeArchivoConfiguracion", clsError)
       End If
@@ -153,7 +169,7 @@ Partial Public Class frmPrincipal
 
     ' Sensor-type devices give no live data, so instantaneous display is turned off on all four
     ' charts. Every other device type turns it on for all four.
-    If _clsAdquisicion.proDispositivoActual.proTipo = V15_LibreriaDispositivos.clsDispositivo.enuTipo.Sensores Then
+    If _clsAdquisicion.proDispositivoActual.proTipo = V15_LibreriaDispositivos.clsDispositivo.enuTipo.gGrabacion Then
       'Aqui no es posible visualizar en tiempo real
       _clsVisualizaJaulaGraficoContadores(0).proDatosInstantaneosActivo = False
       _clsVisualizaJaulaGraficoContadores(1).proDatosInstantaneosActivo = False
@@ -187,23 +203,23 @@ Partial Public Class frmPrincipal
     'el dia haya cambiado, se les pone la fecha en la que se solicita el inicio.
 
 
-    _clsVisualizaJaulaGraficoContadores(0).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.GrupoUnidadesPorSegundo) = dtmFechaInicial.Date
+    _clsVisualizaJaulaGraficoContadores(0).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX) = dtmFechaInicial.Date
     ' The order is fixed: set the start date, then clear the buffer, then repaint. The axis origin
     ' is the midnight of dtmFechaInicial, because .Date drops the time. A start at 14:30 therefore
     ' sits at 52,200,000 ms.
     _clsVisualizaJaulaGraficoContadores(0).subBufferInicializa(clsError)
     _clsVisualizaJaulaGraficoContadores(0).subPintaActualiza(clsError)
 
-    _clsVisualizaJaulaGraficoContadores(1).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.GrupoUnidadesPorSegundo) = dtmFechaInicial.Date
+    _clsVisualizaJaulaGraficoContadores(1).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX) = dtmFechaInicial.Date
     _clsVisualizaJaulaGraficoContadores(1).subBufferInicializa(clsError)
     _clsVisualizaJaulaGraficoContadores(1).subPintaActualiza(clsError)
 
     ' The signal charts take their date on the GrupoTemperatura axis group, while the counter
     ' charts use GrupoUnidadesPorSegundo.
-    _clsVisualizaJaulaGraficoSenales(0).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.GrupoTemperatura) = dtmFechaInicial.Date
+    _clsVisualizaJaulaGraficoSenales(0).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX) = dtmFechaInicial.Date
     _clsVisualizaJaulaGraficoSenales(0).subBufferInicializa(clsError)
     _clsVisualizaJaulaGraficoSenales(0).subPintaActualiza(clsError)
-    _clsVisualizaJaulaGraficoSenales(1).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.GrupoTemperatura) = dtmFechaInicial.Date
+    _clsVisualizaJaulaGraficoSenales(1).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX) = dtmFechaInicial.Date
     _clsVisualizaJaulaGraficoSenales(1).subBufferInicializa(clsError)
     _clsVisualizaJaulaGraficoSenales(1).subPintaActualiza(clsError)
 
