@@ -2,11 +2,9 @@ Imports System.IO
 Imports System.Reflection
 Imports V15_LibClasesVB
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Ayudas de las pruebas: arranque como Sub Main (modPrincipal.frmMDIPrincipalInicia) bajo el HOME
-''' temporal del .runsettings, diálogos modales atendidos por un temporizador del propio hilo y
+''' de las pruebas (bin/simulacion-home, en el runsettings que escribe el proyecto), diálogos modales atendidos por un temporizador del propio hilo y
 ''' acceso a los miembros Friend/privados de los formularios.
 ''' </summary>
 Public Module modAyudas
@@ -18,6 +16,7 @@ Public Module modAyudas
     Public ReadOnly lstErrores As New List(Of String)
 
     Public Function strDirectorioDatos() As String
+        Assert.Contains("simulacion-home", Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments))
         Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "Prácticas Datos", "Simulación Neuronas V1.1")
     End Function
 
