@@ -1,22 +1,25 @@
 #!/usr/bin/env bash
-# Arranca el programa "Simulación Neuronas" (002) con Mono:
-#   bash neuronas.sh [fichero]
-# Construye los sustitutos nativos (make -C stubs), usa Xvfb si no hay pantalla, arranca la
-# impresora PDF (stubs/impresora.sh) y ejecuta el programa desde su directorio.
+# Arranca Simulación Neuronas (002_part, frmMDIPrincipal) con Mono: compila los stand-ins nativos y el
+# programa, pone una pantalla (Xvfb si no hay DISPLAY) y la impresora PDF (stubs/impresora.sh), y ejecuta
+# SimulacionNeuronas.exe desde su carpeta. Un fichero dado (.txt, .vts, .xls, .grp, .SimNeurona) se abre
+# al arrancar. Los datos van a ~/Prácticas Datos/Simulación Neuronas V1.1 (V1.1-SimulacionNeuronas.ini).
 set -e
-cd "$(dirname "$0")"
-make -s -C stubs
-[ -f 002_part/src/bin/Debug/net48/SimulacionNeuronas.exe ] || dotnet build 002_part/src/App.vbproj -nologo -v q
-bash stubs/impresora.sh
+raiz=$(cd "$(dirname "$0")" && pwd)
+bin="$raiz/002_part/src/bin/Debug/net48"
+make -s -C "$raiz/stubs"
+dotnet build "$raiz/002_part/src/App.vbproj" -nologo -v q
+bash "$raiz/stubs/impresora.sh"
+pids=""
+trap 'kill $pids 2>/dev/null' EXIT
 if [ -z "$DISPLAY" ]; then
-  Xvfb :98 -screen 0 1280x1024x24 >/dev/null 2>&1 &
-  trap "kill $! 2>/dev/null" EXIT
-  export DISPLAY=:98
+  Xvfb :96 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+  pids="$pids $!"
+  export DISPLAY=:96
   sleep 1
 fi
 export LANG=es_ES.UTF-8 MONO_IOMAP=all
-# Los ficheros de la línea de comandos se dan completos (el programa arranca en su directorio)
-ARGS=()
-for a in "$@"; do [ -e "$a" ] && a="$(realpath "$a")"; ARGS+=("$a"); done
-cd 002_part/src/bin/Debug/net48
-mono SimulacionNeuronas.exe "${ARGS[@]}"
+# El programa arranca en su carpeta: los ficheros de la línea de comandos van con su ruta completa
+args=()
+for a in "$@"; do [ -e "$a" ] && a=$(realpath "$a"); args+=("$a"); done
+cd "$bin"
+mono SimulacionNeuronas.exe "${args[@]}"
