@@ -5,17 +5,8 @@ Imports V15_LibClasesVB.modModuloGeneral
 ''' Dispositivo de adquisición conectado a un puerto serie (COM1 a COM4).
 ''' </summary>
 ''' <remarks>
-''' Protocolo: cada orden es una trama de petición a la que la placa contesta con una trama de
-''' respuesta con el mismo formato y el mismo comando:
-'''
-''' | byte | contenido |
-''' |:-:|:---|
-''' | 0 | cabecera &amp;HAA |
-''' | 1 | comando (enuComandos) |
-''' | 2 | número de datos n (0 a 255) |
-''' | 3 .. n+2 | datos |
-''' | n+3 | CRC-8 (polinomio &amp;H07, valor inicial 0) de los bytes 1 a n+2 |
-'''
+''' Protocolo: cada orden es una trama de petición (ver clsDispositivoPlaca) a la que la placa
+''' contesta con una trama de respuesta con el mismo formato y el mismo comando.
 ''' En la respuesta cada valor va partido en dos bytes, valor = alto * 16 + bajo (0F 0F => 0FF).
 ''' Datos de cada comando (petición => respuesta):
 ''' - gNada: nada => nada
@@ -31,7 +22,7 @@ Imports V15_LibClasesVB.modModuloGeneral
 ''' Sin respuesta en CONST_TIEMPO_ESPERA ms el dispositivo se da por apagado.
 ''' </remarks>
 Public Class clsDispositivoSerie
-    Inherits clsDispositivo
+    Inherits clsDispositivoPlaca
 
 #Region "Enumerados"
     ''' <summary>
@@ -62,39 +53,19 @@ Public Class clsDispositivoSerie
     End Enum
 #End Region
 #Region "Constantes"
-    Friend Const CONST_TRAMA_CABECERA As Byte = &HAA
     Private Const CONST_TIEMPO_ESPERA As Integer = 1000         ' ms de espera de la respuesta
     Private Const CONST_VELOCIDAD As Integer = 9600
-    Private Const CONST_ENTRADAS_DIGITALES As Integer = 8       ' Bits del puerto de entradas
     Private Const CONST_SECCION As String = "Dispositivo Serie"
 #End Region
 #Region "Variables"
     Private _intPuerto As Integer = 1
     Private _enuHardware As enuHardware = enuHardware.ArduinoUnoADC10
-    Private _blnInstEntradasAD As Boolean = True
-    Private _blnInstEntradasIO As Boolean = False
-    Private _shtInstCanalBase As Int16 = 0
-    Private _shtInstNumeroCanales As Int16
-    Private _enuEmisionComando As enuComandos
-    Private _intEmisionNumeroDatos As Integer
-    Private _btyEmisionDatos(254) As Byte
-    Private _enuRecepcionComando As enuComandos
-    Private _intRecepcionNumeroDatos As Integer
-    Private _btyRecepcionDatos(254) As Byte
     Private _clsPuerto As SerialPort
-    Private _blnInstActivo As Boolean = False
-#End Region
-#Region "Eventos"
-    Public Event evtInstProximoDato(ByVal sender As Object, ByVal e As EventArgs, ByVal clsError As V15_LibClasesVB.clsError, ByVal udtBuffer As clsAdquisicion.udtDatoBuffer)
-    Public Event evtInstUnidadTiempo(ByVal sender As Object, ByVal e As EventArgs)
 #End Region
 
 #Region "Dispositivo"
     Public Sub New(ByRef clsAdquisicion As clsAdquisicion)
         MyBase.New(enuTipo.gSerie, clsAdquisicion)
-        proInstEscalaTemporal = V15_LibClasesVB.enuEscalaTemporal.gSegundos
-        proInstMuestrasMaximas = 10
-        proInstNumeroCanales = proAdquisicion.proSenalesAnalogicasActivasNumero
         proDemaEventos = strDemaEventosDefecto()
     End Sub
 
@@ -184,42 +155,20 @@ Public Class clsDispositivoSerie
 #End Region
 
 #Region "Configuración"
-    Public Overrides Sub subLeeConfiguracionDispositivo(ByVal strFichero As String, ByVal clsError As V15_LibClasesVB.clsError)
-        Try
-            If strLeeClave("Puerto", strFichero) <> "" Then proPuerto = CInt(strLeeClave("Puerto", strFichero))
-            If strLeeClave("Hardware", strFichero) <> "" Then proHardware = CInt(strLeeClave("Hardware", strFichero))
-            If strLeeClave("Escala Temporal", strFichero) <> "" Then proInstEscalaTemporal = CInt(strLeeClave("Escala Temporal", strFichero))
-            If strLeeClave("Muestras", strFichero) <> "" Then proInstMuestrasMaximas = CShort(strLeeClave("Muestras", strFichero))
-            If strLeeClave("Entradas AD", strFichero) <> "" Then proInstEntradasAD = CBool(strLeeClave("Entradas AD", strFichero))
-            If strLeeClave("Entradas IO", strFichero) <> "" Then proInstEntradasIO = CBool(strLeeClave("Entradas IO", strFichero))
-            If strLeeClave("Canal Base", strFichero) <> "" Then proInstCanalBase = CShort(strLeeClave("Canal Base", strFichero))
-            If strLeeClave("Número Canales", strFichero) <> "" Then proInstNumeroCanales = CShort(strLeeClave("Número Canales", strFichero))
-            If strLeeClave("Eventos", strFichero) <> "" Then proDemaEventos = strLeeClave("Eventos", strFichero)
-        Catch ex As Exception
-            clsError.subAnadeMensaje(ex)
-        End Try
+    Protected Overrides ReadOnly Property proSeccion() As String
+        Get
+            Return CONST_SECCION
+        End Get
+    End Property
+
+    Protected Overrides Sub subLeeConfiguracionPlaca(ByVal strFichero As String)
+        If strLeeClave("Puerto", strFichero) <> "" Then proPuerto = CInt(strLeeClave("Puerto", strFichero))
+        If strLeeClave("Hardware", strFichero) <> "" Then proHardware = CInt(strLeeClave("Hardware", strFichero))
     End Sub
 
-    Private Function strLeeClave(ByVal strClave As String, ByVal strFichero As String) As String
-        Return fntLeeParametroFicheroINI(CONST_SECCION, strClave, strFichero)
-    End Function
-
-    Public Overrides Sub subEscribeConfiguracionDispositivo(ByVal intNumeroFichero As Integer, ByVal clsError As V15_LibClasesVB.clsError)
-        Try
-            PrintLine(intNumeroFichero, "[" & CONST_SECCION & "]")
-            PrintLine(intNumeroFichero, "Puerto=" & proPuerto)
-            PrintLine(intNumeroFichero, "Hardware=" & CInt(proHardware))
-            PrintLine(intNumeroFichero, "Escala Temporal=" & CInt(proInstEscalaTemporal))
-            PrintLine(intNumeroFichero, "Muestras=" & proInstMuestrasMaximas)
-            PrintLine(intNumeroFichero, "Entradas AD=" & proInstEntradasAD)
-            PrintLine(intNumeroFichero, "Entradas IO=" & proInstEntradasIO)
-            PrintLine(intNumeroFichero, "Canal Base=" & proInstCanalBase)
-            PrintLine(intNumeroFichero, "Número Canales=" & proInstNumeroCanales)
-            PrintLine(intNumeroFichero, "Eventos=" & proDemaEventos)
-            PrintLine(intNumeroFichero, "")
-        Catch ex As Exception
-            clsError.subAnadeMensaje(ex)
-        End Try
+    Protected Overrides Sub subEscribeConfiguracionPlaca(ByVal intNumeroFichero As Integer)
+        PrintLine(intNumeroFichero, "Puerto=" & proPuerto)
+        PrintLine(intNumeroFichero, "Hardware=" & CInt(proHardware))
     End Sub
 #End Region
 
@@ -228,7 +177,7 @@ Public Class clsDispositivoSerie
     ''' Envía la trama de petición de proEmisionComando con sus datos, espera la respuesta y deja
     ''' su contenido en proRecepcion*. Un estado de recepción no correcto se añade a clsError.
     ''' </summary>
-    Public Sub subEjecutaComando(ByRef clsError As V15_LibClasesVB.clsError)
+    Public Overrides Sub subEjecutaComando(ByRef clsError As V15_LibClasesVB.clsError)
         Dim btyTrama() As Byte
 
         proOcupado = True
@@ -236,7 +185,7 @@ Public Class clsDispositivoSerie
         Try
             If IsNothing(_clsPuerto) Then subIniciaProtocolo()
             _clsPuerto.DiscardInBuffer()
-            btyTrama = btyTramaCrea(_enuEmisionComando, _intEmisionNumeroDatos, _btyEmisionDatos)
+            btyTrama = btyTramaCrea(_intEmisionComando, _intEmisionNumeroDatos, _btyEmisionDatos)
             _clsPuerto.Write(btyTrama, 0, btyTrama.Length)
 
             ' Cabecera, comando y número de datos; después los datos y el CRC
@@ -246,8 +195,8 @@ Public Class clsDispositivoSerie
             Else
                 ReDim Preserve btyTrama(btyTrama(2) + 3)
                 Array.Copy(btyPuertoLee(btyTrama(2) + 1), 0, btyTrama, 3, btyTrama(2) + 1)
-                proRecepcionEstado = enuTramaLee(btyTrama, _enuEmisionComando, _intRecepcionNumeroDatos, _btyRecepcionDatos)
-                If proRecepcionEstado = enuRecepcionEstados.gCorrecto Then _enuRecepcionComando = _enuEmisionComando
+                proRecepcionEstado = enuTramaLee(btyTrama, _intEmisionComando, _intRecepcionNumeroDatos, _btyRecepcionDatos)
+                If proRecepcionEstado = enuRecepcionEstados.gCorrecto Then _intRecepcionComando = _intEmisionComando
             End If
         Catch ex As TimeoutException
             proRecepcionEstado = enuRecepcionEstados.gDispositivoApagado
@@ -258,7 +207,7 @@ Public Class clsDispositivoSerie
             proOcupado = False
         End Try
         If proRecepcionEstado <> enuRecepcionEstados.gCorrecto Then
-            clsError.subAnadeMensaje(proTexto & " comando " & CInt(_enuEmisionComando) & ": " & strRecepcionEstadoUltimoPaquete())
+            clsError.subAnadeMensaje(proTexto & " comando " & CInt(_intEmisionComando) & ": " & strRecepcionEstadoUltimoPaquete())
         End If
     End Sub
 
@@ -274,166 +223,22 @@ Public Class clsDispositivoSerie
         Loop
         Return btyDatos
     End Function
-
-    ''' <summary>
-    ''' Trama de petición: cabecera, comando, número de datos, datos y CRC
-    ''' </summary>
-    Friend Shared Function btyTramaCrea(ByVal btyComando As Byte, ByVal intNumeroDatos As Integer, ByVal btyDatos() As Byte) As Byte()
-        Dim btyTrama(intNumeroDatos + 3) As Byte
-
-        btyTrama(0) = CONST_TRAMA_CABECERA
-        btyTrama(1) = btyComando
-        btyTrama(2) = CByte(intNumeroDatos)
-        Array.Copy(btyDatos, 0, btyTrama, 3, intNumeroDatos)
-        btyTrama(intNumeroDatos + 3) = btyTramaCRC(btyTrama, intNumeroDatos + 3)
-        Return btyTrama
-    End Function
-
-    ''' <summary>
-    ''' CRC-8 (polinomio &amp;H07, valor inicial 0) de los bytes 1 a intLargo - 1 de la trama
-    ''' </summary>
-    Friend Shared Function btyTramaCRC(ByVal btyTrama() As Byte, ByVal intLargo As Integer) As Byte
-        Dim intCRC As Integer = 0
-
-        For intIndice As Integer = 1 To intLargo - 1
-            intCRC = intCRC Xor btyTrama(intIndice)
-            For intBit As Integer = 1 To 8
-                If (intCRC And &H80) <> 0 Then intCRC = ((intCRC << 1) Xor &H7) And &HFF Else intCRC = (intCRC << 1) And &HFF
-            Next
-        Next
-        Return CByte(intCRC)
-    End Function
-
-    ''' <summary>
-    ''' Comprueba una trama de respuesta (cabecera, comando pedido, largo y CRC) y copia sus datos
-    ''' </summary>
-    Friend Shared Function enuTramaLee(ByVal btyTrama() As Byte, ByVal btyComando As Byte, ByRef intNumeroDatos As Integer, ByVal btyDatos() As Byte) As enuRecepcionEstados
-        If btyTrama(0) <> CONST_TRAMA_CABECERA Or btyTrama(1) <> btyComando Or btyTrama(2) + 4 > btyTrama.Length Then
-            Return enuRecepcionEstados.gCabeceraErronea
-        End If
-        If btyTramaCRC(btyTrama, btyTrama(2) + 3) <> btyTrama(btyTrama(2) + 3) Then Return enuRecepcionEstados.gErrorCRC
-        intNumeroDatos = btyTrama(2)
-        Array.Copy(btyTrama, 3, btyDatos, 0, intNumeroDatos)
-        Return enuRecepcionEstados.gCorrecto
-    End Function
-
-    ''' <summary>
-    ''' Coloca un texto en los datos de emisión desde intPosicion, con intLargo caracteres
-    ''' (se rellena con espacios o se corta)
-    ''' </summary>
-    Friend Sub subEmisionTexto(ByVal intPosicion As Integer, ByVal strTexto As String, ByVal intLargo As Integer)
-        strTexto = (strTexto & Space(intLargo)).Substring(0, intLargo)
-        For intIndice As Integer = 0 To intLargo - 1
-            _btyEmisionDatos(intPosicion + intIndice) = CByte(AscW(strTexto.Chars(intIndice)) And &HFF)
-        Next
-    End Sub
 #End Region
 
 #Region "Instantáneos"
-    ''' <summary>
-    ''' Arranca el muestreo: en cada tick del timer de muestras se ejecuta proEmisionComando y se
-    ''' lanza evtInstProximoDato; evtInstUnidadTiempo marca cada unidad de la escala temporal.
-    ''' </summary>
-    Public Overrides Sub subInstInicia(ByRef clsError As V15_LibClasesVB.clsError)
-        Try
-            subInstGrabacionFicheroConfiguracionInicia(clsError)
-            _blnInstActivo = True
-            subInstTimerMuestraArranca()
-            If intInstRetardoEscala() > 0 Then
-                _clsInstTimerUnidadTiempo.proRetardo = intInstRetardoEscala()
-                _clsInstTimerUnidadTiempo.Start()
-            End If
-            subLogEntradaLinea("Inicia instantáneo, comando " & CInt(_enuEmisionComando))
-        Catch ex As Exception
-            clsError.subAnadeMensaje(ex)
-        End Try
-    End Sub
+    Protected Overrides Function blnRecepcionEntradasDigitales() As Boolean
+        Return _intRecepcionComando = enuComandos.gDigEntradasLeePuerto
+    End Function
 
     ''' <summary>
-    ''' Para el muestreo y cierra la grabación (datos y fin en la cabecera); sin muestreo activo no hace nada.
+    ''' A/D de 12 bits en la placa básica, de 10 bits en la completa
     ''' </summary>
-    Public Overrides Sub subInstPara(ByRef clsError As V15_LibClasesVB.clsError)
-        Try
-            If Not _blnInstActivo Then Exit Sub
-            _blnInstActivo = False
-            _clsInstTimerMuestra.Stop()
-            _clsInstTimerMuestraAltaVelocidad.Enabled = False
-            _clsInstTimerUnidadTiempo.Stop()
-            If _clsInstTimerMuestra.proBufferGrabacionFicheroAbierto Then
-                PrintLine(CInt(proInstGrabacionFicheroNumero), "[/Datos]")
-                FileClose(CInt(proInstGrabacionFicheroNumero))
-                _clsInstTimerMuestra.proBufferGrabacionFicheroAbierto = False
-            End If
-            subInstGrabacionFicheroConfiguracionFinaliza(clsError)
-            subLogEntradaLinea("Para instantáneo")
-        Catch ex As Exception
-            clsError.subAnadeMensaje(ex)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Modo normal: timer de muestras con el retardo de la escala; alta velocidad: timer de 1 ms
-    ''' </summary>
-    Private Sub subInstTimerMuestraArranca()
-        If proInstModo = enuModo.gAltaVelocidad Then
-            _clsInstTimerMuestraAltaVelocidad.Enabled = True
-        Else
-            _clsInstTimerMuestra.proRetardo = intInstRetardoMuestra()
-            _clsInstTimerMuestra.Start()
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' Una muestra por tick; el timer se para mientras dura el intercambio con la placa.
-    ''' </summary>
-    Private Sub subInstTimerMuestra_Tick() Handles _clsInstTimerMuestra.Tick, _clsInstTimerMuestraAltaVelocidad.Tick
-        Dim clsError As New V15_LibClasesVB.clsError
-        Dim udtDato As New clsAdquisicion.udtDatoBuffer
-        Dim intValores As Integer
+    Protected Overrides Function sngInstVoltios(ByVal intValor As Integer) As Single
         Dim sngMaximo As Single
 
-        _clsInstTimerMuestra.Stop()
-        _clsInstTimerMuestraAltaVelocidad.Enabled = False
-        If Not _blnInstActivo Then Exit Sub
-        Try
-            subEjecutaComando(clsError)
-            If Not clsError.proHayErrores Then intValores = _intRecepcionNumeroDatos \ 2
-            If _enuRecepcionComando = enuComandos.gDigEntradasLeePuerto Then
-                ' La ventana de test pinta un trazo por bit de entrada en sngValores
-                udtDato.subReserva(Math.Max(proAdquisicion.proSenalesAnalogicasActivasNumero, CONST_ENTRADAS_DIGITALES), proAdquisicion.proSenalesDigitalesActivasNumero)
-                If intValores > 0 Then udtDato.shtValores(0) = _btyRecepcionDatos(0) * 16 + _btyRecepcionDatos(1)
-            Else
-                udtDato.subReserva(Math.Max(proAdquisicion.proSenalesAnalogicasActivasNumero, intValores), proAdquisicion.proSenalesDigitalesActivasNumero)
-                If proHardware = enuHardware.gBasico Then sngMaximo = 4095 Else sngMaximo = 1023
-                For intIndice As Integer = 0 To intValores - 1
-                    udtDato.sngValores(intIndice) = (_btyRecepcionDatos(2 * intIndice) * 16 + _btyRecepcionDatos(2 * intIndice + 1)) / sngMaximo * 5
-                Next
-            End If
-            udtDato.intTiempo = timeGetTime() - proInstMiliSegundoInicial
-            udtDato.dtmFecha = Now
-            proDatoBuffer = udtDato
-
-            If proInstGrabacionActiva And Not clsError.proHayErrores Then
-                ' Primera muestra: se abre el fichero de datos de la grabación
-                If Not _clsInstTimerMuestra.proBufferGrabacionFicheroAbierto Then
-                    proInstGrabacionFicheroNumero = FreeFile()
-                    FileOpen(CInt(proInstGrabacionFicheroNumero), proInstGrabacionFichero.Replace(".BUF", ".DAT"), OpenMode.Output, OpenAccess.Write, OpenShare.LockWrite)
-                    PrintLine(CInt(proInstGrabacionFicheroNumero), "[Datos]")
-                    _clsInstTimerMuestra.proBufferGrabacionFicheroAbierto = True
-                End If
-                subInstGrabacionDato(udtDato)
-            End If
-        Catch ex As Exception
-            clsError.subAnadeMensaje(ex)
-        End Try
-
-        RaiseEvent evtInstProximoDato(Me, EventArgs.Empty, clsError, udtDato)
-        If _blnInstActivo Then subInstTimerMuestraArranca()
-    End Sub
-
-    Private Sub subInstTimerUnidadTiempo_Tick() Handles _clsInstTimerUnidadTiempo.Tick
-        RaiseEvent evtInstUnidadTiempo(Me, EventArgs.Empty)
-    End Sub
+        If proHardware = enuHardware.gBasico Then sngMaximo = 4095 Else sngMaximo = 1023
+        Return intValor / sngMaximo * 5
+    End Function
 #End Region
 
 #Region "Propiedades"
@@ -457,75 +262,17 @@ Public Class clsDispositivoSerie
             _enuHardware = value
         End Set
     End Property
-    Public Property proInstEntradasAD() As Boolean
-        Get
-            Return _blnInstEntradasAD
-        End Get
-        Set(ByVal value As Boolean)
-            _blnInstEntradasAD = value
-        End Set
-    End Property
-    Public Property proInstEntradasIO() As Boolean
-        Get
-            Return _blnInstEntradasIO
-        End Get
-        Set(ByVal value As Boolean)
-            _blnInstEntradasIO = value
-        End Set
-    End Property
-    Public Property proInstCanalBase() As Int16
-        Get
-            Return _shtInstCanalBase
-        End Get
-        Set(ByVal value As Int16)
-            _shtInstCanalBase = value
-        End Set
-    End Property
-    Public Property proInstNumeroCanales() As Int16
-        Get
-            Return _shtInstNumeroCanales
-        End Get
-        Set(ByVal value As Int16)
-            _shtInstNumeroCanales = value
-        End Set
-    End Property
     Public Property proEmisionComando() As enuComandos
         Get
-            Return _enuEmisionComando
+            Return _intEmisionComando
         End Get
         Set(ByVal value As enuComandos)
-            _enuEmisionComando = value
-        End Set
-    End Property
-    Public Property proEmisionNumeroDatos() As Integer
-        Get
-            Return _intEmisionNumeroDatos
-        End Get
-        Set(ByVal value As Integer)
-            _intEmisionNumeroDatos = value
-        End Set
-    End Property
-    Public Property proEmisionDatos(ByVal intIndice As Integer) As Byte
-        Get
-            Return _btyEmisionDatos(intIndice)
-        End Get
-        Set(ByVal value As Byte)
-            _btyEmisionDatos(intIndice) = value
+            _intEmisionComando = value
         End Set
     End Property
     Public ReadOnly Property proRecepcionComando() As enuComandos
         Get
-            Return _enuRecepcionComando
-        End Get
-    End Property
-    Public ReadOnly Property proRecepcionNumeroDatos() As Integer
-        Get
-            Return _intRecepcionNumeroDatos
-        End Get
-    End Property
-    Public ReadOnly Property proRecepcionDatos(ByVal intIndice As Integer) As Byte
-        Get
-            Return _btyRecepcionDatos(intIndice)
+            Return _intRecepcionComando
         End Get
     End Property
 #End Region

@@ -6,7 +6,7 @@ Imports V15_LibClasesVB.modModuloGeneral
 ''' </summary>
 ''' <remarks>
 ''' Cada orden se escribe en un paquete de CONST_USB_PAQUETE bytes que lleva la trama de petición
-''' del dispositivo serie (ver clsDispositivoSerie) rellenada con ceros; la placa contesta con un
+''' de clsDispositivoPlaca rellenada con ceros; la placa contesta con un
 ''' paquete del mismo largo que lleva la trama de respuesta. Datos de cada comando (petición => respuesta):
 ''' - gMedida: reservado, canal base, número de canales N => N valores del A/D
 ''' - gEntradaDigital: nada => 1 valor, el byte de entradas
@@ -18,7 +18,7 @@ Imports V15_LibClasesVB.modModuloGeneral
 ''' - AdquisicionInstantaneaConfigura: periódico (0/1), ritmo, canal base, N => N valores del A/D
 ''' </remarks>
 Public Class clsDispositivoUSBDRV
-    Inherits clsDispositivo
+    Inherits clsDispositivoPlaca
 
 #Region "Enumerados"
     Enum enuHardware
@@ -45,7 +45,6 @@ Public Class clsDispositivoUSBDRV
     Private Const CONST_USB_ENDPOINT As String = "\MCHP_EP1"
     Private Const CONST_TIEMPO_ESPERA As Integer = 1000         ' ms de espera de la respuesta
     Private Const CONST_MANEJADOR_CERRADO As Integer = -1       ' INVALID_HANDLE_VALUE
-    Private Const CONST_ENTRADAS_DIGITALES As Integer = 8       ' Bits del puerto de entradas
     Private Const CONST_SECCION As String = "Dispositivo USBDRV"
 #End Region
 #Region "Variables"
@@ -53,32 +52,14 @@ Public Class clsDispositivoUSBDRV
     Private _strMatchPID As String = "000C"
     Private _intInstancia As Integer = 0
     Private _enuHardware As enuHardware = enuHardware.gBasico
-    Private _blnInstEntradasAD As Boolean = True
-    Private _blnInstEntradasIO As Boolean = False
-    Private _shtInstCanalBase As Int16 = 0
-    Private _shtInstNumeroCanales As Int16
-    Private _enuEmisionComando As enuComandos
-    Private _intEmisionNumeroDatos As Integer
-    Private _btyEmisionDatos(254) As Byte
-    Private _enuRecepcionComando As enuComandos
-    Private _intRecepcionNumeroDatos As Integer
-    Private _btyRecepcionDatos(254) As Byte
     Private _clsManejo As New V15_LibreriaDispositivosC.clsDispositivoUSBDRVManejo
     Private _intManejadorEscritura As Integer = CONST_MANEJADOR_CERRADO
     Private _intManejadorLectura As Integer = CONST_MANEJADOR_CERRADO
-    Private _blnInstActivo As Boolean = False
-#End Region
-#Region "Eventos"
-    Public Event evtInstProximoDato(ByVal sender As Object, ByVal e As EventArgs, ByVal clsError As V15_LibClasesVB.clsError, ByVal udtBuffer As clsAdquisicion.udtDatoBuffer)
-    Public Event evtInstUnidadTiempo(ByVal sender As Object, ByVal e As EventArgs)
 #End Region
 
 #Region "Dispositivo"
     Public Sub New(ByRef clsAdquisicion As clsAdquisicion)
         MyBase.New(enuTipo.gUSBDRV, clsAdquisicion)
-        proInstEscalaTemporal = V15_LibClasesVB.enuEscalaTemporal.gSegundos
-        proInstMuestrasMaximas = 10
-        proInstNumeroCanales = proAdquisicion.proSenalesAnalogicasActivasNumero
         proDemaEventos = strDemaEventosDefecto()
     End Sub
 
@@ -211,46 +192,24 @@ Public Class clsDispositivoUSBDRV
 #End Region
 
 #Region "Configuración"
-    Public Overrides Sub subLeeConfiguracionDispositivo(ByVal strFichero As String, ByVal clsError As V15_LibClasesVB.clsError)
-        Try
-            If strLeeClave("VID", strFichero) <> "" Then proMatchVID = strLeeClave("VID", strFichero)
-            If strLeeClave("PID", strFichero) <> "" Then proMatchPID = strLeeClave("PID", strFichero)
-            If strLeeClave("Instancia", strFichero) <> "" Then proInstancia = CInt(strLeeClave("Instancia", strFichero))
-            If strLeeClave("Hardware", strFichero) <> "" Then proHardware = CInt(strLeeClave("Hardware", strFichero))
-            If strLeeClave("Escala Temporal", strFichero) <> "" Then proInstEscalaTemporal = CInt(strLeeClave("Escala Temporal", strFichero))
-            If strLeeClave("Muestras", strFichero) <> "" Then proInstMuestrasMaximas = CShort(strLeeClave("Muestras", strFichero))
-            If strLeeClave("Entradas AD", strFichero) <> "" Then proInstEntradasAD = CBool(strLeeClave("Entradas AD", strFichero))
-            If strLeeClave("Entradas IO", strFichero) <> "" Then proInstEntradasIO = CBool(strLeeClave("Entradas IO", strFichero))
-            If strLeeClave("Canal Base", strFichero) <> "" Then proInstCanalBase = CShort(strLeeClave("Canal Base", strFichero))
-            If strLeeClave("Número Canales", strFichero) <> "" Then proInstNumeroCanales = CShort(strLeeClave("Número Canales", strFichero))
-            If strLeeClave("Eventos", strFichero) <> "" Then proDemaEventos = strLeeClave("Eventos", strFichero)
-        Catch ex As Exception
-            clsError.subAnadeMensaje(ex)
-        End Try
+    Protected Overrides ReadOnly Property proSeccion() As String
+        Get
+            Return CONST_SECCION
+        End Get
+    End Property
+
+    Protected Overrides Sub subLeeConfiguracionPlaca(ByVal strFichero As String)
+        If strLeeClave("VID", strFichero) <> "" Then proMatchVID = strLeeClave("VID", strFichero)
+        If strLeeClave("PID", strFichero) <> "" Then proMatchPID = strLeeClave("PID", strFichero)
+        If strLeeClave("Instancia", strFichero) <> "" Then proInstancia = CInt(strLeeClave("Instancia", strFichero))
+        If strLeeClave("Hardware", strFichero) <> "" Then proHardware = CInt(strLeeClave("Hardware", strFichero))
     End Sub
 
-    Private Function strLeeClave(ByVal strClave As String, ByVal strFichero As String) As String
-        Return fntLeeParametroFicheroINI(CONST_SECCION, strClave, strFichero)
-    End Function
-
-    Public Overrides Sub subEscribeConfiguracionDispositivo(ByVal intNumeroFichero As Integer, ByVal clsError As V15_LibClasesVB.clsError)
-        Try
-            PrintLine(intNumeroFichero, "[" & CONST_SECCION & "]")
-            PrintLine(intNumeroFichero, "VID=" & proMatchVID)
-            PrintLine(intNumeroFichero, "PID=" & proMatchPID)
-            PrintLine(intNumeroFichero, "Instancia=" & proInstancia)
-            PrintLine(intNumeroFichero, "Hardware=" & CInt(proHardware))
-            PrintLine(intNumeroFichero, "Escala Temporal=" & CInt(proInstEscalaTemporal))
-            PrintLine(intNumeroFichero, "Muestras=" & proInstMuestrasMaximas)
-            PrintLine(intNumeroFichero, "Entradas AD=" & proInstEntradasAD)
-            PrintLine(intNumeroFichero, "Entradas IO=" & proInstEntradasIO)
-            PrintLine(intNumeroFichero, "Canal Base=" & proInstCanalBase)
-            PrintLine(intNumeroFichero, "Número Canales=" & proInstNumeroCanales)
-            PrintLine(intNumeroFichero, "Eventos=" & proDemaEventos)
-            PrintLine(intNumeroFichero, "")
-        Catch ex As Exception
-            clsError.subAnadeMensaje(ex)
-        End Try
+    Protected Overrides Sub subEscribeConfiguracionPlaca(ByVal intNumeroFichero As Integer)
+        PrintLine(intNumeroFichero, "VID=" & proMatchVID)
+        PrintLine(intNumeroFichero, "PID=" & proMatchPID)
+        PrintLine(intNumeroFichero, "Instancia=" & proInstancia)
+        PrintLine(intNumeroFichero, "Hardware=" & CInt(proHardware))
     End Sub
 #End Region
 
@@ -260,7 +219,7 @@ Public Class clsDispositivoUSBDRV
     ''' respuesta y deja su contenido en proRecepcion*. Un estado de recepción no correcto se añade
     ''' a clsError.
     ''' </summary>
-    Public Sub subEjecutaComando(ByRef clsError As V15_LibClasesVB.clsError)
+    Public Overrides Sub subEjecutaComando(ByRef clsError As V15_LibClasesVB.clsError)
         Dim btyTrama() As Byte
         Dim btyPaquete(CONST_USB_PAQUETE - 1) As Byte
 
@@ -269,14 +228,14 @@ Public Class clsDispositivoUSBDRV
         Try
             If _intManejadorEscritura = CONST_MANEJADOR_CERRADO Then subInstAdd(clsError)
             If _intManejadorEscritura <> CONST_MANEJADOR_CERRADO Then
-                btyTrama = clsDispositivoSerie.btyTramaCrea(_enuEmisionComando, _intEmisionNumeroDatos, _btyEmisionDatos)
+                btyTrama = btyTramaCrea(_intEmisionComando, _intEmisionNumeroDatos, _btyEmisionDatos)
                 btyTrama.CopyTo(btyPaquete, 0)
                 If _clsManejo.MPUSBWrite(_intManejadorEscritura, btyPaquete, CONST_USB_PAQUETE, CONST_TIEMPO_ESPERA) <> 1 OrElse _
                    _clsManejo.MPUSBRead(_intManejadorLectura, btyPaquete, CONST_USB_PAQUETE, CONST_TIEMPO_ESPERA) <> 1 Then
                     proRecepcionEstado = enuRecepcionEstados.gDispositivoApagado
                 Else
-                    proRecepcionEstado = clsDispositivoSerie.enuTramaLee(btyPaquete, _enuEmisionComando, _intRecepcionNumeroDatos, _btyRecepcionDatos)
-                    If proRecepcionEstado = enuRecepcionEstados.gCorrecto Then _enuRecepcionComando = _enuEmisionComando
+                    proRecepcionEstado = enuTramaLee(btyPaquete, _intEmisionComando, _intRecepcionNumeroDatos, _btyRecepcionDatos)
+                    If proRecepcionEstado = enuRecepcionEstados.gCorrecto Then _intRecepcionComando = _intEmisionComando
                 End If
             Else
                 proRecepcionEstado = enuRecepcionEstados.gDispositivoApagado
@@ -288,126 +247,22 @@ Public Class clsDispositivoUSBDRV
             proOcupado = False
         End Try
         If proRecepcionEstado <> enuRecepcionEstados.gCorrecto Then
-            clsError.subAnadeMensaje(proTexto & " comando " & CInt(_enuEmisionComando) & ": " & strRecepcionEstadoUltimoPaquete())
+            clsError.subAnadeMensaje(proTexto & " comando " & CInt(_intEmisionComando) & ": " & strRecepcionEstadoUltimoPaquete())
         End If
-    End Sub
-
-    ''' <summary>
-    ''' Coloca un texto en los datos de emisión desde intPosicion, con intLargo caracteres
-    ''' (se rellena con espacios o se corta)
-    ''' </summary>
-    Friend Sub subEmisionTexto(ByVal intPosicion As Integer, ByVal strTexto As String, ByVal intLargo As Integer)
-        strTexto = (strTexto & Space(intLargo)).Substring(0, intLargo)
-        For intIndice As Integer = 0 To intLargo - 1
-            _btyEmisionDatos(intPosicion + intIndice) = CByte(AscW(strTexto.Chars(intIndice)) And &HFF)
-        Next
     End Sub
 #End Region
 
 #Region "Instantáneos"
-    ''' <summary>
-    ''' Arranca el muestreo: en cada tick del timer de muestras se ejecuta proEmisionComando y se
-    ''' lanza evtInstProximoDato; evtInstUnidadTiempo marca cada unidad de la escala temporal.
-    ''' </summary>
-    Public Overrides Sub subInstInicia(ByRef clsError As V15_LibClasesVB.clsError)
-        Try
-            subInstGrabacionFicheroConfiguracionInicia(clsError)
-            _blnInstActivo = True
-            subInstTimerMuestraArranca()
-            If intInstRetardoEscala() > 0 Then
-                _clsInstTimerUnidadTiempo.proRetardo = intInstRetardoEscala()
-                _clsInstTimerUnidadTiempo.Start()
-            End If
-            subLogEntradaLinea("Inicia instantáneo, comando " & CInt(_enuEmisionComando))
-        Catch ex As Exception
-            clsError.subAnadeMensaje(ex)
-        End Try
-    End Sub
+    Protected Overrides Function blnRecepcionEntradasDigitales() As Boolean
+        Return _intRecepcionComando = enuComandos.gEntradaDigital
+    End Function
 
     ''' <summary>
-    ''' Para el muestreo y cierra la grabación (datos y fin en la cabecera); sin muestreo activo no hace nada.
+    ''' A/D de 10 bits
     ''' </summary>
-    Public Overrides Sub subInstPara(ByRef clsError As V15_LibClasesVB.clsError)
-        Try
-            If Not _blnInstActivo Then Exit Sub
-            _blnInstActivo = False
-            _clsInstTimerMuestra.Stop()
-            _clsInstTimerMuestraAltaVelocidad.Enabled = False
-            _clsInstTimerUnidadTiempo.Stop()
-            If _clsInstTimerMuestra.proBufferGrabacionFicheroAbierto Then
-                PrintLine(CInt(proInstGrabacionFicheroNumero), "[/Datos]")
-                FileClose(CInt(proInstGrabacionFicheroNumero))
-                _clsInstTimerMuestra.proBufferGrabacionFicheroAbierto = False
-            End If
-            subInstGrabacionFicheroConfiguracionFinaliza(clsError)
-            subLogEntradaLinea("Para instantáneo")
-        Catch ex As Exception
-            clsError.subAnadeMensaje(ex)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Modo normal: timer de muestras con el retardo de la escala; alta velocidad: timer de 1 ms
-    ''' </summary>
-    Private Sub subInstTimerMuestraArranca()
-        If proInstModo = enuModo.gAltaVelocidad Then
-            _clsInstTimerMuestraAltaVelocidad.Enabled = True
-        Else
-            _clsInstTimerMuestra.proRetardo = intInstRetardoMuestra()
-            _clsInstTimerMuestra.Start()
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' Una muestra por tick; el timer se para mientras dura el intercambio con la placa. Los
-    ''' valores del A/D (10 bits) pasan a voltios.
-    ''' </summary>
-    Private Sub subInstTimerMuestra_Tick() Handles _clsInstTimerMuestra.Tick, _clsInstTimerMuestraAltaVelocidad.Tick
-        Dim clsError As New V15_LibClasesVB.clsError
-        Dim udtDato As New clsAdquisicion.udtDatoBuffer
-        Dim intValores As Integer
-
-        _clsInstTimerMuestra.Stop()
-        _clsInstTimerMuestraAltaVelocidad.Enabled = False
-        If Not _blnInstActivo Then Exit Sub
-        Try
-            subEjecutaComando(clsError)
-            If Not clsError.proHayErrores Then intValores = _intRecepcionNumeroDatos \ 2
-            If _enuRecepcionComando = enuComandos.gEntradaDigital Then
-                ' La ventana de test pinta un trazo por bit de entrada en sngValores
-                udtDato.subReserva(Math.Max(proAdquisicion.proSenalesAnalogicasActivasNumero, CONST_ENTRADAS_DIGITALES), proAdquisicion.proSenalesDigitalesActivasNumero)
-                If intValores > 0 Then udtDato.shtValores(0) = _btyRecepcionDatos(0) * 16 + _btyRecepcionDatos(1)
-            Else
-                udtDato.subReserva(Math.Max(proAdquisicion.proSenalesAnalogicasActivasNumero, intValores), proAdquisicion.proSenalesDigitalesActivasNumero)
-                For intIndice As Integer = 0 To intValores - 1
-                    udtDato.sngValores(intIndice) = (_btyRecepcionDatos(2 * intIndice) * 16 + _btyRecepcionDatos(2 * intIndice + 1)) / 1023 * 5
-                Next
-            End If
-            udtDato.intTiempo = timeGetTime() - proInstMiliSegundoInicial
-            udtDato.dtmFecha = Now
-            proDatoBuffer = udtDato
-
-            If proInstGrabacionActiva And Not clsError.proHayErrores Then
-                ' Primera muestra: se abre el fichero de datos de la grabación
-                If Not _clsInstTimerMuestra.proBufferGrabacionFicheroAbierto Then
-                    proInstGrabacionFicheroNumero = FreeFile()
-                    FileOpen(CInt(proInstGrabacionFicheroNumero), proInstGrabacionFichero.Replace(".BUF", ".DAT"), OpenMode.Output, OpenAccess.Write, OpenShare.LockWrite)
-                    PrintLine(CInt(proInstGrabacionFicheroNumero), "[Datos]")
-                    _clsInstTimerMuestra.proBufferGrabacionFicheroAbierto = True
-                End If
-                subInstGrabacionDato(udtDato)
-            End If
-        Catch ex As Exception
-            clsError.subAnadeMensaje(ex)
-        End Try
-
-        RaiseEvent evtInstProximoDato(Me, EventArgs.Empty, clsError, udtDato)
-        If _blnInstActivo Then subInstTimerMuestraArranca()
-    End Sub
-
-    Private Sub subInstTimerUnidadTiempo_Tick() Handles _clsInstTimerUnidadTiempo.Tick
-        RaiseEvent evtInstUnidadTiempo(Me, EventArgs.Empty)
-    End Sub
+    Protected Overrides Function sngInstVoltios(ByVal intValor As Integer) As Single
+        Return intValor / 1023 * 5
+    End Function
 #End Region
 
 #Region "Propiedades"
@@ -465,75 +320,17 @@ Public Class clsDispositivoUSBDRV
             Return ""
         End Get
     End Property
-    Public Property proInstEntradasAD() As Boolean
-        Get
-            Return _blnInstEntradasAD
-        End Get
-        Set(ByVal value As Boolean)
-            _blnInstEntradasAD = value
-        End Set
-    End Property
-    Public Property proInstEntradasIO() As Boolean
-        Get
-            Return _blnInstEntradasIO
-        End Get
-        Set(ByVal value As Boolean)
-            _blnInstEntradasIO = value
-        End Set
-    End Property
-    Public Property proInstCanalBase() As Int16
-        Get
-            Return _shtInstCanalBase
-        End Get
-        Set(ByVal value As Int16)
-            _shtInstCanalBase = value
-        End Set
-    End Property
-    Public Property proInstNumeroCanales() As Int16
-        Get
-            Return _shtInstNumeroCanales
-        End Get
-        Set(ByVal value As Int16)
-            _shtInstNumeroCanales = value
-        End Set
-    End Property
     Public Property proEmisionComando() As enuComandos
         Get
-            Return _enuEmisionComando
+            Return _intEmisionComando
         End Get
         Set(ByVal value As enuComandos)
-            _enuEmisionComando = value
-        End Set
-    End Property
-    Public Property proEmisionNumeroDatos() As Integer
-        Get
-            Return _intEmisionNumeroDatos
-        End Get
-        Set(ByVal value As Integer)
-            _intEmisionNumeroDatos = value
-        End Set
-    End Property
-    Public Property proEmisionDatos(ByVal intIndice As Integer) As Byte
-        Get
-            Return _btyEmisionDatos(intIndice)
-        End Get
-        Set(ByVal value As Byte)
-            _btyEmisionDatos(intIndice) = value
+            _intEmisionComando = value
         End Set
     End Property
     Public ReadOnly Property proRecepcionComando() As enuComandos
         Get
-            Return _enuRecepcionComando
-        End Get
-    End Property
-    Public ReadOnly Property proRecepcionNumeroDatos() As Integer
-        Get
-            Return _intRecepcionNumeroDatos
-        End Get
-    End Property
-    Public ReadOnly Property proRecepcionDatos(ByVal intIndice As Integer) As Byte
-        Get
-            Return _btyRecepcionDatos(intIndice)
+            Return _intRecepcionComando
         End Get
     End Property
 #End Region

@@ -698,13 +698,8 @@ Public Class frmDispositivoSerieTest
                             .proEmisionDatos(intByte) = CInt("&h" & txtBytes(intByte).Text)
                         Next
                     Case clsDispositivoSerie.enuComandos.gLCDEscribeTexto
-                        .proEmisionNumeroDatos = 84
-                        .proEmisionDatos(0) = CInt(cntTipoMensajeLinea1.strIdSelecionado)
-                        .proEmisionDatos(1) = CInt(cntTiempoLinea1.proTextoItem)
-                        .proEmisionDatos(2) = CInt(cntTipoMensajeLinea2.strIdSelecionado)
-                        .proEmisionDatos(3) = CInt(cntTiempoLinea2.proTextoItem)
-                        .subEmisionTexto(4, txtTextoLinea1.Text, 40)
-                        .subEmisionTexto(44, txtTextoLinea2.Text, 40)
+                        .subEmisionMensajes(CInt(cntTipoMensajeLinea1.strIdSelecionado), CInt(cntTiempoLinea1.proTextoItem), _
+                                            CInt(cntTipoMensajeLinea2.strIdSelecionado), CInt(cntTiempoLinea2.proTextoItem), txtTextoLinea1.Text, txtTextoLinea2.Text)
                 End Select
 
                 Select Case _shtComado

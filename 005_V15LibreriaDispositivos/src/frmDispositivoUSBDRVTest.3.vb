@@ -543,13 +543,8 @@ Partial Public Class frmDispositivoUSBDRVTest
                         .subEmisionTexto(41, txtLCDLinea3.Text, 20)
                         .subEmisionTexto(61, txtLCDLinea4.Text, 20)
                     Case clsDispositivoUSBDRV.enuComandos.gLCDEscribeMensajes
-                        .proEmisionNumeroDatos = 84
-                        .proEmisionDatos(0) = CInt(cntTipoMensajeLinea1.strIdSelecionado)
-                        .proEmisionDatos(1) = CInt(cntTiempoLinea1.proTextoItem)
-                        .proEmisionDatos(2) = CInt(cntTipoMensajeLinea2.strIdSelecionado)
-                        .proEmisionDatos(3) = CInt(cntTiempoLinea2.proTextoItem)
-                        .subEmisionTexto(4, txtTextoLinea1.Text, 40)
-                        .subEmisionTexto(44, txtTextoLinea2.Text, 40)
+                        .subEmisionMensajes(CInt(cntTipoMensajeLinea1.strIdSelecionado), CInt(cntTiempoLinea1.proTextoItem), _
+                                            CInt(cntTipoMensajeLinea2.strIdSelecionado), CInt(cntTiempoLinea2.proTextoItem), txtTextoLinea1.Text, txtTextoLinea2.Text)
                 End Select
 
                 Select Case _shtComado
