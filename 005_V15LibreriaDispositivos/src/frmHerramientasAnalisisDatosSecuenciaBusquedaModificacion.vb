@@ -196,6 +196,8 @@ Public Class frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion
 
         intFilaGrid = 3
         'Establecemos el tamaño del libro
+        ' Columnas: fecha y datos hasta el actual (el libro las tenía en su estado de diseño)
+        AxF1Book.MaxCol = CONST_REGISTROS_COLUMNA_DATO_ACTUAL
         AxF1Book.MaxRow = 2
         ' -1 means that input type is absent and adds no rows. Example: 4 analog and 2 digital
         ' inputs give MaxRow 2 + 5 + 3 = 10, while the channel labels fill rows 3 to 8.
