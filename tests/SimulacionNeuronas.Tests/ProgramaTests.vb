@@ -142,7 +142,7 @@ Public Class ProgramaTests
             Assert.Equal(36, rtb.SelectionStart)
             Assert.Equal(6, rtb.SelectionLength)
 
-            ' Reemplazar todo con mayúsculas distinguidas: sólo las dos "umbral" en minúscula... y la palabra completa
+            ' Reemplazar todo distinguiendo mayúsculas, palabra completa: sólo cambia "umbral de disparo"
             subPulsa(frmTexto, "mnuEdiReemplazar")
             DirectCast(objMiembro(frmBusqueda, "txtBuscar"), TextBox).Text = "umbral"
             DirectCast(objMiembro(frmBusqueda, "txtReemplazar"), TextBox).Text = "límite"
