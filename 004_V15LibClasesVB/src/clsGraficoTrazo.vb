@@ -155,7 +155,10 @@ Partial Public Class clsGraficoTrazo
             swFicheroSalida.WriteLine("Muestras-Número={0}", proBufferNumero)
 
             For shtI = 0 To proBufferNumero - 1
-                If _clsEjeX.proEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaCorta Or _clsEjeX.proEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaLarga Then
+                ' Actogramas y double plot guardan siempre X fecha e Y Single, como en subBufferInicializa
+                If _enuGraficoTipo = clsGrafico.enuTipo.gActogramaEstatico Or _enuGraficoTipo = clsGrafico.enuTipo.gActogramaDinamico Or _enuGraficoTipo = clsGrafico.enuTipo.gDoublePlotDinamico Or _enuGraficoTipo = clsGrafico.enuTipo.gDoublePlotEstatico Then
+                    swFicheroSalida.WriteLine("M{0}={1}~{2}", shtI, _dtmBufferEjeX(shtI), _sngBufferEjeY(shtI))
+                ElseIf _clsEjeX.proEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaCorta Or _clsEjeX.proEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaLarga Then
                     If _clsEjeY.proEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaCorta Or _clsEjeY.proEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaLarga Then
                         ' Each sample is one key such as "M0=1.5~20", and subLee splits it on "~".
                         ' Values are formatted with the current culture and read back with it, so
@@ -228,7 +231,10 @@ Partial Public Class clsGraficoTrazo
 
                 ' Which array receives each value depends on the current axis scale types, so the
                 ' axes must be the ones the data was saved with.
-                If _clsEjeX.proEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaCorta Or _clsEjeX.proEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaLarga Then
+                If _enuGraficoTipo = clsGrafico.enuTipo.gActogramaEstatico Or _enuGraficoTipo = clsGrafico.enuTipo.gActogramaDinamico Or _enuGraficoTipo = clsGrafico.enuTipo.gDoublePlotDinamico Or _enuGraficoTipo = clsGrafico.enuTipo.gDoublePlotEstatico Then
+                    _dtmBufferEjeX(shtI) = strLinea(0)
+                    _sngBufferEjeY(shtI) = strLinea(1)
+                ElseIf _clsEjeX.proEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaCorta Or _clsEjeX.proEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaLarga Then
                     If _clsEjeY.proEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaCorta Or _clsEjeY.proEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaLarga Then
                         _dtmBufferEjeX(shtI) = strLinea(0)
                         _dtmBufferEjeY(shtI) = strLinea(1)

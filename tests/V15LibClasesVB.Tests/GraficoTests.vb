@@ -183,4 +183,32 @@ Public Class GraficoTests
         frm.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Actograma_GuardadoYLeidoConMuestras()
+        Dim clsError As New clsError
+        Dim frm As New Form With {.ClientSize = New Size(600, 400)}
+        Dim strCarpeta = IO.Path.Combine(IO.Path.GetTempPath(), "GraficoTests_" & Guid.NewGuid().ToString("N"))
+        Dim dtmX As Date, sngY As Single
+
+        ' Actograma estático con dos muestras: tras pintar, los dos ejes son de fecha
+        Dim pag As New clsGraficoPagina(clsError, New clsImagenes("sin-iconos", New clsError), "Acto", strCarpeta, frm, clsGraficoPagina.enuDistribucionGraficos.gManual)
+        pag.subGraficoAnade(clsError, clsGrafico.enuTipo.gActogramaEstatico, 0, 0, 1, 1)
+        pag(0).proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesY, 0) = New Date(2024, 3, 1)
+        pag(0).subTrazoAnade(clsError, Color.Red, clsGraficoTrazo.enuTipo.gBarra, Color.Red)
+        pag.subPintadoActualiza(clsError)
+        pag(0).subTrazoPintaValorEstatico(clsError, 0, New Date(2024, 3, 1, 6, 0, 0), 0.25F)
+        pag(0).subTrazoPintaValorEstatico(clsError, 0, New Date(2024, 3, 2, 12, 0, 0), 0.5F)
+        pag.subGuarda(clsError)
+
+        Dim pag2 As New clsGraficoPagina(clsError, New clsImagenes("sin-iconos", New clsError), "Otra", strCarpeta, frm, clsGraficoPagina.enuDistribucionGraficos.gManual)
+        pag2.subGraficoAnade(clsError, clsGrafico.enuTipo.gEstatico, 0, 0, 1, 1)
+        pag2.subLee(clsError, strCarpeta & "\Acto.pagina", -1)
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        Assert.Equal(2S, pag2(0).proTrazoMuestras(0))
+        pag2(0).subTrazoLeeMuestra(clsError, 0, 1, dtmX, sngY)
+        Assert.Equal(New Date(2024, 3, 2, 12, 0, 0), dtmX)
+        Assert.Equal(0.5F, sngY)
+        frm.Dispose()
+    End Sub
+
 End Class
