@@ -53,4 +53,97 @@ Public MustInherit Class frmHijo
         End Set
     End Property
 
+    '-----------------------------------------------------------------
+    ' Partes comunes de los documentos (frmHijoDatos, frmHijoTexto,
+    ' frmHijoGraficosEstaticos, frmHijoAdquisicion): distribución de los
+    ' gráficos, nombre y título, menús que se funden con los de la ventana
+    ' principal, barra en la barra de frmMDIPrincipal y guardado.
+    '-----------------------------------------------------------------
+
+    ''' <summary>
+    ''' Colocación de los gráficos en la página (documentos de gráficos); mismos valores que
+    ''' clsGraficoPagina.enuDistribucionGraficos.
+    ''' </summary>
+    Public Enum enuDistribucionGraficos
+        gLongitud = 0
+        gAnchura = 1
+        gMixta = 2
+        gManual = 3
+    End Enum
+
+    ' Nombre y ubicación del fichero; el título de la ventana es el nombre
+    Protected Sub subDocumentoNombra(ByVal strNombreFichero As String, ByVal strUbicacion As String)
+        proNombreFichero = strNombreFichero
+        proUbicacionFichero = strUbicacion
+        Me.Text = proNombreFichero
+    End Sub
+
+    ' El elemento se inserta en la posición intPosicion del menú de la ventana principal
+    Protected Shared Sub subMenuFusiona(ByVal tsiElemento As ToolStripItem, ByVal intPosicion As Integer)
+        tsiElemento.MergeAction = MergeAction.Insert
+        tsiElemento.MergeIndex = intPosicion
+    End Sub
+
+    ' Menú Archivo: se funde con el de la ventana principal (posiciones 3 a 7)
+    Protected Shared Sub subMenuArchivoFusiona(ByVal mnuArchivo As ToolStripMenuItem, ByVal mnuArcCerrar As ToolStripMenuItem, _
+                                               ByVal tssArcGuion01 As ToolStripSeparator, ByVal mnuArcGuardar As ToolStripMenuItem, _
+                                               ByVal mnuArcGuardarComo As ToolStripMenuItem, ByVal tssArcGuion02 As ToolStripSeparator)
+        mnuArchivo.MergeAction = MergeAction.MatchOnly
+        mnuArchivo.MergeIndex = 0
+        subMenuFusiona(mnuArcCerrar, 3)
+        subMenuFusiona(tssArcGuion01, 4)
+        subMenuFusiona(mnuArcGuardar, 5)
+        subMenuFusiona(mnuArcGuardarComo, 6)
+        subMenuFusiona(tssArcGuion02, 7)
+        mnuArcGuardar.ShortcutKeys = Keys.Control Or Keys.S
+        mnuArchivo.DropDownItems.AddRange(New ToolStripItem() {mnuArcCerrar, tssArcGuion01, mnuArcGuardar, mnuArcGuardarComo, tssArcGuion02})
+    End Sub
+
+    ' La barra del documento se coloca a la derecha del primer control de la barra principal
+    Protected Sub subBarraMuestra(ByVal tsBarra As ToolStrip)
+        With CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls
+            If .IndexOf(tsBarra) = -1 Then
+                .Add(tsBarra)
+                tsBarra.Location = New Point(.Item(0).Width, 0)
+            End If
+            tsBarra.Visible = True
+        End With
+    End Sub
+
+    Protected Sub subBarraOculta(ByVal tsBarra As ToolStrip)
+        With CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls
+            If .IndexOf(tsBarra) <> -1 Then tsBarra.Visible = False
+        End With
+    End Sub
+
+    ' Al cerrar: la barra está en la ventana principal desde el primer Enter
+    Protected Sub subBarraQuita(ByVal tsBarra As ToolStrip)
+        With CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls
+            If .IndexOf(tsBarra) <> -1 Then .Item(.IndexOf(tsBarra)).Dispose()
+        End With
+    End Sub
+
+    ' Guarda con subGuardado mostrando los errores con el mensaje strError
+    Protected Sub subGuardaMuestraError(ByVal strError As String, ByVal subGuardado As Action)
+        Try
+            subGuardado()
+        Catch excepcion As Exception
+            Dim frmError As New V15_LibClasesVB.frmError
+            frmError.enuMuestraError(strError, excepcion)
+        End Try
+    End Sub
+
+    ' Diálogo Guardar Como; si se acepta, el documento toma el nombre y la ubicación elegidos
+    Protected Function blnGuardaComoDialogo(ByVal dlgGraba As SaveFileDialog, ByVal strFiltro As String, _
+                                            Optional ByVal intIndiceFiltro As Integer = 0) As Boolean
+        dlgGraba.Title = "Guarda Como..."
+        dlgGraba.Filter = strFiltro
+        If intIndiceFiltro > 0 Then dlgGraba.FilterIndex = intIndiceFiltro
+        dlgGraba.InitialDirectory = proUbicacionFichero
+        dlgGraba.FileName = proNombreFichero
+        If dlgGraba.ShowDialog <> DialogResult.OK Then Return False
+        subDocumentoNombra(IO.Path.GetFileNameWithoutExtension(dlgGraba.FileName), IO.Path.GetDirectoryName(dlgGraba.FileName))
+        Return True
+    End Function
+
 End Class

@@ -13,17 +13,6 @@ Imports V15_LibreriaDispositivos
 Public MustInherit Class frmHijoAdquisicion
     Inherits frmHijo
 
-    ''' <summary>
-    ''' Colocación de los gráficos en la página; mismos valores que
-    ''' clsGraficoPagina.enuDistribucionGraficos.
-    ''' </summary>
-    Public Enum enuDistribucionGraficos
-        gLongitud = 0
-        gAnchura = 1
-        gMixta = 2
-        gManual = 3
-    End Enum
-
     Private _clsGraficoPagina As clsGraficoPagina
 
     'Página de gráficos del documento

@@ -94,16 +94,8 @@ Public Class frmHijoDatos
         mnuPrincipal.SuspendLayout()
         Me.SuspendLayout()
 
-        ' Menú Archivo: se funde con el de la ventana principal (posiciones 3 a 7)
-        mnuArchivo.MergeAction = MergeAction.MatchOnly
-        mnuArchivo.MergeIndex = 0
-        subMenuFusiona(mnuArcCerrar, 3)
-        subMenuFusiona(tssArcGuion01, 4)
-        subMenuFusiona(mnuArcGuardar, 5)
-        subMenuFusiona(mnuArcGuardarComo, 6)
-        subMenuFusiona(tssArcGuion02, 7)
-        mnuArcGuardar.ShortcutKeys = Keys.Control Or Keys.S
-        mnuArchivo.DropDownItems.AddRange(New ToolStripItem() {mnuArcCerrar, tssArcGuion01, mnuArcGuardar, mnuArcGuardarComo, tssArcGuion02})
+        ' Menú Archivo: se funde con el de la ventana principal (frmHijo)
+        subMenuArchivoFusiona(mnuArchivo, mnuArcCerrar, tssArcGuion01, mnuArcGuardar, mnuArcGuardarComo, tssArcGuion02)
 
         ' Menú Herramientas: presentación de la hoja
         mnuHerramientas.MergeAction = MergeAction.MatchOnly
@@ -140,11 +132,6 @@ Public Class frmHijoDatos
 
     End Sub
 
-    Private Sub subMenuFusiona(ByVal tsiElemento As ToolStripItem, ByVal intPosicion As Integer)
-        tsiElemento.MergeAction = MergeAction.Insert
-        tsiElemento.MergeIndex = intPosicion
-    End Sub
-
 #End Region
 
 #Region "Procesos"
@@ -158,10 +145,8 @@ Public Class frmHijoDatos
 
         Try
 
-            proNombreFichero = strNombreFichero
-            proUbicacionFichero = strUbicacion
+            subDocumentoNombra(strNombreFichero, strUbicacion)
             _intTipoFichero = intTipoFichero
-            Me.Text = proNombreFichero
 
             ' IMÁGENES
             mnuArcCerrar.Image = gclsImagenes.proImgIcono16(enuIconos16.gCerrar)
@@ -201,33 +186,17 @@ Public Class frmHijoDatos
 
     ' Guarda mostrando los errores
     Private Sub subGuarda()
-
-        Try
-            subGuardaCambios()
-        Catch excepcion As Exception
-            Dim frmError As New frmError
-            frmError.enuMuestraError(CONST_ERR_1, excepcion)
-        End Try
-
+        subGuardaMuestraError(CONST_ERR_1, AddressOf subGuardaCambios)
     End Sub
 
     Private Sub subGuardaComo()
 
-        dlgGrabaFormulario.Title = "Guarda Como..."
-        dlgGrabaFormulario.Filter = CONST_FILTRO_NUEVO
-        dlgGrabaFormulario.FilterIndex = If(_intTipoFichero = CONST_TIPO_XLS, 2, 1)
-        dlgGrabaFormulario.InitialDirectory = proUbicacionFichero
-        dlgGrabaFormulario.FileName = proNombreFichero
-
-        If dlgGrabaFormulario.ShowDialog = DialogResult.OK Then
-            proUbicacionFichero = IO.Path.GetDirectoryName(dlgGrabaFormulario.FileName)
-            proNombreFichero = IO.Path.GetFileNameWithoutExtension(dlgGrabaFormulario.FileName)
+        If blnGuardaComoDialogo(dlgGrabaFormulario, CONST_FILTRO_NUEVO, If(_intTipoFichero = CONST_TIPO_XLS, 2, 1)) Then
             If IO.Path.GetExtension(dlgGrabaFormulario.FileName).ToUpper = ".XLS" Then
                 _intTipoFichero = CONST_TIPO_XLS
             Else
                 _intTipoFichero = CONST_TIPO_VTS
             End If
-            Me.Text = proNombreFichero
             subGuarda()
         End If
 
@@ -264,11 +233,8 @@ Public Class frmHijoDatos
 
         proCierraVentana = True
 
-        ' La barra está en la ventana principal desde el primer Enter
         If Me.MdiParent Is Nothing Then Exit Sub
-        With CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls
-            If .IndexOf(tsBarraHerramientas) <> -1 Then .Item(.IndexOf(tsBarraHerramientas)).Dispose()
-        End With
+        subBarraQuita(tsBarraHerramientas)
 
     End Sub
 
@@ -279,22 +245,14 @@ Public Class frmHijoDatos
 
         If proCierraVentana Or Me.MdiParent Is Nothing Then Exit Sub
 
-        With CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls
-            If .IndexOf(tsBarraHerramientas) = -1 Then
-                .Add(tsBarraHerramientas)
-                tsBarraHerramientas.Location = New Point(.Item(0).Width, 0)
-            End If
-            tsBarraHerramientas.Visible = True
-        End With
+        subBarraMuestra(tsBarraHerramientas)
 
     End Sub
 
     Private Sub frmHijoDatos_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave, Me.Deactivate
 
         If Me.MdiParent Is Nothing Then Exit Sub
-        With CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls
-            If .IndexOf(tsBarraHerramientas) <> -1 Then tsBarraHerramientas.Visible = False
-        End With
+        subBarraOculta(tsBarraHerramientas)
 
     End Sub
 

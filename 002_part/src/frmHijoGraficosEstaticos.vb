@@ -17,17 +17,6 @@ Public Class frmHijoGraficosEstaticos
     ' Sección de la página en el fichero (clsGraficoPagina.subGuarda con página -1)
     Private Const CONST_SECCION_PAGINA As String = "Datos Página"
 
-    ''' <summary>
-    ''' Colocación de los gráficos en la página; mismos valores que
-    ''' clsGraficoPagina.enuDistribucionGraficos.
-    ''' </summary>
-    Public Enum enuDistribucionGraficos
-        gLongitud = 0
-        gAnchura = 1
-        gMixta = 2
-        gManual = 3
-    End Enum
-
     Friend WithEvents pnlGraficos As Panel
 
     Private _clsGraficoPagina As clsGraficoPagina
@@ -44,9 +33,7 @@ Public Class frmHijoGraficosEstaticos
         Me.ClientSize = New Size(640, 420)
 
         Try
-            proNombreFichero = strNombreFichero
-            proUbicacionFichero = strUbicacion
-            Me.Text = proNombreFichero
+            subDocumentoNombra(strNombreFichero, strUbicacion)
 
             _clsGraficoPagina = New clsGraficoPagina(clsError, gclsImagenes, proNombreFichero, proUbicacionFichero, pnlGraficos, _
                                                      CType(enuDistribucion, clsGraficoPagina.enuDistribucionGraficos))

@@ -113,16 +113,8 @@ Public Class frmHijoTexto
         tsBarraHerramientas.SuspendLayout()
         Me.SuspendLayout()
 
-        ' Menú Archivo: se funde con el de la ventana principal (posiciones 3 a 7)
-        mnuArchivo.MergeAction = MergeAction.MatchOnly
-        mnuArchivo.MergeIndex = 0
-        subMenuFusiona(mnuArcCerrar, 3)
-        subMenuFusiona(tssArcGuion01, 4)
-        subMenuFusiona(mnuArcGuardar, 5)
-        subMenuFusiona(mnuArcGuardarComo, 6)
-        subMenuFusiona(tssArcGuion02, 7)
-        mnuArcGuardar.ShortcutKeys = Keys.Control Or Keys.S
-        mnuArchivo.DropDownItems.AddRange(New ToolStripItem() {mnuArcCerrar, tssArcGuion01, mnuArcGuardar, mnuArcGuardarComo, tssArcGuion02})
+        ' Menú Archivo: se funde con el de la ventana principal (frmHijo)
+        subMenuArchivoFusiona(mnuArchivo, mnuArcCerrar, tssArcGuion01, mnuArcGuardar, mnuArcGuardarComo, tssArcGuion02)
 
         ' Menú Edición: se inserta tras Archivo
         mnuEdicion.MergeAction = MergeAction.Insert
@@ -171,11 +163,6 @@ Public Class frmHijoTexto
 
     End Sub
 
-    Private Sub subMenuFusiona(ByVal tsiElemento As ToolStripItem, ByVal intPosicion As Integer)
-        tsiElemento.MergeAction = MergeAction.Insert
-        tsiElemento.MergeIndex = intPosicion
-    End Sub
-
 #End Region
 
 #Region "Procesos"
@@ -190,9 +177,7 @@ Public Class frmHijoTexto
 
             _blnProcesoCarga = True
 
-            proNombreFichero = strNombreFichero
-            proUbicacionFichero = strUbicacion
-            Me.Text = proNombreFichero
+            subDocumentoNombra(strNombreFichero, strUbicacion)
 
             ' IMÁGENES
             mnuArcCerrar.Image = gclsImagenes.proImgIcono16(enuIconos16.gCerrar)
@@ -247,27 +232,12 @@ Public Class frmHijoTexto
 
     ' Guarda mostrando los errores
     Private Sub subGuarda()
-
-        Try
-            subGuardaCambios()
-        Catch excepcion As Exception
-            Dim frmError As New frmError
-            frmError.enuMuestraError(CONST_ERR_1, excepcion)
-        End Try
-
+        subGuardaMuestraError(CONST_ERR_1, AddressOf subGuardaCambios)
     End Sub
 
     Private Sub subGuardaComo()
 
-        dlgGrabaFormulario.Title = "Guarda Como..."
-        dlgGrabaFormulario.Filter = CONST_FILTRO_NUEVO
-        dlgGrabaFormulario.InitialDirectory = proUbicacionFichero
-        dlgGrabaFormulario.FileName = proNombreFichero
-
-        If dlgGrabaFormulario.ShowDialog = DialogResult.OK Then
-            proUbicacionFichero = IO.Path.GetDirectoryName(dlgGrabaFormulario.FileName)
-            proNombreFichero = IO.Path.GetFileNameWithoutExtension(dlgGrabaFormulario.FileName)
-            Me.Text = proNombreFichero
+        If blnGuardaComoDialogo(dlgGrabaFormulario, CONST_FILTRO_NUEVO) Then
             subGuarda()
         End If
 
@@ -357,10 +327,7 @@ Public Class frmHijoTexto
 
         proCierraVentana = True
 
-        ' La barra está en la ventana principal desde el primer Enter
-        With CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls
-            If .IndexOf(tsBarraHerramientas) <> -1 Then .Item(.IndexOf(tsBarraHerramientas)).Dispose()
-        End With
+        subBarraQuita(tsBarraHerramientas)
 
     End Sub
 
@@ -371,21 +338,13 @@ Public Class frmHijoTexto
 
         If proCierraVentana Then Exit Sub
 
-        With CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls
-            If .IndexOf(tsBarraHerramientas) = -1 Then
-                .Add(tsBarraHerramientas)
-                tsBarraHerramientas.Location = New Point(.Item(0).Width, 0)
-            End If
-            tsBarraHerramientas.Visible = True
-        End With
+        subBarraMuestra(tsBarraHerramientas)
 
     End Sub
 
     Private Sub frmHijoTexto_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave, Me.Deactivate
 
-        With CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls
-            If .IndexOf(tsBarraHerramientas) <> -1 Then tsBarraHerramientas.Visible = False
-        End With
+        subBarraOculta(tsBarraHerramientas)
 
     End Sub
 
