@@ -67,6 +67,14 @@ Public Class cntCombo
         _blnProcesoActualizacion = False
     End Sub
 
+    ' Mono, al escalar un formulario con AutoScale, escala también los hijos después de que subRedimensiona
+    ' los haya colocado con el nuevo ancho; el control auto dimensionado crecía entonces a su medida y el
+    ' botón quedaba fuera del formulario. Se vuelven a colocar a partir del tamaño escalado.
+    Protected Overrides Sub ScaleCore(dx As Single, dy As Single)
+        MyBase.ScaleCore(dx, dy)
+        subRedimensiona()
+    End Sub
+
     Public Sub subAddItem(strId As String, strDescripcion As String)
         cbCombo00.Items.Add("[" & strId & "] " & strDescripcion)
     End Sub
