@@ -908,7 +908,8 @@ Public Class frmDispositivoSerieTest
     ''' Centres the panel in pGrafico using the form's outer Width. With Width 760 and the panel 611
     ''' wide, (760 - 611) / 2 = 74.5, which CInt rounds to the even 74.
     ''' </summary>
-    Private Sub frmDispositivoSerieTest_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
+    ' Mono escala el formulario (AutoScale) al cargarlo, tras el Resize, y desplaza el panel ya centrado: se centra otra vez en Load
+    Private Sub frmDispositivoSerieTest_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize, Me.Load
         ' Coloca el panel de propiedades en su sitio
         pPropiedades.Location = New System.Drawing.Point(CInt((Me.Width - pPropiedades.Width) / 2), 0)
     End Sub

@@ -681,7 +681,8 @@ Partial Public Class frmDispositivoUSBDRVTest
         End If
     End Sub
 
-    Private Sub frmDispositivoUSBDRVTest_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    ' Mono escala el formulario (AutoScale) al cargarlo, tras el Resize, y desplaza el panel ya centrado: se centra otra vez en Load
+    Private Sub frmDispositivoUSBDRVTest_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize, Me.Load
 
         ' This centres the properties panel horizontally. CInt rounds halves to even, so a width
         ' of 801 with a 300 panel gives 250.5, which becomes 250.
