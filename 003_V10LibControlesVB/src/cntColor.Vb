@@ -21,6 +21,10 @@ Public Class cntColor
 
         Dim intAlto As Integer
 
+        ' Con la letra que Mono pone en lugar de Tahoma una línea no cabe en los 13 de alto del diseño y la etiqueta
+        ' no pinta el texto: toma el alto de su letra
+        If Not lEtiqueta.AutoSize Then lEtiqueta.Height = lEtiqueta.PreferredHeight
+
         'Alto
         'Más alto la etiqueta o el botón?
         If lEtiqueta.Height > CONST_LARGO_BOTON Then
