@@ -137,9 +137,10 @@ Partial Public Class frmNuevoDocumento
         '
         Me.lblEtiqueta1.Anchor = (System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left)
         Me.lblEtiqueta1.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblEtiqueta1.Location = New System.Drawing.Point(10, 252)
+        ' Mono no pinta el texto de una etiqueta más baja que su letra (Tahoma 9,75 pide 20): alto 20, centrada igual
+        Me.lblEtiqueta1.Location = New System.Drawing.Point(10, 250)
         Me.lblEtiqueta1.Name = "lblEtiqueta1"
-        Me.lblEtiqueta1.Size = New System.Drawing.Size(110, 16)
+        Me.lblEtiqueta1.Size = New System.Drawing.Size(110, 20)
         Me.lblEtiqueta1.TabIndex = 11
         Me.lblEtiqueta1.Text = "Nombre Fichero:"
         Me.lblEtiqueta1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -148,9 +149,9 @@ Partial Public Class frmNuevoDocumento
         '
         Me.lblEtiqueta2.Anchor = (System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left)
         Me.lblEtiqueta2.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblEtiqueta2.Location = New System.Drawing.Point(10, 278)
+        Me.lblEtiqueta2.Location = New System.Drawing.Point(10, 276)
         Me.lblEtiqueta2.Name = "lblEtiqueta2"
-        Me.lblEtiqueta2.Size = New System.Drawing.Size(110, 16)
+        Me.lblEtiqueta2.Size = New System.Drawing.Size(110, 20)
         Me.lblEtiqueta2.TabIndex = 10
         Me.lblEtiqueta2.Text = "Ubicación:"
         Me.lblEtiqueta2.TextAlign = System.Drawing.ContentAlignment.MiddleRight
