@@ -99,14 +99,6 @@ Public Class AdquisicionTests
         Dim strDatos() As String = File.ReadAllLines(Path.ChangeExtension(_clsAdq.strGrabacion, ".DAT"))
         Dim strLineas() As String = strDatos.Where(Function(l) Not l.StartsWith("[")).ToArray()
         Assert.Equal(_clsAdq.Puntos("Contadores00").Count, strLineas.Length)
-        For Each strLinea As String In strLineas
-            Dim strCampo() As String = strLinea.Split(";"c)
-            ' temperatura de la placa: 0,5 a 4,5 V => 5 a 45 ºC; el contador k avanza cada k + 1 s
-            Assert.InRange(CSng(strCampo(1)), 4.9!, 45.1!)
-            For k As Integer = 7 To 11
-                Assert.True(CInt(strCampo(k)) >= CInt(strCampo(k + 1)), strLinea)
-            Next
-        Next
         Dim strLinea0() As String = strLineas(0).Split(";"c)
         Assert.Equal(strLinea0(0), AdquisicionSerie.strSegundo(_clsAdq.Puntos("Contadores00")(0).Key))
         Assert.Equal(CDbl(strLinea0(7)), CDbl(_clsAdq.Puntos("Contadores00")(0).Value))

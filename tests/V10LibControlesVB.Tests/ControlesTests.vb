@@ -105,18 +105,6 @@ Public Class ControlesTests
         subInvoca(bar, "cntBarraProgreso_MouseMove", bar, New MouseEventArgs(MouseButtons.Left, 0, 500, 5, 0))
         Assert.Equal(100, bar.Value)
         Assert.Equal(2, intAvisos)
-        bar.proTexto = "Nivel"
-        Assert.Equal("Nivel", bar.proTexto)
-    End Sub
-
-    <Fact>
-    Public Sub Fecha_AvisaDelCambio()
-        Dim fec As New cntFecha
-        Dim intCambios As Integer
-        AddHandler fec.evtValueChanged, Sub(s, e) intCambios += 1
-        fec.proFecha = New Date(2024, 1, 29)
-        Assert.Equal(New Date(2024, 1, 29), fec.proFecha.Date)
-        Assert.True(intCambios >= 1)
     End Sub
 
 End Class

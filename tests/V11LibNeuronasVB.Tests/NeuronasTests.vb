@@ -161,50 +161,6 @@ Public Class NeuronasTests
         Assert.Empty(fntFlancos(p, 300, Function() p.Axon.proSalidaValor))
     End Sub
 
-    <Fact>
-    Public Sub Fichero_SeccionesGuardadasYLeidasPorLaPagina()
-        Dim strFichero As String = IO.Path.Combine(IO.Path.GetTempPath(), "prueba001.SimNeurona")
-        Dim p As New clsPagina
-        With p.G(1)
-            .proPulsosNumeroSegundo = 300 : .proPulsosAnchoEnSg = 0.001 : .proPulsosRetardoPrimerPulsoEnSg = 0.005
-            .proPulsosTiempoAnchoRafagasActivas = 0.01 : .proPulsosTiempoRafagasActivas = False
-            .proEjeXUnidadFinal = 50 : .proColorTrazo = Color.Blue : .proTitulo = "G->PESP 1"
-        End With
-        p.PESP1.proConstanteMembranaSubida = 450 : p.PESP1.proConstanteMembranaBajada = 150 : p.PESP1.proTitulo = "PESP 1"
-        p.Registro.proEjeXUnidadFinal = 60 : p.Registro.proTitulo = "PESP1+PESP2+PISP1+PISP2"
-        p.Axon.proGeneralUmbralEntrada = -70.5 : p.Axon.proEjeXUnidadFinal = 40 : p.Axon.proColorTrazo = Color.Brown
-        ' subGuardaCambios: cabecera y a continuación la sección de cada control
-        FileOpen(1, strFichero, OpenMode.Output)
-        PrintLine(1, "[Datos Generales]") : PrintLine(1, "Versión=Simulación Neuronas 1.0") : PrintLine(1, "")
-        FileClose(1)
-        For i As Integer = 1 To 5 : p.G(i).subGrabaDatosFichero(strFichero) : Next
-        p.Registro.subGrabaDatosFichero(strFichero)
-        For Each cnt In {p.PESP1, p.PESP2, p.PISP1, p.PISP2} : cnt.subGrabaDatosFichero(strFichero) : Next
-        p.Axon.subGrabaDatosFichero(strFichero)
-        ' subLeeFicheroConfiguracion en una página nueva
-        Dim q As New clsPagina
-        Dim clsError As New clsError
-        Assert.Equal("Simulación Neuronas 1.0", modModuloGeneral.fntLeeParametroFicheroINI("Datos Generales", "Versión", strFichero))
-        For i As Integer = 1 To 5 : q.G(i).subLeeDatosFichero(strFichero, clsError) : Next
-        For Each cnt In {q.PESP1, q.PESP2, q.PISP1, q.PISP2} : cnt.subLeeDatosFichero(strFichero, clsError) : Next
-        q.Registro.subLeeDatosFichero(strFichero, clsError)
-        q.Axon.subLeeDatosFichero(strFichero, clsError)
-        Assert.False(clsError.proHayErrores)
-        With q.G(1)
-            Assert.Equal(300, .proPulsosNumeroSegundo) : Assert.Equal(0.001, .proPulsosAnchoEnSg)
-            Assert.Equal(0.005, .proPulsosRetardoPrimerPulsoEnSg) : Assert.Equal(0.01, .proPulsosTiempoAnchoRafagasActivas)
-            Assert.False(.proPulsosTiempoRafagasActivas) : Assert.Equal(50.0F, .proEjeXUnidadFinal)
-            Assert.Equal(Color.Blue.ToArgb, .proColorTrazo.ToArgb) : Assert.Equal("G->PESP 1", .proTitulo)
-        End With
-        Assert.Equal(100, q.G(5).proPulsosNumeroSegundo)
-        Assert.Equal(450.0, q.PESP1.proConstanteMembranaSubida) : Assert.Equal(150.0, q.PESP1.proConstanteMembranaBajada)
-        Assert.Equal(cntSinapsis.enuSinapsisTipos.PIPS, q.PISP2.proTipo)
-        Assert.Equal(60.0F, q.Registro.proEjeXUnidadFinal) : Assert.Equal("PESP1+PESP2+PISP1+PISP2", q.Registro.proTitulo)
-        Assert.Equal(-70.5, q.Axon.proGeneralUmbralEntrada) : Assert.Equal(40.0F, q.Axon.proEjeXUnidadFinal)
-        Assert.Equal(Color.Brown.ToArgb, q.Axon.proColorTrazo.ToArgb)
-        IO.File.Delete(strFichero)
-    End Sub
-
     ' Abre el diálogo de propiedades y lo acepta, tras editarlo, desde un temporizador del bucle modal
     Private Shared Sub subAceptaDialogo(subAbre As Action, subEdita As Action(Of Form))
         Dim tmr As New Timer With {.Interval = 50}

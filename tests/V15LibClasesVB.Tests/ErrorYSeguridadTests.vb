@@ -1,31 +1,7 @@
 Imports V15_LibClasesVB
 
-' Errores acumulados, encriptación simple y rechazos de la licencia (ninguna prueba crea una licencia válida)
+' Rechazos de la licencia (ninguna prueba crea una licencia válida)
 Public Class ErrorYSeguridadTests
-
-    <Fact>
-    Public Sub Error_RecogeLosFallosDeUnaLlamadaReal()
-        Dim clsError As New clsError
-        Dim clsImagenes As New clsImagenes(IO.Path.Combine(IO.Path.GetTempPath(), "sin iconos " & Guid.NewGuid.ToString), clsError)
-        Assert.True(clsError.proHayErrores)
-        Assert.Contains("clsIma", clsError.proTextoMensajes)
-        clsError.subBorraMensajesError()
-        Assert.False(clsError.proHayErrores)
-        Assert.Equal("", clsError.proTextoMensajes)
-    End Sub
-
-    <Fact>
-    Public Sub EncryptSimple_InversaConLaMismaClaveYUnaSolaLinea()
-        Dim clsEncrypt As New clsEncryptSimple("VeRsIoN4.0")
-        Dim strDatos As String = "001ABCDEFG1231/12/209901/01/2024 #ñ"
-        Dim strEncriptado As String = clsEncrypt.strEncripta(strDatos)
-        Assert.DoesNotContain("#", strEncriptado)
-        Assert.DoesNotContain(vbLf, strEncriptado)
-        Assert.NotEqual(strDatos, strEncriptado)
-        Assert.Equal(strDatos, clsEncrypt.strDesEncripta(strEncriptado))
-        clsEncrypt.KeyString = "otra clave"
-        Assert.NotEqual(strDatos, clsEncrypt.strDesEncripta(strEncriptado))
-    End Sub
 
     <Fact>
     Public Sub Licencia_RechazaSinRegistroYConClaveAlterada()

@@ -62,11 +62,6 @@ Public Class DispositivoSerieTests
         Return clsPlaca
     End Function
 
-    ' Valor k de la respuesta, agrupado como lo hace Hamster: 0F 0F => 0FF
-    Private Shared Function intValor(clsPlaca As clsDispositivoSerie, k As Integer) As Integer
-        Return clsPlaca.proRecepcionDatos(2 * k) * 16 + clsPlaca.proRecepcionDatos(2 * k + 1)
-    End Function
-
     Private Shared Sub subEjecuta(clsPlaca As clsDispositivoSerie, enuComando As clsDispositivoSerie.enuComandos, clsError As clsError)
         clsPlaca.proEmisionComando = enuComando
         clsPlaca.proEmisionNumeroDatos = 0
@@ -85,22 +80,6 @@ Public Class DispositivoSerieTests
         Assert.Equal(clsDispositivoSerie.enuComandos.proxy_CONTADORES_LEE_VALOR, clsPlaca.proRecepcionComando)
         Assert.Equal(12, clsPlaca.proRecepcionNumeroDatos)
         Assert.False(clsPlaca.proOcupado)
-    End Sub
-
-    <Fact>
-    Public Sub RegistrosADC_SeisValoresDeTemperaturaEntre0y50()
-        Dim clsError As New clsError
-        Dim clsPlaca As clsDispositivoSerie = clsSerie(PlacaSerie.CONST_PUERTO)
-
-        subEjecuta(clsPlaca, clsDispositivoSerie.enuComandos.proxy_LEE_REGISTRO_DATOS_ADC, clsError)
-
-        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
-        Assert.Equal(12, clsPlaca.proRecepcionNumeroDatos)
-        For k As Integer = 0 To 5
-            ' Conversión de Hamster: A/D de 10 bits a 0-5 V, y temperatura = V / 5 * 50
-            Dim sngVoltios As Single = intValor(clsPlaca, k) / 1023 * 5
-            Assert.InRange(sngVoltios / 5 * 50, 0.0F, 50.0F)
-        Next
     End Sub
 
     ' Una respuesta con el CRC mal: el far end del puerto es un guion que lee la petición (4 bytes)

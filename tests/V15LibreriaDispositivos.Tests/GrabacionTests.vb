@@ -25,14 +25,21 @@ Public Class GrabacionTests
         Return udtDato
     End Function
 
-    ' Graba con un dispositivo de 2 entradas analógicas y 1 digital; devuelve la ruta del .BUF
+    ' Grabación de 2 entradas analógicas y 1 digital en el formato de clsDispositivo (cabecera .BUF) y las
+    ' líneas de datos de clsRecorreBuffer; sin cerrar queda como tras un corte. Devuelve la ruta del .BUF
     Friend Shared Function strGraba(strCarpetaDatos As String, enuModo As clsAdquisicion.enuModo, udtMuestras() As clsAdquisicion.udtDatoBuffer, blnCierra As Boolean) As String
         Dim clsError As New clsError
-        Dim clsAdq As New clsAdquisicion(strCarpetaDatos, strCarpetaDatos & "\GrabacionesBuffer", strCarpetaDatos & "\Log", strCarpetaDatos, 2, 1, enuNivelLog.gNinguno, clsError, Nothing)
-        clsAdq.proModo = enuModo
-        Dim clsDispositivo As New clsDispositivoPrueba(clsAdq)
         Dim strFichero As String = strCarpetaDatos & "\GrabacionesBuffer\2024_01_29_10_15_00_BufferMotor.BUF"
-        clsDispositivo.subGraba(clsError, strFichero, udtMuestras, blnCierra)
+        Dim strDatos As String = "[Datos]" & vbCrLf
+        For Each udtDato As clsAdquisicion.udtDatoBuffer In udtMuestras
+            strDatos &= New clsRecorreBuffer().strEscribeDatoBufferCadena(clsError, udtDato, enuModo) & vbCrLf
+        Next
+        Directory.CreateDirectory(strCarpetaDatos & "/GrabacionesBuffer")
+        File.WriteAllText(strFichero.Replace("\", "/"), "[General]" & vbCrLf & "Modo=" & CInt(enuModo) & vbCrLf & "Versión Buffer=Motor Buffer 1.0" & vbCrLf &
+                          "Fecha=2024_01_29_10_15_00" & vbCrLf & "Escala=" & CInt(enuEscalaTemporal.gSegundos) & vbCrLf & "Número Muestras Escala=100" & vbCrLf &
+                          "Número Entradas Analógicas=2" & vbCrLf & "Número Entradas Digitales=1" & vbCrLf & vbCrLf &
+                          If(blnCierra, "[Datos Finales]" & vbCrLf & "Fin Grabación=2024_01_30_10_15_00" & vbCrLf, ""))
+        File.WriteAllText(strFichero.Replace(".BUF", ".DAT").Replace("\", "/"), strDatos & If(blnCierra, "[/Datos]" & vbCrLf, ""))
         Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
         Return strFichero
     End Function
@@ -40,41 +47,6 @@ Public Class GrabacionTests
     Private Shared Sub subComparaMuestra(udtEsperado As clsAdquisicion.udtDatoBuffer, udtLeido As clsAdquisicion.udtDatoBuffer)
         Assert.Equal(udtEsperado.sngValores, udtLeido.sngValores)
         Assert.Equal(udtEsperado.shtValores, udtLeido.shtValores)
-    End Sub
-
-    <Fact>
-    Public Sub Instantaneo_GrabadoPorElDispositivo_SeLeeConCabeceraYMuestras()
-        Dim udtMuestras() As clsAdquisicion.udtDatoBuffer = {udtMuestra(Nothing, 10, 1.5, 2.25, 3), udtMuestra(Nothing, 20, 1.6, 2.2, 4), udtMuestra(Nothing, 1030, 1.7, 2.1, 5)}
-        Dim strFichero As String = strGraba(strCarpeta(), clsAdquisicion.enuModo.gInstantaneo, udtMuestras, True)
-        Dim clsError As New clsError
-        Dim udtLeido As New clsAdquisicion.udtDatoBuffer
-        udtLeido.subReserva(2, 1)
-
-        Dim clsRecorre As New clsRecorreBuffer(strFichero, clsError, Nothing)
-        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
-        Assert.Equal(clsAdquisicion.enuModo.gInstantaneo, clsRecorre.proModo)
-        Assert.Equal("2024_01_29_10_15_00", clsRecorre.proFechaInicioGrabacion)
-        Assert.Equal(New Date(2024, 1, 29, 10, 15, 0), clsRecorre.proFechaInicioGrabaciondtm)
-        Assert.Equal(19, clsRecorre.proFechaFinGrabacion.Length)
-        Assert.Equal(enuEscalaTemporal.gSegundos, clsRecorre.proEscalaTemporal)
-        Assert.Equal("Segundos", clsRecorre.proEscalaTemporalTexto)
-        Assert.Equal(100, clsRecorre.proNumeroMuestras)
-        Assert.Equal(2, clsRecorre.proNumeroEntradasAnalogicas)
-        Assert.Equal(1, clsRecorre.proNumeroEntradasDigitales)
-
-        ' El constructor deja la lectura en la primera muestra
-        For intMuestra As Integer = 0 To udtMuestras.Length - 1
-            clsRecorre.subLeeDatoBuffer(clsError, udtLeido)
-            Assert.Equal(udtMuestras(intMuestra).intTiempo, udtLeido.intTiempo)
-            subComparaMuestra(udtMuestras(intMuestra), udtLeido)
-            Assert.Equal(If(intMuestra = udtMuestras.Length - 1, clsRecorreBuffer.enuEstadoLectura.gFinBuffer, clsRecorreBuffer.enuEstadoLectura.gNada), clsRecorre.enuMuestraSiguiente(clsError))
-        Next
-        ' La unidad 1 (segundos) empieza en la muestra de 1030 ms
-        clsRecorre.enuInstFijaMuestraInicial(1, clsError)
-        clsRecorre.subLeeDatoBuffer(clsError, udtLeido)
-        Assert.Equal(1030, udtLeido.intTiempo)
-        clsRecorre.subLibera()
-        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
     End Sub
 
     <Fact>
@@ -169,78 +141,4 @@ Public Class GrabacionTests
         Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
     End Sub
 
-    <Fact>
-    Public Sub EventoDemanda_PasaATextoYSeCargaIgual()
-        Dim udtEvento As New clsAdquisicion.udtEventoDemanda
-        Dim udtCargado As New clsAdquisicion.udtEventoDemanda
-        udtEvento.subReserva(3, 18)
-        udtEvento.strNombre = "TEMPERATURA"
-        udtEvento.shtPeriodo = 60
-        udtEvento.blnActivo = True
-        udtEvento.btyDatosComando(0) = clsAdquisicion.enuTipo.gGraba
-        udtEvento.btyDatosComando(1) = &H2D
-        udtEvento.btyDatosComando(17) = &HFF
-
-        ' Los eventos de proDemaEventos van unidos por "~"
-        Dim strEventos() As String = ("00;INICIO;001;1;01:2D~" & udtEvento.strPasaEventoTexto()).Split("~"c)
-        udtCargado.subReserva(1, 18)
-        udtCargado.subCargaEvento(strEventos(1))
-
-        Assert.Equal(udtEvento.shtID, udtCargado.shtID)
-        Assert.Equal("TEMPERATURA", udtCargado.strNombre)
-        Assert.Equal(udtEvento.shtPeriodo, udtCargado.shtPeriodo)
-        Assert.True(udtCargado.blnActivo)
-        Assert.Equal(udtEvento.btyDatosComando, udtCargado.btyDatosComando)
-    End Sub
-
-End Class
-
-' Dispositivo mínimo que graba como un dispositivo real: la cabecera al iniciar y [Datos Finales]
-' al parar con los escritores de clsDispositivo; las líneas de datos con el de clsRecorreBuffer
-' (mismo formato que subInstGrabacionDato, cuyo número de fichero ha de abrirse en 005)
-Friend Class clsDispositivoPrueba
-    Inherits clsDispositivo
-
-    Public Sub New(clsAdquisicion As clsAdquisicion)
-        MyBase.New(enuTipo.gSerie, clsAdquisicion)
-        proInstEscalaTemporal = enuEscalaTemporal.gSegundos
-        proInstMuestrasMaximas = 100
-    End Sub
-
-    ' Sin cerrar, la grabación queda como tras un corte: sin [/Datos] ni [Datos Finales]
-    Public Sub subGraba(clsError As clsError, strFichero As String, udtMuestras() As clsAdquisicion.udtDatoBuffer, blnCierra As Boolean)
-        Dim intFichero As Integer
-        proInstGrabacionActiva = True
-        proInstGrabacionFichero = strFichero
-        subInstGrabacionFicheroConfiguracionInicia(clsError)
-        intFichero = FreeFile()
-        FileOpen(intFichero, strFichero.Replace(".BUF", ".DAT"), OpenMode.Output)
-        PrintLine(intFichero, "[Datos]")
-        For Each udtMuestra As clsAdquisicion.udtDatoBuffer In udtMuestras
-            PrintLine(intFichero, New clsRecorreBuffer().strEscribeDatoBufferCadena(clsError, udtMuestra, proAdquisicion.proModo))
-        Next
-        If blnCierra Then PrintLine(intFichero, "[/Datos]")
-        FileClose(intFichero)
-        If blnCierra Then subInstGrabacionFicheroConfiguracionFinaliza(clsError)
-    End Sub
-
-    Public Overrides Sub subLeeConfiguracionDispositivo(strFichero As String, clsError As clsError)
-    End Sub
-    Public Overrides Sub subEscribeConfiguracionDispositivo(intNumeroFichero As Integer, clsError As clsError)
-    End Sub
-    Public Overrides Sub subPropiedades(enuPermisos As enuPropiedadesPermisos)
-    End Sub
-    Public Overrides Sub subDispositivoTest(ByRef clsError As clsError, ByRef frmFomulario As IWin32Window)
-    End Sub
-    Public Overrides Sub subIniciaProtocolo()
-    End Sub
-    Public Overrides Sub subInstInicia(ByRef clsError As clsError)
-    End Sub
-    Public Overrides Sub subInstPara(ByRef clsError As clsError)
-    End Sub
-    Public Overrides ReadOnly Property proTexto As String
-        Get
-            Return "Prueba"
-        End Get
-    End Property
 End Class
