@@ -40,8 +40,8 @@ Partial Public Class frmPrincipal
 
 #Region "Eventos.Adquisición.ParaVisualización"
     ''' <summary>
-    ''' This blinks the status icon on every tick while acquisition has not stopped: icon 14 in
-    ''' Espera, 15 in Retardo, then no icon on the next tick. blnVisible is Static, so it
+    ''' This blinks the status icon on every tick while acquisition has not finished: icon 14 when
+    ''' initialized, 15 when started, then no icon on the next tick. blnVisible is Static, so it
     ''' keeps its value between ticks.
     ''' </summary>
     Private Sub tmrAdquisicionDemandaTemporizadorActividad_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrAdquisicionDemandaTemporizadorActividad.Tick
@@ -50,12 +50,12 @@ Partial Public Class frmPrincipal
         ' Without the acquisition licence the icon is never changed.
         If Not gblnLicenciaAdquisicionDisponible Then Exit Sub
 
-        If _clsAdquisicion.proEstado <> enuEstado.Operativo Then
+        If _clsAdquisicion.proEstado <> enuEstado.gFinalizada Then
             If blnVisible Then
-                If (_clsAdquisicion.proEstado = enuEstado.Espera) Then
+                If (_clsAdquisicion.proEstado = enuEstado.gInicializada) Then
                     tsslAdquisicionEstado.ImageIndex = 14
                 End If
-                If (_clsAdquisicion.proEstado = enuEstado.Retardo) Then
+                If (_clsAdquisicion.proEstado = enuEstado.gIniciada) Then
                     tsslAdquisicionEstado.ImageIndex = 15
                 End If
             Else
@@ -162,7 +162,7 @@ Partial Public Class frmPrincipal
 
         tsslAdquisicionDemamandaProximoDato.Text = _dtmAdquisicionDemandaFechaInicio
         ' This loop polls until another handler, reached through DoEvents, sets the state to
-        ' Operativo (subAdqPara).
+        ' gFinalizada.
         Do
             dtmFecha = Now
             ' Only the events parsed from the string are visited.
@@ -199,7 +199,7 @@ Partial Public Class frmPrincipal
                 ' stop request arrive.
                 System.Windows.Forms.Application.DoEvents()
             Next j
-        Loop Until _clsAdquisicion.proEstado = enuEstado.Operativo
+        Loop Until _clsAdquisicion.proEstado = enuEstado.gFinalizada
 
         ' The data section is closed first. The .BUF file is then reopened in Append mode so the
         ' header written earlier is kept.

@@ -50,8 +50,6 @@ Partial Public Class frmPrincipal
       proGuardaDatos = True
 
     Else
-      ' una clave que falta deja los valores por defecto desde ella y se informa del error
-      Try
 
       proAutoIniciado = fntLeeParametroFicheroINI("Visualiza-General", "Auto Iniciado", strFicheroConfiguracion)
       proGuardaDatos = fntLeeParametroFicheroINI("Visualiza-General", "Guarda Configuración", strFicheroConfiguracion)
@@ -118,10 +116,6 @@ Partial Public Class frmPrincipal
           .shtHumedadCanal = CShort(fntLeeParametroFicheroINI("Visualiza-Jaula" & (intJaula + 1), "Humedad Canal", strFicheroConfiguracion))
         End With
       Next
-
-      Catch ex As Exception
-        clsError.subAnadeMensaje("frmPrin subVisualizaLeeArchivoConfiguracion: " & ex.Message)
-      End Try
 
       If clsError.proHayErrores = True Then
         frmError.enuMuestraError("frmPrin subVisualizaLeeArchivoConfiguracion", clsError)
