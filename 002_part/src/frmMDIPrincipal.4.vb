@@ -215,9 +215,9 @@ Partial Public Class frmMDIPrincipal
         _clsAdquisicion.subLeeConfiguracion(clsError)
         ' Los dispositivos sólo existen (se añaden arriba) con la licencia de adquisición
         If gblnLicenciaAdquisicionDisponible Then
-        If _clsAdquisicion.proLicActivoDispositivoGrabacion Then subGrabacionConfigura(clsError)
-        If _clsAdquisicion.proLicActivoDispositivoUSBDRV Then subUSBDRVConfigura(clsError)
-        If _clsAdquisicion.proLicActivoDispositivoSerie Then subSerieConfigura(clsError)
+            If _clsAdquisicion.proLicActivoDispositivoGrabacion Then subGrabacionConfigura(clsError)
+            If _clsAdquisicion.proLicActivoDispositivoUSBDRV Then subUSBDRVConfigura(clsError)
+            If _clsAdquisicion.proLicActivoDispositivoSerie Then subSerieConfigura(clsError)
         End If
 
         ''''''''''''''''''

@@ -9,9 +9,6 @@ Public Class clsError
 
     Private colMensajes As New List(Of String)
 
-    Public Sub New()
-    End Sub
-
     ' Añade un mensaje de error
     Public Overloads Sub subAnadeMensaje(ByVal strMensaje As String)
         colMensajes.Add(strMensaje)

@@ -1,5 +1,3 @@
-Imports System.Drawing
-
 Partial Public Class clsGraficoTrazo
 
     '-----------------------------------------------------------------

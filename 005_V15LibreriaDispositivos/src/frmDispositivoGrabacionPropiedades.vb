@@ -3,7 +3,6 @@
 ''' grabaciones), el modo de ejecución y el paso de la navegación manual.
 ''' </summary>
 Public Class frmDispositivoGrabacionPropiedades
-    Public Const CONST_DESCRIPTOR_FORMULARIO As String = "frmDisGraPro"
     Private Const CONST_ERR_1 As String = "frmDisGraPro-Error al mostrar las grabaciones"
 
     Private _clsAdquisicion As clsAdquisicion
