@@ -66,13 +66,6 @@ Public Class frmBusquedaHijoTexto
 
     End Sub
 
-    'Parámetros de la última búsqueda
-    Public ReadOnly Property proParametrosBusqueda() As udtParametrosBusqueda
-        Get
-            Return _udtParametrosBusqueda
-        End Get
-    End Property
-
     '-----------------------------------------------------------------
     ' Method:       subInvocaBusqueda
     ' Argumentos:   frmPropietario  ->  ventana sobre la que se muestra
