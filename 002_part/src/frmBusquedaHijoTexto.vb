@@ -11,21 +11,9 @@ Imports V15_LibClasesVB
 ' Dependencias: V15_LibClasesVB (udtParametrosBusqueda, enuInvocaBusqueda)
 '-----------------------------------------------------------------
 Public Class frmBusquedaHijoTexto
-    Inherits System.Windows.Forms.Form
 
     Private Const CONST_DESCRIPTOR_FORMULARIO As String = "frmBusHijTex"
     Private Const CONST_MEN_1 As String = CONST_DESCRIPTOR_FORMULARIO & "-Búsqueda"
-
-    Friend WithEvents lblBuscar As New Label
-    Friend WithEvents txtBuscar As New TextBox
-    Friend WithEvents lblReemplazar As New Label
-    Friend WithEvents txtReemplazar As New TextBox
-    Friend WithEvents chkMayusculas As New CheckBox
-    Friend WithEvents chkPalabraCompleta As New CheckBox
-    Friend WithEvents cmdBuscarSiguiente As New Button
-    Friend WithEvents cmdReemplazar As New Button
-    Friend WithEvents cmdReemplazarTodo As New Button
-    Friend WithEvents cmdCerrar As New Button
 
     ' Parámetros de la última búsqueda
     Private _udtParametrosBusqueda As udtParametrosBusqueda
@@ -35,34 +23,7 @@ Public Class frmBusquedaHijoTexto
     Public Sub New()
         MyBase.New()
 
-        Me.FormBorderStyle = FormBorderStyle.FixedToolWindow
-        Me.ShowInTaskbar = False
-        Me.StartPosition = FormStartPosition.CenterParent
-        Me.ClientSize = New Size(420, 125)
-
-        lblBuscar.Text = "&Buscar:"
-        lblBuscar.SetBounds(10, 12, 80, 20)
-        txtBuscar.SetBounds(90, 10, 220, 20)
-        lblReemplazar.Text = "&Reemplazar por:"
-        lblReemplazar.SetBounds(10, 40, 80, 20)
-        txtReemplazar.SetBounds(90, 38, 220, 20)
-        chkMayusculas.Text = "&Mayúsculas/minúsculas"
-        chkMayusculas.SetBounds(10, 68, 200, 20)
-        chkPalabraCompleta.Text = "&Palabra completa"
-        chkPalabraCompleta.SetBounds(10, 92, 200, 20)
-        cmdBuscarSiguiente.Text = "Buscar &siguiente"
-        cmdBuscarSiguiente.SetBounds(320, 8, 95, 24)
-        cmdReemplazar.Text = "R&eemplazar"
-        cmdReemplazar.SetBounds(320, 36, 95, 24)
-        cmdReemplazarTodo.Text = "Reemplazar &todo"
-        cmdReemplazarTodo.SetBounds(320, 64, 95, 24)
-        cmdCerrar.Text = "&Cerrar"
-        cmdCerrar.SetBounds(320, 92, 95, 24)
-
-        Me.Controls.AddRange(New Control() {lblBuscar, txtBuscar, lblReemplazar, txtReemplazar, chkMayusculas, chkPalabraCompleta, _
-                                            cmdBuscarSiguiente, cmdReemplazar, cmdReemplazarTodo, cmdCerrar})
-        Me.AcceptButton = cmdBuscarSiguiente
-        Me.CancelButton = cmdCerrar
+        InitializeComponent()
 
     End Sub
 

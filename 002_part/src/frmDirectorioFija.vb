@@ -7,41 +7,13 @@
 ' Dependencias: No
 '-----------------------------------------------------------------
 Public Class frmDirectorioFija
-    Inherits System.Windows.Forms.Form
 
     Private Const CONST_DIRECTORIO_PADRE As String = ".."
-
-    Friend WithEvents lblDirectorio As New Label
-    Friend WithEvents txtDirectorio As New TextBox
-    Friend WithEvents lstDirectorios As New ListBox
-    Friend WithEvents cmdAceptar As New Button
-    Friend WithEvents cmdCancelar As New Button
 
     Public Sub New()
         MyBase.New()
 
-        Me.Text = "Selección de Directorio"
-        Me.FormBorderStyle = FormBorderStyle.FixedDialog
-        Me.MaximizeBox = False
-        Me.MinimizeBox = False
-        Me.ShowInTaskbar = False
-        Me.StartPosition = FormStartPosition.CenterParent
-        Me.ClientSize = New Size(400, 320)
-
-        lblDirectorio.Text = "Directorio:"
-        lblDirectorio.SetBounds(10, 12, 70, 20)
-        txtDirectorio.SetBounds(80, 10, 310, 20)
-        lstDirectorios.SetBounds(10, 40, 380, 235)
-        cmdAceptar.Text = "&Aceptar"
-        cmdAceptar.DialogResult = DialogResult.OK
-        cmdAceptar.SetBounds(230, 285, 75, 25)
-        cmdCancelar.Text = "&Cancelar"
-        cmdCancelar.DialogResult = DialogResult.Cancel
-        cmdCancelar.SetBounds(315, 285, 75, 25)
-
-        Me.Controls.AddRange(New Control() {lblDirectorio, txtDirectorio, lstDirectorios, cmdAceptar, cmdCancelar})
-        Me.AcceptButton = cmdAceptar
-        Me.CancelButton = cmdCancelar
+        InitializeComponent()
 
     End Sub
 
