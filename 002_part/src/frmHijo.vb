@@ -56,8 +56,8 @@ Public MustInherit Class frmHijo
     '-----------------------------------------------------------------
     ' Partes comunes de los documentos (frmHijoDatos, frmHijoTexto,
     ' frmHijoGraficosEstaticos, frmHijoAdquisicion): distribución de los
-    ' gráficos, nombre y título, menús que se funden con los de la ventana
-    ' principal, barra en la barra de frmMDIPrincipal y guardado.
+    ' gráficos, nombre y título, barra en la barra de frmMDIPrincipal y
+    ' guardado.
     '-----------------------------------------------------------------
 
     ''' <summary>
@@ -76,27 +76,6 @@ Public MustInherit Class frmHijo
         proNombreFichero = strNombreFichero
         proUbicacionFichero = strUbicacion
         Me.Text = proNombreFichero
-    End Sub
-
-    ' El elemento se inserta en la posición intPosicion del menú de la ventana principal
-    Protected Shared Sub subMenuFusiona(ByVal tsiElemento As ToolStripItem, ByVal intPosicion As Integer)
-        tsiElemento.MergeAction = MergeAction.Insert
-        tsiElemento.MergeIndex = intPosicion
-    End Sub
-
-    ' Menú Archivo: se funde con el de la ventana principal (posiciones 3 a 7)
-    Protected Shared Sub subMenuArchivoFusiona(ByVal mnuArchivo As ToolStripMenuItem, ByVal mnuArcCerrar As ToolStripMenuItem, _
-                                               ByVal tssArcGuion01 As ToolStripSeparator, ByVal mnuArcGuardar As ToolStripMenuItem, _
-                                               ByVal mnuArcGuardarComo As ToolStripMenuItem, ByVal tssArcGuion02 As ToolStripSeparator)
-        mnuArchivo.MergeAction = MergeAction.MatchOnly
-        mnuArchivo.MergeIndex = 0
-        subMenuFusiona(mnuArcCerrar, 3)
-        subMenuFusiona(tssArcGuion01, 4)
-        subMenuFusiona(mnuArcGuardar, 5)
-        subMenuFusiona(mnuArcGuardarComo, 6)
-        subMenuFusiona(tssArcGuion02, 7)
-        mnuArcGuardar.ShortcutKeys = Keys.Control Or Keys.S
-        mnuArchivo.DropDownItems.AddRange(New ToolStripItem() {mnuArcCerrar, tssArcGuion01, mnuArcGuardar, mnuArcGuardarComo, tssArcGuion02})
     End Sub
 
     ' La barra del documento se coloca a la derecha del primer control de la barra principal

@@ -13,7 +13,6 @@ Imports V15_LibClasesVB.clsImagenes
 ' Dependencias: frmHijo, AxTTF160.AxF1Book, frmMDIPrincipal
 '-----------------------------------------------------------------
 Public Class frmHijoDatos
-    Inherits frmHijo
 
 #Region "Constantes y enumeraciones"
 
@@ -30,25 +29,6 @@ Public Class frmHijoDatos
     Public Enum enuTipoLibroResultadosNeuronas
         enuHistoria = CONST_TIPO_VTS
     End Enum
-
-#End Region
-
-#Region "Controles"
-
-    Friend WithEvents AxF1Book As AxTTF160.AxF1Book
-    Friend WithEvents dlgGrabaFormulario As SaveFileDialog
-    Friend WithEvents mnuPrincipal As MenuStrip
-    Friend WithEvents mnuArchivo As ToolStripMenuItem
-    Friend WithEvents mnuArcCerrar As ToolStripMenuItem
-    Friend WithEvents tssArcGuion01 As ToolStripSeparator
-    Friend WithEvents mnuArcGuardar As ToolStripMenuItem
-    Friend WithEvents mnuArcGuardarComo As ToolStripMenuItem
-    Friend WithEvents tssArcGuion02 As ToolStripSeparator
-    Friend WithEvents mnuHerramientas As ToolStripMenuItem
-    Friend WithEvents mnuHerLineasRejilla As ToolStripMenuItem
-    Friend WithEvents mnuHerCabeceras As ToolStripMenuItem
-    Friend WithEvents tsBarraHerramientas As ToolStrip
-    Friend WithEvents cmdtsbGuardar As ToolStripButton
 
 #End Region
 
@@ -70,65 +50,6 @@ Public Class frmHijoDatos
         InitializeComponent()
 
         subInvocacionDespuesConstructor(strNombreFichero, strUbicacion, intTipoFichero, blnAbrir, clsError)
-
-    End Sub
-
-    Private Sub InitializeComponent()
-
-        AxF1Book = New AxTTF160.AxF1Book
-        dlgGrabaFormulario = New SaveFileDialog
-        mnuPrincipal = New MenuStrip
-        mnuArchivo = New ToolStripMenuItem("&Archivo")
-        mnuArcCerrar = New ToolStripMenuItem("&Cerrar")
-        tssArcGuion01 = New ToolStripSeparator
-        mnuArcGuardar = New ToolStripMenuItem("&Guardar")
-        mnuArcGuardarComo = New ToolStripMenuItem("G&uardar Como ...")
-        tssArcGuion02 = New ToolStripSeparator
-        mnuHerramientas = New ToolStripMenuItem("&Herramientas")
-        mnuHerLineasRejilla = New ToolStripMenuItem("&Líneas de la hoja")
-        mnuHerCabeceras = New ToolStripMenuItem("&Cabeceras de filas y columnas")
-        tsBarraHerramientas = New ToolStrip
-        cmdtsbGuardar = New ToolStripButton
-
-        CType(AxF1Book, System.ComponentModel.ISupportInitialize).BeginInit()
-        mnuPrincipal.SuspendLayout()
-        Me.SuspendLayout()
-
-        ' Menú Archivo: se funde con el de la ventana principal (frmHijo)
-        subMenuArchivoFusiona(mnuArchivo, mnuArcCerrar, tssArcGuion01, mnuArcGuardar, mnuArcGuardarComo, tssArcGuion02)
-
-        ' Menú Herramientas: presentación de la hoja
-        mnuHerramientas.MergeAction = MergeAction.MatchOnly
-        mnuHerramientas.MergeIndex = 3
-        subMenuFusiona(mnuHerLineasRejilla, 0)
-        subMenuFusiona(mnuHerCabeceras, 1)
-        mnuHerLineasRejilla.Checked = True
-        mnuHerCabeceras.Checked = True
-        mnuHerramientas.DropDownItems.AddRange(New ToolStripItem() {mnuHerLineasRejilla, mnuHerCabeceras})
-
-        mnuPrincipal.Items.AddRange(New ToolStripItem() {mnuArchivo, mnuHerramientas})
-        mnuPrincipal.Name = "mnuPrincipal"
-        mnuPrincipal.Visible = False
-
-        ' Barra de herramientas (se coloca en la de la ventana principal)
-        tsBarraHerramientas.Dock = DockStyle.None
-        tsBarraHerramientas.Name = "tsBarraHerramientas"
-        tsBarraHerramientas.Items.Add(cmdtsbGuardar)
-        cmdtsbGuardar.ToolTipText = "Guardar"
-
-        ' Hoja de cálculo
-        AxF1Book.Dock = DockStyle.Fill
-        AxF1Book.Name = "AxF1Book"
-
-        Me.Controls.Add(AxF1Book)
-        Me.Controls.Add(mnuPrincipal)
-        Me.MainMenuStrip = mnuPrincipal
-        Me.ClientSize = New Size(640, 420)
-
-        CType(AxF1Book, System.ComponentModel.ISupportInitialize).EndInit()
-        mnuPrincipal.ResumeLayout(False)
-        Me.ResumeLayout(False)
-        Me.PerformLayout()
 
     End Sub
 

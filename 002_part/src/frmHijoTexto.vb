@@ -12,7 +12,6 @@ Imports V15_LibClasesVB.clsImagenes
 ' Dependencias: frmHijo, frmBusquedaHijoTexto, frmMDIPrincipal
 '-----------------------------------------------------------------
 Public Class frmHijoTexto
-    Inherits frmHijo
 
 #Region "Constantes"
 
@@ -20,39 +19,6 @@ Public Class frmHijoTexto
     Private Const CONST_ERR_1 As String = CONST_DESCRIPTOR_FORMULARIO & "-Error al guardar el documento"
     Public Const CONST_EXTENSION As String = ".txt"
     Public Const CONST_FILTRO_NUEVO As String = "Archivo de Texto (*.txt)|*.txt"
-
-#End Region
-
-#Region "Controles"
-
-    Friend WithEvents rtbTexto As RichTextBox
-    Friend WithEvents dlgGrabaFormulario As SaveFileDialog
-    Friend WithEvents mnuPrincipal As MenuStrip
-    Friend WithEvents mnuArchivo As ToolStripMenuItem
-    Friend WithEvents mnuArcCerrar As ToolStripMenuItem
-    Friend WithEvents tssArcGuion01 As ToolStripSeparator
-    Friend WithEvents mnuArcGuardar As ToolStripMenuItem
-    Friend WithEvents mnuArcGuardarComo As ToolStripMenuItem
-    Friend WithEvents tssArcGuion02 As ToolStripSeparator
-    Friend WithEvents mnuEdicion As ToolStripMenuItem
-    Friend WithEvents mnuEdiDeshacer As ToolStripMenuItem
-    Friend WithEvents tssEdiGuion01 As ToolStripSeparator
-    Friend WithEvents mnuEdiCortar As ToolStripMenuItem
-    Friend WithEvents mnuEdiCopiar As ToolStripMenuItem
-    Friend WithEvents mnuEdiPegar As ToolStripMenuItem
-    Friend WithEvents tssEdiGuion02 As ToolStripSeparator
-    Friend WithEvents mnuEdiBuscar As ToolStripMenuItem
-    Friend WithEvents mnuEdiBuscarSiguiente As ToolStripMenuItem
-    Friend WithEvents mnuEdiReemplazar As ToolStripMenuItem
-    Friend WithEvents tsBarraHerramientas As ToolStrip
-    Friend WithEvents cmdtsbGuardar As ToolStripButton
-    Friend WithEvents cmdtssGuion01 As ToolStripSeparator
-    Friend WithEvents cmdtsbCortar As ToolStripButton
-    Friend WithEvents cmdtsbCopiar As ToolStripButton
-    Friend WithEvents cmdtsbPegar As ToolStripButton
-    Friend WithEvents cmdtsbDeshacer As ToolStripButton
-    Friend WithEvents cmdtssGuion02 As ToolStripSeparator
-    Friend WithEvents cmdtsbBuscar As ToolStripButton
 
 #End Region
 
@@ -75,91 +41,6 @@ Public Class frmHijoTexto
         InitializeComponent()
 
         subInvocacionDespuesConstructor(strNombreFichero, strUbicacion, blnAbrir, clsError)
-
-    End Sub
-
-    Private Sub InitializeComponent()
-
-        rtbTexto = New RichTextBox
-        dlgGrabaFormulario = New SaveFileDialog
-        mnuPrincipal = New MenuStrip
-        mnuArchivo = New ToolStripMenuItem("&Archivo")
-        mnuArcCerrar = New ToolStripMenuItem("&Cerrar")
-        tssArcGuion01 = New ToolStripSeparator
-        mnuArcGuardar = New ToolStripMenuItem("&Guardar")
-        mnuArcGuardarComo = New ToolStripMenuItem("G&uardar Como ...")
-        tssArcGuion02 = New ToolStripSeparator
-        mnuEdicion = New ToolStripMenuItem("&Edición")
-        mnuEdiDeshacer = New ToolStripMenuItem("&Deshacer")
-        tssEdiGuion01 = New ToolStripSeparator
-        mnuEdiCortar = New ToolStripMenuItem("Cor&tar")
-        mnuEdiCopiar = New ToolStripMenuItem("&Copiar")
-        mnuEdiPegar = New ToolStripMenuItem("&Pegar")
-        tssEdiGuion02 = New ToolStripSeparator
-        mnuEdiBuscar = New ToolStripMenuItem("&Buscar ...")
-        mnuEdiBuscarSiguiente = New ToolStripMenuItem("Buscar &Siguiente")
-        mnuEdiReemplazar = New ToolStripMenuItem("&Reemplazar ...")
-        tsBarraHerramientas = New ToolStrip
-        cmdtsbGuardar = New ToolStripButton
-        cmdtssGuion01 = New ToolStripSeparator
-        cmdtsbCortar = New ToolStripButton
-        cmdtsbCopiar = New ToolStripButton
-        cmdtsbPegar = New ToolStripButton
-        cmdtsbDeshacer = New ToolStripButton
-        cmdtssGuion02 = New ToolStripSeparator
-        cmdtsbBuscar = New ToolStripButton
-
-        mnuPrincipal.SuspendLayout()
-        tsBarraHerramientas.SuspendLayout()
-        Me.SuspendLayout()
-
-        ' Menú Archivo: se funde con el de la ventana principal (frmHijo)
-        subMenuArchivoFusiona(mnuArchivo, mnuArcCerrar, tssArcGuion01, mnuArcGuardar, mnuArcGuardarComo, tssArcGuion02)
-
-        ' Menú Edición: se inserta tras Archivo
-        mnuEdicion.MergeAction = MergeAction.Insert
-        mnuEdicion.MergeIndex = 1
-        mnuEdiDeshacer.ShortcutKeys = Keys.Control Or Keys.Z
-        mnuEdiCortar.ShortcutKeys = Keys.Control Or Keys.X
-        mnuEdiCopiar.ShortcutKeys = Keys.Control Or Keys.C
-        mnuEdiPegar.ShortcutKeys = Keys.Control Or Keys.V
-        mnuEdiBuscar.ShortcutKeys = Keys.Control Or Keys.F
-        mnuEdiBuscarSiguiente.ShortcutKeys = Keys.F3
-        mnuEdiReemplazar.ShortcutKeys = Keys.Control Or Keys.H
-        mnuEdicion.DropDownItems.AddRange(New ToolStripItem() {mnuEdiDeshacer, tssEdiGuion01, mnuEdiCortar, mnuEdiCopiar, mnuEdiPegar, tssEdiGuion02, mnuEdiBuscar, mnuEdiBuscarSiguiente, mnuEdiReemplazar})
-
-        mnuPrincipal.Items.AddRange(New ToolStripItem() {mnuArchivo, mnuEdicion})
-        mnuPrincipal.Name = "mnuPrincipal"
-        mnuPrincipal.Visible = False
-
-        ' Barra de herramientas (se coloca en la de la ventana principal)
-        tsBarraHerramientas.Dock = DockStyle.None
-        tsBarraHerramientas.Name = "tsBarraHerramientas"
-        tsBarraHerramientas.Items.AddRange(New ToolStripItem() {cmdtsbGuardar, cmdtssGuion01, cmdtsbCortar, cmdtsbCopiar, cmdtsbPegar, cmdtsbDeshacer, cmdtssGuion02, cmdtsbBuscar})
-        cmdtsbGuardar.ToolTipText = "Guardar"
-        cmdtsbCortar.ToolTipText = "Cortar"
-        cmdtsbCopiar.ToolTipText = "Copiar"
-        cmdtsbPegar.ToolTipText = "Pegar"
-        cmdtsbDeshacer.ToolTipText = "Deshacer"
-        cmdtsbBuscar.ToolTipText = "Buscar"
-
-        ' Texto
-        rtbTexto.Dock = DockStyle.Fill
-        rtbTexto.AcceptsTab = True
-        rtbTexto.DetectUrls = False
-        rtbTexto.WordWrap = False
-        rtbTexto.Font = New Font("Courier New", 10)
-
-        Me.Controls.Add(rtbTexto)
-        Me.Controls.Add(tsBarraHerramientas)
-        Me.Controls.Add(mnuPrincipal)
-        Me.MainMenuStrip = mnuPrincipal
-        Me.ClientSize = New Size(640, 420)
-
-        mnuPrincipal.ResumeLayout(False)
-        tsBarraHerramientas.ResumeLayout(False)
-        Me.ResumeLayout(False)
-        Me.PerformLayout()
 
     End Sub
 
