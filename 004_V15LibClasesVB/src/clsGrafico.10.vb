@@ -95,7 +95,7 @@ TerminaImprimeDocumento:
 
             ' Each trace repaints its stored strokes; traces are drawn in index order, so a later
             ' trace covers an earlier one where they overlap.
-            _clsTrazo(shtContTrazos).subPintadoTrazasRepinta(objError, e.Graphics)
+            If _clsTrazo(shtContTrazos).proVisible Then _clsTrazo(shtContTrazos).subPintadoTrazasRepinta(objError, e.Graphics)
 
         Next shtContTrazos
 
