@@ -184,9 +184,9 @@ Partial Public Class frmPrincipal
             .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = clrMarco
             .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuEscalaTipo.gFechaCorta
 
-            ' The time axis starts at midnight of the day of the call. Each later call moves the
-            ' start to the current date.
-            .proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX, 0) = Now.Date
+            ' El eje de tiempo empieza a medianoche del día en que se crea el gráfico (aún sin trazos);
+            ' al cambiar el estilo se conserva el inicio que fijó la adquisición o la reproducción.
+            If .proTrazoNumero = 0 Then .proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX, 0) = Now.Date
             .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesX, 0) = _shtVisualizaSenalesNumeroUnidades
 
             'Eje Y (Temperatura - Principal)
