@@ -230,6 +230,7 @@ Public Class clsGraficoPagina
         ' print.
         _pdImprimeDocumento.DefaultPageSettings = _psImprimePropiedadesPagina
         Try
+            _pdImprimeDocumento.PrintController = New System.Drawing.Printing.StandardPrintController 'la vista preliminar de Mono deja la suya
             _pdImprimeDocumento.Print()
         Catch errError As Exception
             clsError.subAnadeMensaje(CONST_DESCRIPTOR_FORMULARIO & " subImprime:" + errError.Message)
@@ -250,6 +251,7 @@ Public Class clsGraficoPagina
             If dlgDialogoImpresora.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' The printer picked in the dialog is copied to the document before printing.
                 _pdImprimeDocumento.PrinterSettings = dlgDialogoImpresora.PrinterSettings
+                _pdImprimeDocumento.PrintController = New System.Drawing.Printing.StandardPrintController
                 _pdImprimeDocumento.Print()
             End If
             dlgDialogoImpresora.Dispose()
@@ -277,6 +279,7 @@ Public Class clsGraficoPagina
             'Lanzamos el control de Vista Preliminar
             dlgVistaPreliminar.Document = _pdImprimeDocumento
             dlgVistaPreliminar.Document.DefaultPageSettings = _psImprimePropiedadesPagina
+            dlgVistaPreliminar.Document.PrintController = Nothing 'cada vista preliminar pone su controlador
 
             ' Showing the preview runs the document, so PrintPage fires here as well as in the
             ' print methods.
