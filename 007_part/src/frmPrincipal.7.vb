@@ -527,9 +527,9 @@ Partial Public Class frmPrincipal
             _clsAdquisicion.proDispositivoGrabacion.subInstProximoDato(clsError)
             '
             Dim udtDatoBuffer As clsAdquisicion.udtDatoBuffer = _clsAdquisicion.proDispositivoGrabacion.proDatoBuffer
-            ' Samples are read in file order. The first one dated after the frame end stops the
-            ' loop and is not drawn.
-            If udtDatoBuffer.dtmFecha > _dtmGrabacionDemaManualMarcoFinal Then Exit Do
+            ' Samples are read in file order. The first one dated at or after the frame end stops
+            ' the loop and is not drawn (the chart would scroll on it, as clsGrafico does at >=).
+            If udtDatoBuffer.dtmFecha >= _dtmGrabacionDemaManualMarcoFinal Then Exit Do
             '
             subGrabacionDemaVisualiza(clsError, _clsAdquisicion.proDispositivoGrabacion.proDatoBuffer)
             ' The loop stops on a drawing error, so the same error is not repeated for every
