@@ -497,6 +497,8 @@ Partial Public Class frmPrincipal
 
         ' deshabilita la Grabación
         Me.tmrAdquisicionDemandaTemporizadorActividad.Stop()
+        ' el dispositivo de grabación suelta el fichero .DAT de la reproducción
+        _clsAdquisicion.proDispositivoGrabacion.subInstPara(clsError)
 
         ' pararda DemandaTareas
         If Me.tmrAdquisicionDemandaActivaTareas.Enabled Then
