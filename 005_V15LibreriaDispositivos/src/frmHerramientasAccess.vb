@@ -556,6 +556,7 @@ Public Class frmHerramientasAccess
 
             ' Splits at the last backslash: the folder becomes the data directory, the rest the
             ' file name.
+            dgFichero.FileName = dgFichero.FileName.Replace("/", "\") 'Mono da "/" (o mezcla "\" y "/"): se separan con "\" como en el resto
             _clsHerramientasFicheroDatos.proDirectorioDatos = dgFichero.FileName.Substring(0, dgFichero.FileName.LastIndexOf("\"))
 
             ' Every ".mdb" is removed and the match is case-sensitive.

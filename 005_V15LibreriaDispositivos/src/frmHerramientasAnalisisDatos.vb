@@ -204,6 +204,7 @@ Public Class frmHerramientasAnalisisDatos
                     ' FileName is a full path, so it is split at the last backslash into a
                     ' directory without a trailing separator and a bare name, e.g.
                     ' "C:\Datos\G1.BUF" gives "C:\Datos" and "G1.BUF".
+                    .FileName = .FileName.Replace("/", "\") 'Mono da "/" (o mezcla "\" y "/"): se separan con "\" como en el resto
                     _clsHerramientasFicheroDatos.proDirectorioDatos = .FileName.Substring(0, .FileName.LastIndexOf("\"))
                     _clsHerramientasFicheroDatos.proFichero = .FileName.Substring(.FileName.LastIndexOf("\") + 1)
                     Me.txtFicheroDatos.Text = _clsHerramientasFicheroDatos.proFichero
