@@ -105,7 +105,6 @@ Partial Class frmDemaPropiedadesEventos
         '
         'cmdAceptar
         '
-        Me.cmdAceptar.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.cmdAceptar.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmdAceptar.Location = New System.Drawing.Point(412, 136)
         Me.cmdAceptar.Name = "cmdAceptar"

@@ -3,7 +3,6 @@
 ''' USB-DRV. El Id no se edita; los datos del comando se editan en hexadecimal separados por ":".
 ''' </summary>
 Public Class frmDemaPropiedadesEventos
-    Public Const CONST_DESCRIPTOR_FORMULARIO As String = "frmDemProEve"
     Private Const CONST_ERR_1 As String = "frmDemProEve-Datos del comando no válidos"
 
     Private _shtIdEvento As Int16
@@ -42,13 +41,13 @@ Public Class frmDemaPropiedadesEventos
             clsError.subAnadeMensaje(ex)
             Dim frmError As New V15_LibClasesVB.frmError
             frmError.enuMuestraError(CONST_ERR_1, clsError)
-            Me.DialogResult = Windows.Forms.DialogResult.None
             Exit Sub
         End Try
         ' Se conserva el número de datos del evento
         For intIndice = 0 To Math.Min(btyDatos.Length, _btyDatos.Length) - 1
             _btyDatos(intIndice) = btyDatos(intIndice)
         Next
+        Me.DialogResult = Windows.Forms.DialogResult.OK 'no en el botón: Mono cierra el diálogo antes del Click
     End Sub
 
     Public Property proIdEvento() As Int16
