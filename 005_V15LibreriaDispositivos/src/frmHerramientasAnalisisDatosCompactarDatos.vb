@@ -146,6 +146,7 @@ Public Class frmHerramientasAnalisisDatosCompactarDatos
         Dim dtmSiguienteMuestra, dtmPeriodoMuestra, dtmFinEscritura As DateTime
 
         Dim intFicheroDatos As Integer
+        Dim blnSalidaAbierta As Boolean 'fichero de salida abierto
 
         Dim strFichero As String
 
@@ -230,6 +231,7 @@ Public Class frmHerramientasAnalisisDatosCompactarDatos
                 intFicheroDatos = FreeFile()
                 ' OpenMode.Output creates the file or truncates an existing one.
                 FileOpen(intFicheroDatos, _clsHerramientasFicheroDatos.proDirectorioDatos & "\" & txtSalidaFichero.Text & ".DAT", OpenMode.Output)
+                blnSalidaAbierta = True
                 PrintLine(intFicheroDatos, "[Datos]")
 
 
@@ -336,12 +338,13 @@ Public Class frmHerramientasAnalisisDatosCompactarDatos
 
             Catch ex As Exception
                 clsError.subAnadeMensaje(ex)
+                clsRecorreBufferEntrada.subLibera() 'el lector se suelta también tras un error
             End Try
 
             ' This also runs after a caught error, so the output file is closed before the error
             ' path below tries to delete it.
-            PrintLine(intFicheroDatos, "[/Datos]")
-            FileClose(intFicheroDatos)
+            If blnSalidaAbierta Then PrintLine(intFicheroDatos, "[/Datos]")
+            If blnSalidaAbierta Then FileClose(intFicheroDatos)
 
             'Salir.
             '-------
