@@ -123,9 +123,16 @@ Public Class AdquisicionTests
     Public Sub ReproducirLaGrabacionDibujaLosMismosPuntosYDelanteAvanzaUnDia()
         Dim frm As frmPrincipal = H.frmArranca(False)
         Try
+            ' copia de la grabación con una muestra más a las 00:00 del final del marco de 5 días
+            Dim strCopia As String = Path.ChangeExtension(_clsAdq.strGrabacion, Nothing) & "_0000"
+            File.Copy(_clsAdq.strGrabacion, strCopia & ".BUF", True)
+            Dim lstDatos As List(Of String) = File.ReadAllLines(Path.ChangeExtension(_clsAdq.strGrabacion, ".DAT")).ToList()
+            Dim strUltima As String = lstDatos(lstDatos.Count - 2)
+            lstDatos.Insert(lstDatos.Count - 1, AdquisicionSerie.strSegundo(_clsAdq.Puntos("Senales00")(0).Key.Date.AddDays(5)) & strUltima.Substring(strUltima.IndexOf(";"c)))
+            File.WriteAllText(strCopia & ".DAT", String.Join(vbCrLf, lstDatos) & vbCrLf)
             Dim clsGrabacion As clsDispositivoGrabacion = DirectCast(H.objMiembro(H.objMiembro(frm, "_clsAdquisicion"), "proDispositivoGrabacion"), clsDispositivoGrabacion)
             ' la ruta como la da la ventana de grabaciones: ubicación \ nombre
-            clsGrabacion.proFicheroDatos = gstrDirectorioDatos & "\GrabacionesBuffer\" & Path.GetFileName(_clsAdq.strGrabacion)
+            clsGrabacion.proFicheroDatos = gstrDirectorioDatos & "\GrabacionesBuffer\" & Path.GetFileName(strCopia) & ".BUF"
             H.subPulsa(frm, "mnuAdqDispositivoGrabacion")
             H.subPulsa(frm, "mnuAdqInicia")
             For Each strPagina As String In {"Contadores", "Senales"}
@@ -142,7 +149,8 @@ Public Class AdquisicionTests
             Dim dtmInicio As Date = clsContadores.proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX, 0)
             H.subPulsa(frm, "cmdtbNavDelante")
             Assert.Equal(dtmInicio.AddDays(1), clsContadores.proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX, 0))
-            Assert.Equal(0, CInt(clsContadores.proTrazoMuestras(0)))
+            ' en el marco siguiente sólo está la muestra de las 00:00
+            Assert.Equal(1, CInt(clsContadores.proTrazoMuestras(0)))
         Finally
             frm.Dispose()
         End Try

@@ -108,11 +108,29 @@ Public Class HamsterTests
     Public Sub ContadorComidaApagadoSeOcultaEnAmbosGraficos()
         Dim frm As frmPrincipal = frmArranca(True)
         Try
+            Dim udtDato As New V15_LibreriaDispositivos.clsAdquisicion.udtDatoBuffer
+            udtDato.subReserva(6, 6)
+            udtDato.dtmFecha = Now.Date.AddHours(12)
+            udtDato.shtValores(0) = 42
+            subLlama(frm, "subGrabacionDemaVisualiza", New clsError, udtDato)
             subPulsa(frm, "cmdtbVisualizaComida")
             For Each clsG As clsGrafico In clsGraficos(frm, "Contadores")
                 Assert.False(clsG.proTrazoVisible(0))
                 Assert.True(clsG.proTrazoVisible(1))
             Next
+            ' el siguiente repintado (pestaña, cursor) no vuelve a pintar el punto oculto
+            Dim clsG0 As clsGrafico = clsGraficos(frm, "Contadores")(0)
+            Dim picSuperficie As Control = DirectCast(objMiembro(clsG0, "_imgSuperficieGrafico"), Control)
+            Using bmp As New Bitmap(picSuperficie.Width, picSuperficie.Height)
+                picSuperficie.DrawToBitmap(bmp, New Rectangle(Point.Empty, bmp.Size))
+                Dim intPuntos As Integer = 0
+                For x As Integer = 0 To bmp.Width - 1
+                    For y As Integer = 0 To bmp.Height - 1
+                        If bmp.GetPixel(x, y).ToArgb() = clsG0.proTrazoColor(0).ToArgb() Then intPuntos += 1
+                    Next
+                Next
+                Assert.Equal(0, intPuntos)
+            End Using
         Finally
             frm.Dispose()
         End Try
@@ -179,10 +197,18 @@ Public Class HamsterTests
     End Sub
 
     <Fact>
-    Public Sub ImprimirLaPaginaDeSenalesLlegaALaImpresoraPDF()
-        Dim intAntes As Integer = intTrabajosPDF()
+    Public Sub ImprimirTrasLaVistaPreliminarLlegaALaImpresoraPDF()
         Dim frm As frmPrincipal = frmArranca(True)
+        Dim intAntes As Integer
         Try
+            subAtiende(Of frmPaginaGrupoImpresion)(
+                Sub(f)
+                    f.proPaginaSeleccionada = 1
+                    subAtiende(Of PrintPreviewDialog)(Sub(p) p.Close())
+                    subPulsa(f, "cmdAceptar")
+                End Sub)
+            subPulsa(frm, "mnuArcPresentacionPreliminar")
+            intAntes = intTrabajosPDF()
             subAtiende(Of frmPaginaGrupoImpresion)(
                 Sub(f)
                     f.proPaginaSeleccionada = 1
