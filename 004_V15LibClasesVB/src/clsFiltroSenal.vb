@@ -19,8 +19,6 @@ Public Class clsFiltroSenal
 
 #Region "Constantes y tipos"
 
-    Public Const CONST_DESCRIPTOR_FORMULARIO As String = "clsFilSen"
-
     ''' <summary>
     ''' Modo del motor de filtrado: gActivo filtra, gInactivo devuelve la entrada sin cambios.
     ''' </summary>
@@ -117,7 +115,7 @@ Public Class clsFiltroSenal
         strTexto = proTextoFiltro() & vbCrLf & _
                    "Frecuencia de muestreo: " & dblFrecuenciaMuestreo().ToString("0.######") & " Hz" & vbCrLf & _
                    "Muestras por unidad de tiempo: " & _shtMuestrasMaximas.ToString & " (" & _enuEscalaTemporal.ToString & ")"
-        If Not (_clsEtapas(0).blnActiva And _clsEtapas(1).blnActiva) Then
+        If Not (_clsEtapas(0).blnActiva And (_clsEtapas(1).blnActiva Or _enuFiltro = enuFiltros.gRechazoBanda50Hz)) Then   ' el rechazo de banda no usa la etapa 2
             strTexto &= vbCrLf & "Aviso: alguna etapa supera la mitad de la frecuencia de muestreo y no filtra"
         End If
         If _enuModo = enuModo.gInactivo Then strTexto &= vbCrLf & "Filtro inactivo"

@@ -252,7 +252,7 @@ Public Class frmGeneradorFuncionesLinealPropiedades
         Handles cntt0.evtTextChanged, cntt1.evtTextChanged, cntt2.evtTextChanged, cntt3.evtTextChanged, cntt4.evtTextChanged, _
                 cntA0.evtTextChanged, cntA1.evtTextChanged, cntPeriodoCiclico.evtTextChanged, cbCiclico.CheckedChanged
 
-        Dim cntControl As V10_LibControlesVB.cntTexto = TryCast(sender, V10_LibControlesVB.cntTexto)
+        Dim cntControl As V10_LibControlesVB.cntTexto = TryCast(CType(sender, Control).Parent, V10_LibControlesVB.cntTexto)   ' cntTexto lanza el evento con su caja de texto
 
         If cntControl IsNot Nothing AndAlso cntControl.proCajaTexto <> "" AndAlso cntControl.proCajaTexto <> "-" AndAlso Not IsNumeric(cntControl.proCajaTexto) Then
             cntControl.Undo()

@@ -91,7 +91,7 @@ Public Class frmPaginaGrupoPropiedades
 
         cboGrafico.Items.Clear()
 
-        For i = 0 To _clsPaginaGrupo.proGraficosNumeroPaginaImpresa - 1
+        For i = 0 To _clsPaginaGrupo.proPaginasNumero - 1
             ' Each entry starts with the chart index as two digits in brackets, as in "[03]
             ' Title". The Pagina button reads characters 1-2 back as the index, so this format and
             ' that parsing must change together.
