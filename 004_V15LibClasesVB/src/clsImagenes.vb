@@ -505,8 +505,7 @@ Get
 End Get
 End Property
 ''' <summary>
-''' Reads the picture from disk on each call, and the returned Bitmap holds its file open until
-''' the caller disposes it. gUniversidad and gFacultad load PIC0005 and PIC0004, so file numbers
+''' Reads the picture from disk on each call through bmpImagen. gUniversidad and gFacultad load PIC0005 and PIC0004, so file numbers
 ''' do not follow enum order.
 ''' </summary>
 Public ReadOnly Property proImgImagen(ByVal enuImagen As enuImagenes) As Image
@@ -515,31 +514,31 @@ Get
     '
     Select Case enuImagen
         Case enuImagenes.gLogotipoAplicacion
-            bmpImagen = New Bitmap(_strDirectorio & "\PIC0001.GIF")
+            bmpImagen = Me.bmpImagen("PIC0001.GIF")
         Case enuImagenes.gAutor1
-            bmpImagen = New Bitmap(_strDirectorio & "\PIC0002.JPG")
+            bmpImagen = Me.bmpImagen("PIC0002.JPG")
         Case enuImagenes.gAutor2
-            bmpImagen = New Bitmap(_strDirectorio & "\PIC0003.JPG")
+            bmpImagen = Me.bmpImagen("PIC0003.JPG")
         Case enuImagenes.gAutor3
-            bmpImagen = New Bitmap(_strDirectorio & "\PIC0013.JPG")
+            bmpImagen = Me.bmpImagen("PIC0013.JPG")
         Case enuImagenes.gUniversidad
-            bmpImagen = New Bitmap(_strDirectorio & "\PIC0005.GIF")
+            bmpImagen = Me.bmpImagen("PIC0005.GIF")
         Case enuImagenes.gFacultad
-            bmpImagen = New Bitmap(_strDirectorio & "\PIC0004.GIF")
+            bmpImagen = Me.bmpImagen("PIC0004.GIF")
         Case enuImagenes.gDistribucionNormal
-            bmpImagen = New Bitmap(_strDirectorio & "\PIC0006.GIF")
+            bmpImagen = Me.bmpImagen("PIC0006.GIF")
         Case enuImagenes.gDistribucionBinomial
-            bmpImagen = New Bitmap(_strDirectorio & "\PIC0007.GIF")
+            bmpImagen = Me.bmpImagen("PIC0007.GIF")
         Case enuImagenes.gDistribucionFSndecor
-            bmpImagen = New Bitmap(_strDirectorio & "\PIC0008.GIF")
+            bmpImagen = Me.bmpImagen("PIC0008.GIF")
         Case enuImagenes.gDistribucionPoisson
-            bmpImagen = New Bitmap(_strDirectorio & "\PIC0009.GIF")
+            bmpImagen = Me.bmpImagen("PIC0009.GIF")
         Case enuImagenes.gDistribucionJIPearson
-            bmpImagen = New Bitmap(_strDirectorio & "\PIC0010.GIF")
+            bmpImagen = Me.bmpImagen("PIC0010.GIF")
         Case enuImagenes.gDistribucionTStudent
-            bmpImagen = New Bitmap(_strDirectorio & "\PIC0011.GIF")
+            bmpImagen = Me.bmpImagen("PIC0011.GIF")
         Case enuImagenes.gAsistente
-            bmpImagen = New Bitmap(_strDirectorio & "\PIC0012.JPG")
+            bmpImagen = Me.bmpImagen("PIC0012.JPG")
     End Select
     proImgImagen = bmpImagen
 End Get
