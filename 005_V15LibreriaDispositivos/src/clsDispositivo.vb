@@ -361,7 +361,7 @@ Public MustInherit Class clsDispositivo
 
             ' Delay = scale length in ms times the period. 50 per second gives 20 ms, 50 per
             ' minute gives 1200 ms, and 1 per day gives 86,400,000 ms.
-            Case V15_LibClasesVB.enuEscalaTemporal.gSegundos : intRetardo = 1000 * dblPeriodoMuestra
+            Case V15_LibClasesVB.enuEscalaTemporal.gSegundos, V15_LibClasesVB.enuEscalaTemporal.gUnidades : intRetardo = 1000 * dblPeriodoMuestra   ' escala de muestras: muestras por segundo
             Case V15_LibClasesVB.enuEscalaTemporal.gMinutos : intRetardo = 60 * 1000 * dblPeriodoMuestra
             Case V15_LibClasesVB.enuEscalaTemporal.gHoras : intRetardo = 60 * 60 * 1000 * dblPeriodoMuestra
             Case V15_LibClasesVB.enuEscalaTemporal.gDias : intRetardo = 60 * 60 * 24 * 1000 * dblPeriodoMuestra
@@ -381,7 +381,7 @@ Public MustInherit Class clsDispositivo
         ' One unit of the scale in milliseconds. A day is 86,400,000, which is below
         ' Integer.MaxValue (2,147,483,647).
         Select Case Me.proInstEscalaTemporal
-            Case V15_LibClasesVB.enuEscalaTemporal.gSegundos : Return (1000)
+            Case V15_LibClasesVB.enuEscalaTemporal.gSegundos, V15_LibClasesVB.enuEscalaTemporal.gUnidades : Return (1000)   ' la unidad de la escala de muestras es el segundo
             Case V15_LibClasesVB.enuEscalaTemporal.gMinutos : Return (60 * 1000)
             Case V15_LibClasesVB.enuEscalaTemporal.gHoras : Return (60 * 60 * 1000)
             Case V15_LibClasesVB.enuEscalaTemporal.gDias : Return (60 * 60 * 24 * 1000)
