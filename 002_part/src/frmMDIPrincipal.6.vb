@@ -105,13 +105,14 @@ Partial Public Class frmMDIPrincipal
     Private Sub evtUSBDRVInstProximoDato(ByVal sender As Object, ByVal e As System.EventArgs, ByVal clsError As clsError, ByVal udtBuffer As clsAdquisicion.udtDatoBuffer)
         Dim intMens As Short
         Dim dblDivisorCanal As Double
-        ' Samples are ignored once errors exist or while in demand state. Neither drawing nor the
-        ' per-unit counter happens then.
-        If clsError.proHayErrores Or _clsAdquisicion.proModo = clsAdquisicion.enuModo.gDemanda Then Return
+        ' In demand state the sample is the demand read: Graba records it and it is drawn. Samples
+        ' with errors are neither drawn nor counted.
+        If _clsAdquisicion.proModo = clsAdquisicion.enuModo.gDemanda Then _udtDemandaDatoBuffer = udtBuffer
+        If clsError.proHayErrores Then Return
 
-        ' Only replies to the instantaneous configure command are drawn, but every sample that
-        ' gets past the first check is counted below.
-        If _clsAdquisicion.proDispositivoUSBDRV.proRecepcionComando = clsDispositivoUSBDRV.enuComandos.AdquisicionInstantaneaConfigura Then
+        ' Only replies to the instantaneous configure command (or demand reads) are drawn, but
+        ' every sample that gets past the first check is counted below.
+        If _clsAdquisicion.proDispositivoUSBDRV.proRecepcionComando = clsDispositivoUSBDRV.enuComandos.AdquisicionInstantaneaConfigura Or _clsAdquisicion.proModo = clsAdquisicion.enuModo.gDemanda Then
 
             For intMens = CShort(MdiChildren.Length - 1) To 0 Step -1
                 If TypeOf MdiChildren(intMens) Is frmHijoAdquisicion Then

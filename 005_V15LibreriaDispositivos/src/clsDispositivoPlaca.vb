@@ -185,12 +185,14 @@ Public MustInherit Class clsDispositivoPlaca
     ''' <summary>
     ''' Arranca el muestreo: en cada tick del timer de muestras se ejecuta proEmisionComando y se
     ''' lanza evtInstProximoDato; evtInstUnidadTiempo marca cada unidad de la escala temporal.
+    ''' En modo demanda la primera muestra se lee antes de volver.
     ''' </summary>
     Public Overrides Sub subInstInicia(ByRef clsError As V15_LibClasesVB.clsError)
         Try
             subInstGrabacionFicheroConfiguracionInicia(clsError)
             _blnInstActivo = True
             subInstTimerMuestraArranca()
+            If proAdquisicion.proModo = clsAdquisicion.enuModo.gDemanda Then subInstTimerMuestra_Tick()   ' la lectura de demanda se hace ya
             If intInstRetardoEscala() > 0 Then
                 _clsInstTimerUnidadTiempo.proRetardo = intInstRetardoEscala()
                 _clsInstTimerUnidadTiempo.Start()

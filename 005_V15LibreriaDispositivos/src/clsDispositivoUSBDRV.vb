@@ -46,6 +46,7 @@ Public Class clsDispositivoUSBDRV
     Private Const CONST_TIEMPO_ESPERA As Integer = 1000         ' ms de espera de la respuesta
     Private Const CONST_MANEJADOR_CERRADO As Integer = -1       ' INVALID_HANDLE_VALUE
     Private Const CONST_SECCION As String = "Dispositivo USBDRV"
+    Private ReadOnly _intDatosComando() As Integer = {0, 3, 0, 1, 0, 16, 81, 4, 0, 0, 84}   ' Datos de petición de cada comando (índice = comando)
 #End Region
 #Region "Variables"
     Private _strMatchVID As String = "04D8"
@@ -215,7 +216,7 @@ Public Class clsDispositivoUSBDRV
 
 #Region "Protocolo"
     ''' <summary>
-    ''' Escribe el paquete de petición de proEmisionComando con sus datos, lee el paquete de
+    ''' Escribe el paquete de petición de proEmisionComando con los datos que pide el comando, lee el paquete de
     ''' respuesta y deja su contenido en proRecepcion*. Un estado de recepción no correcto se añade
     ''' a clsError.
     ''' </summary>
@@ -228,7 +229,7 @@ Public Class clsDispositivoUSBDRV
         Try
             If _intManejadorEscritura = CONST_MANEJADOR_CERRADO Then subInstAdd(clsError)
             If _intManejadorEscritura <> CONST_MANEJADOR_CERRADO Then
-                btyTrama = btyTramaCrea(_intEmisionComando, _intEmisionNumeroDatos, _btyEmisionDatos)
+                btyTrama = btyTramaCrea(_intEmisionComando, _intDatosComando(_intEmisionComando), _btyEmisionDatos)
                 btyTrama.CopyTo(btyPaquete, 0)
                 If _clsManejo.MPUSBWrite(_intManejadorEscritura, btyPaquete, CONST_USB_PAQUETE, CONST_TIEMPO_ESPERA) <> 1 OrElse _
                    _clsManejo.MPUSBRead(_intManejadorLectura, btyPaquete, CONST_USB_PAQUETE, CONST_TIEMPO_ESPERA) <> 1 Then
