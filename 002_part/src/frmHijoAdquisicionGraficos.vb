@@ -1006,7 +1006,11 @@ Public Class frmHijoAdquisicionGraficos
 
         strArchivoCompleto = proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION
         Try
-            proGraficoPagina.subLee(clsError, strArchivoCompleto, -1)
+            ' La página está donde la escribe subGuardaCambios; antes se añaden los gráficos que tiene
+            For intI = proGraficoPagina.proGraficosNumero To CInt(fntLeeParametroFicheroINI("Datos Página", "General-Número Gráficos", proUbicacionFichero & "\" & proNombreFichero & ".pagina")) - 1
+                proGraficoPagina.subGraficoAnade(clsError, clsGrafico.enuTipo.gDinamicoRapido, 0, 0, 1, 0.92)
+            Next
+            proGraficoPagina.subLee(clsError, proUbicacionFichero & "\" & proNombreFichero & ".pagina", -1)
             ' The version must equal CONST_VERSION_FICHERO_DATOS exactly. Otherwise loading stops
             ' before the graph type and formulas are read.
             If fntLeeParametroFicheroINI("Datos Generales", "versión", strArchivoCompleto) <> CONST_VERSION_FICHERO_DATOS Then
