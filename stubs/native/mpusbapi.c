@@ -12,11 +12,6 @@
 static unsigned char respuesta[PLACA_TRAMA_MAXIMA];
 static int pendiente;
 
-unsigned int _MPUSBGetDLLVersion(void)
-{
-    return 0x01000000;
-}
-
 unsigned int _MPUSBGetDeviceCount(const char *vid_pid)
 {
     return vid_pid && strcasecmp(vid_pid, VID_PID) == 0;
@@ -52,10 +47,4 @@ unsigned int _MPUSBRead(void *manejador, void *datos, unsigned int largo, unsign
     pendiente = 0;
     *leidos = largo;
     return 1;
-}
-
-unsigned int _MPUSBReadInt(void *manejador, unsigned int largo, unsigned int *leidos, unsigned int ms)
-{
-    *leidos = 0;
-    return 0;
 }
