@@ -163,3 +163,103 @@ Public Class ProgramaTests
     End Sub
 
 End Class
+
+''' <summary>
+''' Adquisición tras la puerta de la licencia (que sigue cerrada): el dispositivo USB, su
+''' configuración y los documentos de gráficos de adquisición, creados como los crea
+''' frmMDIPrincipal cuando la licencia los permite.
+''' </summary>
+Public Class AdquisicionTests
+
+    Private Shared Function clsAdquisicionTrasLicencia(ByVal frm As frmMDIPrincipal) As V15_LibreriaDispositivos.clsAdquisicion
+        Dim clsError As New clsError
+        Dim clsAdq = DirectCast(objMiembro(frm, "_clsAdquisicion"), V15_LibreriaDispositivos.clsAdquisicion)
+        clsAdq.subDispositivoAnade(clsError, New V15_LibreriaDispositivos.clsDispositivoUSBDRV(clsAdq))
+        subLlama(frm, "subUSBDRVConfigura", clsError)
+        clsAdq.subDispositivoActualFijaUSBDRV()
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        Return clsAdq
+    End Function
+
+    ' Archivo > Nuevo > Gráfico Adquisición: el documento y su asistente con intGraficos gráficos
+    Private Shared Function frmGraficoAdquisicion(ByVal frm As frmMDIPrincipal, ByVal strNombre As String, ByVal strDir As String, ByVal intGraficos As Integer) As frmHijoAdquisicionGraficos
+        Dim clsError As New clsError
+        Dim frmGrafico As New frmHijoAdquisicionGraficos(strNombre, strDir, clsError, clsAdquisicionTrasLicencia(frm), frmHijoAdquisicionGraficos.enuTipoAdquisicionGrafico.gAnalogico, 1, frmHijoAdquisicionGraficos.enuDistribucionGraficos.gAnchura)
+        subAtiende(Of frmAsistenteHijoAdquisicionGraficos)(
+            Sub(f)
+                DirectCast(objMiembro(f, "cboNumeroGrafos"), ComboBox).SelectedIndex = intGraficos - 1
+                For k As Integer = 0 To intGraficos
+                    subPulsa(f, "cmdFinalizar")
+                Next
+            End Sub)
+        Assert.Equal(DialogResult.OK, frmGrafico.enuGraficoNuevo(clsError))
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        frmGrafico.MdiParent = frm
+        frmGrafico.Show()
+        Return frmGrafico
+    End Function
+
+    <Fact>
+    Public Sub GraficoAdquisicion_CreadoConSuAsistente()
+        Dim frm As frmMDIPrincipal = frmArranca()
+        Try
+            Dim frmGrafico = frmGraficoAdquisicion(frm, "Registro", strDirectorioNuevo(), 2)
+            Assert.Equal(2, frmGrafico.proGraficoPagina.proGraficosNumero)
+            Assert.False(String.IsNullOrEmpty(DirectCast(objMiembro(frmGrafico, "_strCanalesCompuestos"), String(,))(1, 0)))
+            Assert.Empty(lstErrores)
+        Finally
+            subCierra(frm)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GraficoAdquisicion_GuardadoYAbiertoConSusGraficosYCanales()
+        Dim strDir As String = strDirectorioNuevo()
+        Dim frm As frmMDIPrincipal = frmArranca()
+        Try
+            Dim frmGrafico = frmGraficoAdquisicion(frm, "Ensayo", strDir, 2)
+            Dim strCanal As String = DirectCast(objMiembro(frmGrafico, "_strCanalesCompuestos"), String(,))(1, 0)
+            subPulsa(frmGrafico, "mnuArcGuardar")
+            frmGrafico.Dispose()
+
+            ' Apertura de un .gpd como subAbreDocumento
+            Dim clsError As New clsError
+            Dim frmAbierto As New frmHijoAdquisicionGraficos("Ensayo", strDir, clsError, DirectCast(objMiembro(frm, "_clsAdquisicion"), V15_LibreriaDispositivos.clsAdquisicion), frmHijoAdquisicionGraficos.enuTipoAdquisicionGrafico.gAnalogico, 1, frmHijoAdquisicionGraficos.enuDistribucionGraficos.gAnchura)
+            frmAbierto.subLeeDatosGrafico(clsError)
+            Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+            Assert.Equal(2, frmAbierto.proGraficoPagina.proGraficosNumero)
+            Assert.Equal(strCanal, DirectCast(objMiembro(frmAbierto, "_strCanalesCompuestos"), String(,))(1, 0))
+            Assert.Empty(lstErrores)
+        Finally
+            subCierra(frm)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DemandaUSB_LaMuestraQueSeGrabaEsLaQueLeeDeLaPlaca()
+        Dim frm As frmMDIPrincipal = frmArranca()
+        Dim clsAdq = clsAdquisicionTrasLicencia(frm)
+        Dim clsError As New clsError
+        Try
+            ' El evento de demanda Medida por defecto del dispositivo, con 4 canales desde el 0
+            clsAdq.proModo = V15_LibreriaDispositivos.clsAdquisicion.enuModo.gDemanda
+            Dim udtMedida As New V15_LibreriaDispositivos.clsAdquisicion.udtEventoDemanda
+            udtMedida.subReserva(0, 18)
+            udtMedida.subCargaEvento(clsAdq.proDispositivoUSBDRV.proDemaEventos.Split("~"c)(0))
+            udtMedida.btyDatosComando(3) = 4
+            subLlama(frm, "subAdquisicionDemandaOperacionAdquiere", clsError, udtMedida)
+            Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+
+            ' Lo que graba el evento Graba. La placa simulada da en cada canal 2,5 + 2 sen(t + canal) V: tres canales seguidos
+            ' leídos a la vez cumplen (v0 - 2,5) + (v2 - 2,5) = 2 cos(1) (v1 - 2,5)
+            Dim udtDato = DirectCast(objMiembro(frm, "_udtDemandaDatoBuffer"), V15_LibreriaDispositivos.clsAdquisicion.udtDatoBuffer)
+            Dim sngV() As Single = udtDato.sngValores.Take(4).Select(Function(v) v - 2.5F).ToArray()
+            For k As Integer = 1 To 2
+                Assert.InRange(sngV(k - 1) + sngV(k + 1) - 2 * Math.Cos(1) * sngV(k), -0.02, 0.02)
+            Next
+        Finally
+            clsAdq.proDispositivoUSBDRV.subInstPara(clsError)
+            subCierra(frm)
+        End Try
+    End Sub
+End Class

@@ -29,7 +29,7 @@ Public Class DispositivoUSBTests
     End Sub
 
     <Fact>
-    Public Sub Medida_MuestraInstantaneaEntre0y5Voltios()
+    Public Sub Medida_MuestraInstantaneaConLosValoresDeLaPlaca()
         Dim clsError As New clsError
         Dim clsPlaca As New clsDispositivoUSBDRV(DispositivoSerieTests.clsAdquisicionPrueba())
         Dim udtMuestras As New List(Of clsAdquisicion.udtDatoBuffer)
@@ -53,8 +53,11 @@ Public Class DispositivoUSBTests
         Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
         Assert.Equal(clsDispositivoUSBDRV.enuComandos.gMedida, clsPlaca.proRecepcionComando)
         Assert.Equal(8, clsPlaca.proRecepcionNumeroDatos)
-        For k As Integer = 0 To 3
-            Assert.InRange(udtMuestras(1).sngValores(k), 0.0F, 5.0F)
+        ' La placa simulada da 2,5 + 2 sen(t + canal) V: tres canales seguidos de una misma muestra
+        ' cumplen (v1 - 2,5) + (v3 - 2,5) = 2 cos(1) (v2 - 2,5)
+        Dim sngV() As Single = udtMuestras(1).sngValores.Take(4).Select(Function(v) v - 2.5F).ToArray()
+        For k As Integer = 1 To 2
+            Assert.InRange(sngV(k - 1) + sngV(k + 1) - 2 * Math.Cos(1) * sngV(k), -0.02, 0.02)
         Next
     End Sub
 
