@@ -39,6 +39,7 @@ Public MustInherit Class clsDispositivoPlaca
     Protected _intRecepcionNumeroDatos As Integer
     Protected _btyRecepcionDatos(254) As Byte
     Private _blnInstActivo As Boolean = False
+    Private _strSeccion As String                               ' Sección del fichero de configuración
 #End Region
 #Region "Eventos"
     Public Event evtInstProximoDato(ByVal sender As Object, ByVal e As EventArgs, ByVal clsError As V15_LibClasesVB.clsError, ByVal udtBuffer As clsAdquisicion.udtDatoBuffer)
@@ -46,9 +47,10 @@ Public MustInherit Class clsDispositivoPlaca
 #End Region
 #Region "Interfaces"
     ''' <summary>
-    ''' Envía proEmisionComando con sus datos por el transporte de la placa y deja la respuesta en proRecepcion*
+    ''' Envía proEmisionComando con sus datos por el transporte de la placa y deja la respuesta en
+    ''' proRecepcion* y su estado en proRecepcionEstado (lo llama subEjecutaComando)
     ''' </summary>
-    Public MustOverride Sub subEjecutaComando(ByRef clsError As V15_LibClasesVB.clsError)
+    Protected MustOverride Sub subEjecutaComandoTransporte(ByRef clsError As V15_LibClasesVB.clsError)
     ''' <summary>
     ''' La última respuesta es la lectura del puerto de entradas digitales
     ''' </summary>
@@ -58,20 +60,45 @@ Public MustInherit Class clsDispositivoPlaca
     ''' </summary>
     Protected MustOverride Function sngInstVoltios(ByVal intValor As Integer) As Single
     ''' <summary>
-    ''' Sección del fichero de configuración y claves propias de la placa (antes de las comunes)
+    ''' Claves propias de la placa en el fichero de configuración (antes de las comunes)
     ''' </summary>
-    Protected MustOverride ReadOnly Property proSeccion() As String
     Protected MustOverride Sub subLeeConfiguracionPlaca(ByVal strFichero As String)
     Protected MustOverride Sub subEscribeConfiguracionPlaca(ByVal intNumeroFichero As Integer)
 #End Region
 
 #Region "Dispositivo"
-    Protected Sub New(ByVal enuTipo As enuTipo, ByRef clsAdquisicion As clsAdquisicion)
+    Protected Sub New(ByVal enuTipo As enuTipo, ByRef clsAdquisicion As clsAdquisicion, ByVal strSeccion As String)
         MyBase.New(enuTipo, clsAdquisicion)
+        _strSeccion = strSeccion
         proInstEscalaTemporal = V15_LibClasesVB.enuEscalaTemporal.gSegundos
         proInstMuestrasMaximas = 10
         proInstNumeroCanales = proAdquisicion.proSenalesAnalogicasActivasNumero
     End Sub
+
+    ''' <summary>
+    ''' Muestra la ventana de propiedades de la placa (frmDispositivoSeriePropiedades o
+    ''' frmDispositivoUSBDRVPropiedades) con los valores comunes y, con Aceptar, los recoge;
+    ''' los propios de cada placa (y la escala, en un control Friend) los pasa y los recoge la placa.
+    ''' </summary>
+    Protected Function blnPropiedadesMuestra(ByVal frmPropiedades As Object) As Boolean
+        With frmPropiedades
+            .proInstMuestrasMaximas = proInstMuestrasMaximas
+            .proInstEntradasAD = proInstEntradasAD
+            .proInstEntradasIO = proInstEntradasIO
+            .proInstCanalBase = proInstCanalBase
+            .proInstNumeroCanales = proInstNumeroCanales
+            .proDemaEventos = proDemaEventos
+            If .ShowDialog() <> Windows.Forms.DialogResult.OK Then Return False
+            proInstEscalaTemporal = .proInstEscalaTemporal
+            proInstMuestrasMaximas = .proInstMuestrasMaximas
+            proInstEntradasAD = .proInstEntradasAD
+            proInstEntradasIO = .proInstEntradasIO
+            proInstCanalBase = .proInstCanalBase
+            proInstNumeroCanales = .proInstNumeroCanales
+            proDemaEventos = .proDemaEventos
+        End With
+        Return True
+    End Function
 #End Region
 
 #Region "Configuración"
@@ -91,12 +118,12 @@ Public MustInherit Class clsDispositivoPlaca
     End Sub
 
     Protected Function strLeeClave(ByVal strClave As String, ByVal strFichero As String) As String
-        Return fntLeeParametroFicheroINI(proSeccion, strClave, strFichero)
+        Return fntLeeParametroFicheroINI(_strSeccion, strClave, strFichero)
     End Function
 
     Public Overrides Sub subEscribeConfiguracionDispositivo(ByVal intNumeroFichero As Integer, ByVal clsError As V15_LibClasesVB.clsError)
         Try
-            PrintLine(intNumeroFichero, "[" & proSeccion & "]")
+            PrintLine(intNumeroFichero, "[" & _strSeccion & "]")
             subEscribeConfiguracionPlaca(intNumeroFichero)
             PrintLine(intNumeroFichero, "Escala Temporal=" & CInt(proInstEscalaTemporal))
             PrintLine(intNumeroFichero, "Muestras=" & proInstMuestrasMaximas)
@@ -113,6 +140,29 @@ Public MustInherit Class clsDispositivoPlaca
 #End Region
 
 #Region "Protocolo"
+    ''' <summary>
+    ''' Ejecuta proEmisionComando por el transporte de la placa y deja su contenido en
+    ''' proRecepcion*. Un estado de recepción no correcto se añade a clsError; sin respuesta en el
+    ''' tiempo de espera el dispositivo se da por apagado.
+    ''' </summary>
+    Public Sub subEjecutaComando(ByRef clsError As V15_LibClasesVB.clsError)
+        proOcupado = True
+        proRecepcionEstado = enuRecepcionEstados.gEsperandoRespuesta
+        Try
+            subEjecutaComandoTransporte(clsError)
+        Catch ex As TimeoutException
+            proRecepcionEstado = enuRecepcionEstados.gDispositivoApagado
+        Catch ex As Exception
+            proRecepcionEstado = enuRecepcionEstados.gErrorNoDefinido
+            clsError.subAnadeMensaje(ex)
+        Finally
+            proOcupado = False
+        End Try
+        If proRecepcionEstado <> enuRecepcionEstados.gCorrecto Then
+            clsError.subAnadeMensaje(proTexto & " comando " & CInt(_intEmisionComando) & ": " & strRecepcionEstadoUltimoPaquete())
+        End If
+    End Sub
+
     ''' <summary>
     ''' Trama de petición: cabecera, comando, número de datos, datos y CRC
     ''' </summary>
@@ -163,6 +213,36 @@ Public MustInherit Class clsDispositivoPlaca
         strTexto = (strTexto & Space(intLargo)).Substring(0, intLargo)
         For intIndice As Integer = 0 To intLargo - 1
             _btyEmisionDatos(intPosicion + intIndice) = CByte(AscW(strTexto.Chars(intIndice)) And &HFF)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Orden de las ventanas de test: modo instantáneo con la escala, las muestras, el canal base y
+    ''' el número de canales elegidos, sin grabación, y el comando sin datos (la ventana pone los suyos)
+    ''' </summary>
+    Friend Sub subTestPrepara(ByVal intComando As Integer, ByVal strEscala As String, ByVal strMuestras As String, ByVal strCanalBase As String, ByVal strNumeroCanales As String)
+        proInstEscalaTemporal = CInt(strEscala)
+        proInstMuestrasMaximas = CShort(strMuestras)
+        proInstCanalBase = CShort(strCanalBase)
+        proInstNumeroCanales = CShort(strNumeroCanales)
+        proInstGrabacionActiva = False
+        proInstMiliSegundoInicial = timeGetTime()
+        _intEmisionComando = intComando
+        _intEmisionNumeroDatos = 0
+    End Sub
+
+    ''' <summary>
+    ''' Los 16 bytes (RAM o buffer) de las cajas de las ventanas de test, en hexadecimal, a los datos
+    ''' de emisión; con blnRecepcion, de los datos de la respuesta (alto * 16 + bajo) a las cajas
+    ''' </summary>
+    Friend Sub subTestBytes(ByVal txtBytes() As Windows.Forms.TextBox, ByVal blnRecepcion As Boolean)
+        If Not blnRecepcion Then _intEmisionNumeroDatos = 16
+        For intByte As Integer = 0 To 15
+            If blnRecepcion Then
+                txtBytes(intByte).Text = Hex(_btyRecepcionDatos(2 * intByte) * 16 + _btyRecepcionDatos(2 * intByte + 1)).PadLeft(2, "0"c)
+            Else
+                _btyEmisionDatos(intByte) = CInt("&h" & txtBytes(intByte).Text)
+            End If
         Next
     End Sub
 

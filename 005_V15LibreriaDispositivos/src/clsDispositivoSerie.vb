@@ -65,7 +65,7 @@ Public Class clsDispositivoSerie
 
 #Region "Dispositivo"
     Public Sub New(ByRef clsAdquisicion As clsAdquisicion)
-        MyBase.New(enuTipo.gSerie, clsAdquisicion)
+        MyBase.New(enuTipo.gSerie, clsAdquisicion, CONST_SECCION)
         proDemaEventos = strDemaEventosDefecto()
     End Sub
 
@@ -128,22 +128,9 @@ Public Class clsDispositivoSerie
             .proPuerto = proPuerto
             .proHardware = proHardware
             .cntEscalaTemporal.subIdFija(proInstEscalaTemporal)
-            .proInstMuestrasMaximas = proInstMuestrasMaximas
-            .proInstEntradasAD = proInstEntradasAD
-            .proInstEntradasIO = proInstEntradasIO
-            .proInstCanalBase = proInstCanalBase
-            .proInstNumeroCanales = proInstNumeroCanales
-            .proDemaEventos = proDemaEventos
-            If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+            If blnPropiedadesMuestra(frmPropiedades) Then
                 proPuerto = .proPuerto
                 proHardware = .proHardware
-                proInstEscalaTemporal = .proInstEscalaTemporal
-                proInstMuestrasMaximas = .proInstMuestrasMaximas
-                proInstEntradasAD = .proInstEntradasAD
-                proInstEntradasIO = .proInstEntradasIO
-                proInstCanalBase = .proInstCanalBase
-                proInstNumeroCanales = .proInstNumeroCanales
-                proDemaEventos = .proDemaEventos
             End If
         End With
     End Sub
@@ -155,12 +142,6 @@ Public Class clsDispositivoSerie
 #End Region
 
 #Region "Configuración"
-    Protected Overrides ReadOnly Property proSeccion() As String
-        Get
-            Return CONST_SECCION
-        End Get
-    End Property
-
     Protected Overrides Sub subLeeConfiguracionPlaca(ByVal strFichero As String)
         If strLeeClave("Puerto", strFichero) <> "" Then proPuerto = CInt(strLeeClave("Puerto", strFichero))
         If strLeeClave("Hardware", strFichero) <> "" Then proHardware = CInt(strLeeClave("Hardware", strFichero))
@@ -174,40 +155,26 @@ Public Class clsDispositivoSerie
 
 #Region "Protocolo"
     ''' <summary>
-    ''' Envía la trama de petición de proEmisionComando con sus datos, espera la respuesta y deja
-    ''' su contenido en proRecepcion*. Un estado de recepción no correcto se añade a clsError.
+    ''' Envía la trama de petición de proEmisionComando con sus datos y espera la respuesta
+    ''' (TimeoutException sin ella)
     ''' </summary>
-    Public Overrides Sub subEjecutaComando(ByRef clsError As V15_LibClasesVB.clsError)
+    Protected Overrides Sub subEjecutaComandoTransporte(ByRef clsError As V15_LibClasesVB.clsError)
         Dim btyTrama() As Byte
 
-        proOcupado = True
-        proRecepcionEstado = enuRecepcionEstados.gEsperandoRespuesta
-        Try
-            If IsNothing(_clsPuerto) Then subIniciaProtocolo()
-            _clsPuerto.DiscardInBuffer()
-            btyTrama = btyTramaCrea(_intEmisionComando, _intEmisionNumeroDatos, _btyEmisionDatos)
-            _clsPuerto.Write(btyTrama, 0, btyTrama.Length)
+        If IsNothing(_clsPuerto) Then subIniciaProtocolo()
+        _clsPuerto.DiscardInBuffer()
+        btyTrama = btyTramaCrea(_intEmisionComando, _intEmisionNumeroDatos, _btyEmisionDatos)
+        _clsPuerto.Write(btyTrama, 0, btyTrama.Length)
 
-            ' Cabecera, comando y número de datos; después los datos y el CRC
-            btyTrama = btyPuertoLee(3)
-            If btyTrama(0) <> CONST_TRAMA_CABECERA Then
-                proRecepcionEstado = enuRecepcionEstados.gCabeceraErronea
-            Else
-                ReDim Preserve btyTrama(btyTrama(2) + 3)
-                Array.Copy(btyPuertoLee(btyTrama(2) + 1), 0, btyTrama, 3, btyTrama(2) + 1)
-                proRecepcionEstado = enuTramaLee(btyTrama, _intEmisionComando, _intRecepcionNumeroDatos, _btyRecepcionDatos)
-                If proRecepcionEstado = enuRecepcionEstados.gCorrecto Then _intRecepcionComando = _intEmisionComando
-            End If
-        Catch ex As TimeoutException
-            proRecepcionEstado = enuRecepcionEstados.gDispositivoApagado
-        Catch ex As Exception
-            proRecepcionEstado = enuRecepcionEstados.gErrorNoDefinido
-            clsError.subAnadeMensaje(ex)
-        Finally
-            proOcupado = False
-        End Try
-        If proRecepcionEstado <> enuRecepcionEstados.gCorrecto Then
-            clsError.subAnadeMensaje(proTexto & " comando " & CInt(_intEmisionComando) & ": " & strRecepcionEstadoUltimoPaquete())
+        ' Cabecera, comando y número de datos; después los datos y el CRC
+        btyTrama = btyPuertoLee(3)
+        If btyTrama(0) <> CONST_TRAMA_CABECERA Then
+            proRecepcionEstado = enuRecepcionEstados.gCabeceraErronea
+        Else
+            ReDim Preserve btyTrama(btyTrama(2) + 3)
+            Array.Copy(btyPuertoLee(btyTrama(2) + 1), 0, btyTrama, 3, btyTrama(2) + 1)
+            proRecepcionEstado = enuTramaLee(btyTrama, _intEmisionComando, _intRecepcionNumeroDatos, _btyRecepcionDatos)
+            If proRecepcionEstado = enuRecepcionEstados.gCorrecto Then _intRecepcionComando = _intEmisionComando
         End If
     End Sub
 

@@ -60,7 +60,7 @@ Public Class clsDispositivoUSBDRV
 
 #Region "Dispositivo"
     Public Sub New(ByRef clsAdquisicion As clsAdquisicion)
-        MyBase.New(enuTipo.gUSBDRV, clsAdquisicion)
+        MyBase.New(enuTipo.gUSBDRV, clsAdquisicion, CONST_SECCION)
         proDemaEventos = strDemaEventosDefecto()
     End Sub
 
@@ -160,28 +160,15 @@ Public Class clsDispositivoUSBDRV
             .proMatchVID = proMatchVID
             .proMatchPID = proMatchPID
             .proInstancia = proInstancia
-            .cntEscalaTemporal.subIdFija(proInstEscalaTemporal)
-            .proInstMuestrasMaximas = proInstMuestrasMaximas
-            .proInstEntradasAD = proInstEntradasAD
-            .proInstEntradasIO = proInstEntradasIO
             .proHardware = proHardware
-            .proInstCanalBase = proInstCanalBase
-            .proInstNumeroCanales = proInstNumeroCanales
-            .proDemaEventos = proDemaEventos
             .proPropiedadesPermisos = enuPermisos
-            If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+            .cntEscalaTemporal.subIdFija(proInstEscalaTemporal)
+            If blnPropiedadesMuestra(frmPropiedades) Then
                 If .proMatchVID <> proMatchVID Or .proMatchPID <> proMatchPID Or .proInstancia <> proInstancia Then subInstCierra()
                 proMatchVID = .proMatchVID
                 proMatchPID = .proMatchPID
                 proInstancia = .proInstancia
                 proHardware = .proHardware
-                proInstEscalaTemporal = .proInstEscalaTemporal
-                proInstMuestrasMaximas = .proInstMuestrasMaximas
-                proInstEntradasAD = .proInstEntradasAD
-                proInstEntradasIO = .proInstEntradasIO
-                proInstCanalBase = .proInstCanalBase
-                proInstNumeroCanales = .proInstNumeroCanales
-                proDemaEventos = .proDemaEventos
             End If
         End With
     End Sub
@@ -193,12 +180,6 @@ Public Class clsDispositivoUSBDRV
 #End Region
 
 #Region "Configuración"
-    Protected Overrides ReadOnly Property proSeccion() As String
-        Get
-            Return CONST_SECCION
-        End Get
-    End Property
-
     Protected Overrides Sub subLeeConfiguracionPlaca(ByVal strFichero As String)
         If strLeeClave("VID", strFichero) <> "" Then proMatchVID = strLeeClave("VID", strFichero)
         If strLeeClave("PID", strFichero) <> "" Then proMatchPID = strLeeClave("PID", strFichero)
@@ -216,39 +197,26 @@ Public Class clsDispositivoUSBDRV
 
 #Region "Protocolo"
     ''' <summary>
-    ''' Escribe el paquete de petición de proEmisionComando con los datos que pide el comando, lee el paquete de
-    ''' respuesta y deja su contenido en proRecepcion*. Un estado de recepción no correcto se añade
-    ''' a clsError.
+    ''' Escribe el paquete de petición de proEmisionComando con los datos que pide el comando y lee
+    ''' el paquete de respuesta
     ''' </summary>
-    Public Overrides Sub subEjecutaComando(ByRef clsError As V15_LibClasesVB.clsError)
+    Protected Overrides Sub subEjecutaComandoTransporte(ByRef clsError As V15_LibClasesVB.clsError)
         Dim btyTrama() As Byte
         Dim btyPaquete(CONST_USB_PAQUETE - 1) As Byte
 
-        proOcupado = True
-        proRecepcionEstado = enuRecepcionEstados.gEsperandoRespuesta
-        Try
-            If _intManejadorEscritura = CONST_MANEJADOR_CERRADO Then subInstAdd(clsError)
-            If _intManejadorEscritura <> CONST_MANEJADOR_CERRADO Then
-                btyTrama = btyTramaCrea(_intEmisionComando, _intDatosComando(_intEmisionComando), _btyEmisionDatos)
-                btyTrama.CopyTo(btyPaquete, 0)
-                If _clsManejo.MPUSBWrite(_intManejadorEscritura, btyPaquete, CONST_USB_PAQUETE, CONST_TIEMPO_ESPERA) <> 1 OrElse _
-                   _clsManejo.MPUSBRead(_intManejadorLectura, btyPaquete, CONST_USB_PAQUETE, CONST_TIEMPO_ESPERA) <> 1 Then
-                    proRecepcionEstado = enuRecepcionEstados.gDispositivoApagado
-                Else
-                    proRecepcionEstado = enuTramaLee(btyPaquete, _intEmisionComando, _intRecepcionNumeroDatos, _btyRecepcionDatos)
-                    If proRecepcionEstado = enuRecepcionEstados.gCorrecto Then _intRecepcionComando = _intEmisionComando
-                End If
-            Else
+        If _intManejadorEscritura = CONST_MANEJADOR_CERRADO Then subInstAdd(clsError)
+        If _intManejadorEscritura <> CONST_MANEJADOR_CERRADO Then
+            btyTrama = btyTramaCrea(_intEmisionComando, _intDatosComando(_intEmisionComando), _btyEmisionDatos)
+            btyTrama.CopyTo(btyPaquete, 0)
+            If _clsManejo.MPUSBWrite(_intManejadorEscritura, btyPaquete, CONST_USB_PAQUETE, CONST_TIEMPO_ESPERA) <> 1 OrElse _
+               _clsManejo.MPUSBRead(_intManejadorLectura, btyPaquete, CONST_USB_PAQUETE, CONST_TIEMPO_ESPERA) <> 1 Then
                 proRecepcionEstado = enuRecepcionEstados.gDispositivoApagado
+            Else
+                proRecepcionEstado = enuTramaLee(btyPaquete, _intEmisionComando, _intRecepcionNumeroDatos, _btyRecepcionDatos)
+                If proRecepcionEstado = enuRecepcionEstados.gCorrecto Then _intRecepcionComando = _intEmisionComando
             End If
-        Catch ex As Exception
-            proRecepcionEstado = enuRecepcionEstados.gErrorNoDefinido
-            clsError.subAnadeMensaje(ex)
-        Finally
-            proOcupado = False
-        End Try
-        If proRecepcionEstado <> enuRecepcionEstados.gCorrecto Then
-            clsError.subAnadeMensaje(proTexto & " comando " & CInt(_intEmisionComando) & ": " & strRecepcionEstadoUltimoPaquete())
+        Else
+            proRecepcionEstado = enuRecepcionEstados.gDispositivoApagado
         End If
     End Sub
 #End Region

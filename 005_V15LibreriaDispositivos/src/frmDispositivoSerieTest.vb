@@ -676,14 +676,7 @@ Public Class frmDispositivoSerieTest
 
             With _clsDispositivoSerie
                 .proPuerto = CInt(cntDispositivoSeriePuerto.strIdSelecionado)
-                .proInstEscalaTemporal = CInt(cntEscalaTemporal.strIdSelecionado)
-                .proInstMuestrasMaximas = CShort(cntMuestras.strIdSelecionado)
-                .proInstCanalBase = CShort(cntEntAnaCanalBase.strIdSelecionado)
-                .proInstNumeroCanales = CShort(cntNumeroCanalesAnalogicos.strIdSelecionado)
-                .proInstGrabacionActiva = False
-                .proInstMiliSegundoInicial = timeGetTime()
-                .proEmisionComando = _shtComado
-                .proEmisionNumeroDatos = 0
+                .subTestPrepara(_shtComado, cntEscalaTemporal.strIdSelecionado, cntMuestras.strIdSelecionado, cntEntAnaCanalBase.strIdSelecionado, cntNumeroCanalesAnalogicos.strIdSelecionado)
                 Select Case _shtComado
                     Case clsDispositivoSerie.enuComandos.gADLeePuertoCanal
                         .proEmisionNumeroDatos = 2
@@ -693,10 +686,7 @@ Public Class frmDispositivoSerieTest
                         .proEmisionNumeroDatos = 1
                         .proEmisionDatos(0) = _intSalidaDigital
                     Case clsDispositivoSerie.enuComandos.gBufferEscribeByte
-                        .proEmisionNumeroDatos = 16
-                        For intByte As Integer = 0 To 15
-                            .proEmisionDatos(intByte) = CInt("&h" & txtBytes(intByte).Text)
-                        Next
+                        .subTestBytes(txtBytes, False)
                     Case clsDispositivoSerie.enuComandos.gLCDEscribeTexto
                         .subEmisionMensajes(CInt(cntTipoMensajeLinea1.strIdSelecionado), CInt(cntTiempoLinea1.proTextoItem), _
                                             CInt(cntTipoMensajeLinea2.strIdSelecionado), CInt(cntTiempoLinea2.proTextoItem), txtTextoLinea1.Text, txtTextoLinea2.Text)
@@ -709,11 +699,7 @@ Public Class frmDispositivoSerieTest
                     Case clsDispositivoSerie.enuComandos.gNada
                     Case Else
                         .subEjecutaComando(clsError)
-                        If _shtComado = clsDispositivoSerie.enuComandos.gBufferLeeByte And Not clsError.proHayErrores Then
-                            For intByte As Integer = 0 To 15
-                                txtBytes(intByte).Text = Hex(.proRecepcionDatos(2 * intByte) * 16 + .proRecepcionDatos(2 * intByte + 1)).PadLeft(2, "0"c)
-                            Next
-                        End If
+                        If _shtComado = clsDispositivoSerie.enuComandos.gBufferLeeByte And Not clsError.proHayErrores Then .subTestBytes(txtBytes, True)
                 End Select
             End With
 

@@ -513,14 +513,7 @@ Partial Public Class frmDispositivoUSBDRVTest
             Call subVisualizacionCreaTrazos(clsError)
 
             With _clsDispositivoUSBDRV
-                .proInstEscalaTemporal = CInt(cntEscalaTemporal.strIdSelecionado)
-                .proInstMuestrasMaximas = CShort(cntMuestras.strIdSelecionado)
-                .proInstCanalBase = CShort(cntCanalBase.strIdSelecionado)
-                .proInstNumeroCanales = CShort(cntNumeroCanales.strIdSelecionado)
-                .proInstGrabacionActiva = False
-                .proInstMiliSegundoInicial = timeGetTime()
-                .proEmisionComando = _shtComado
-                .proEmisionNumeroDatos = 0
+                .subTestPrepara(_shtComado, cntEscalaTemporal.strIdSelecionado, cntMuestras.strIdSelecionado, cntCanalBase.strIdSelecionado, cntNumeroCanales.strIdSelecionado)
                 Select Case _shtComado
                     Case clsDispositivoUSBDRV.enuComandos.gMedida
                         .proEmisionNumeroDatos = 3
@@ -531,10 +524,7 @@ Partial Public Class frmDispositivoUSBDRVTest
                         .proEmisionNumeroDatos = 1
                         .proEmisionDatos(0) = _intSalidaDigital
                     Case clsDispositivoUSBDRV.enuComandos.gEscribeRAMLibre
-                        .proEmisionNumeroDatos = 16
-                        For intByte As Integer = 0 To 15
-                            .proEmisionDatos(intByte) = CInt("&h" & txtBytes(intByte).Text)
-                        Next
+                        .subTestBytes(txtBytes, False)
                     Case clsDispositivoUSBDRV.enuComandos.gLCDEscribeTexto
                         .proEmisionNumeroDatos = 81
                         .proEmisionDatos(0) = IIf(chkLedLCD.Checked, 1, 0)
@@ -553,11 +543,7 @@ Partial Public Class frmDispositivoUSBDRVTest
                         If Not clsError.proHayErrores Then _enuTestEstado = enuTestEstado.gIniciado
                     Case Else
                         Call .subEjecutaComando(clsError)
-                        If _shtComado = clsDispositivoUSBDRV.enuComandos.gLeeRAMLibre And Not clsError.proHayErrores Then
-                            For intByte As Integer = 0 To 15
-                                txtBytes(intByte).Text = Hex(.proRecepcionDatos(2 * intByte) * 16 + .proRecepcionDatos(2 * intByte + 1)).PadLeft(2, "0"c)
-                            Next
-                        End If
+                        If _shtComado = clsDispositivoUSBDRV.enuComandos.gLeeRAMLibre And Not clsError.proHayErrores Then .subTestBytes(txtBytes, True)
                 End Select
             End With
 
