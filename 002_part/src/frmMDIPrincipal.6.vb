@@ -162,6 +162,7 @@ Partial Public Class frmMDIPrincipal
         _clsAdquisicion.proDispositivoUSBDRV.proEmisionComando = CType(udtEventoDemanda.btyDatosComando(1), clsDispositivoUSBDRV.enuComandos)
         _clsAdquisicion.proDispositivoUSBDRV.proEmisionDatos(1) = udtEventoDemanda.btyDatosComando(2)
         _clsAdquisicion.proDispositivoUSBDRV.proEmisionDatos(2) = udtEventoDemanda.btyDatosComando(3)
+        _clsAdquisicion.proDispositivoUSBDRV.proInstGrabacionActiva = False   ' la demanda graba con su evento Graba, no en el buffer del instantáneo
         _clsAdquisicion.proDispositivoUSBDRV.subInstInicia(clsError)
         ' The stored timestamp is the next scheduled date. The Graba operation later writes this
         ' buffer as it stands.
