@@ -16,6 +16,9 @@ if [ -z "$DISPLAY" ]; then
   pids="$pids $!"
   export DISPLAY=:98
   sleep 1
+  # Un gestor de ventanas como en un escritorio: sin él Mono no da Activated ni devuelve el foco tras un diálogo
+  openbox >/dev/null 2>&1 &
+  pids="$pids $!"
 fi
 if [ -f "$raiz/stubs/placaserie.sh" ]; then
   bash "$raiz/stubs/placaserie.sh" "$bin" 1 >/dev/null

@@ -16,6 +16,9 @@ if [ -z "$DISPLAY" ]; then
   pids="$pids $!"
   export DISPLAY=:96
   sleep 1
+  # Un gestor de ventanas como en un escritorio: sin él Mono no da Activated ni devuelve el foco tras un diálogo
+  openbox >/dev/null 2>&1 &
+  pids="$pids $!"
 fi
 export LANG=es_ES.UTF-8 MONO_IOMAP=all
 # El programa arranca en su carpeta: los ficheros de la línea de comandos van con su ruta completa
