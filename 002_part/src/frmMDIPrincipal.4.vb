@@ -79,6 +79,8 @@ Partial Public Class frmMDIPrincipal
         If clsError.proHayErrores Then
             clsErrorLocal = New frmError()
             clsErrorLocal.enuMuestraError(CONST_ERR_4, clsError)
+            ' Ya mostrados: el arranque (modPrincipal.Main) muestra sólo los que sigan
+            clsError.subBorraMensajesError()
             ' Logging is turned off when the settings fail to read. This must happen before the
             ' acquisition object is created, because it receives the log level in its constructor.
             _enuConfiguracionNivelLog = enuNivelLog.gNinguno
@@ -669,7 +671,7 @@ Partial Public Class frmMDIPrincipal
             blnEscribeParametroFicheroINI("General", "Nivel Log", strNombreFichero, CInt(_enuConfiguracionNivelLog).ToString)
             blnEscribeParametroFicheroINI("General", "Guarda Configuración", strNombreFichero, mnuArcGuardaConfiguracion.Checked.ToString)
             blnEscribeParametroFicheroINI("General", "Apertura Automática Activa", strNombreFichero, mnuArcAperturaAutomatica.Checked.ToString)
-            blnEscribeParametroFicheroINI("General", "Apertura Automática Fichero", strNombreFichero, _strAperturaAutomaticaFichero)
+            blnEscribeParametroFicheroINI("General", "Apertura Automática Fichero", strNombreFichero, If(_strAperturaAutomaticaFichero, ""))
             blnEscribeParametroFicheroINI("General", "Apertura Automática Maximiza", strNombreFichero, _blnAperturaAutomaticaMaximiza.ToString)
         Catch ex As Exception
             clsError.subAnadeMensaje(ex)

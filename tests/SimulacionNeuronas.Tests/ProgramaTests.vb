@@ -46,9 +46,9 @@ Public Class ProgramaTests
     Public Sub Salida_GuardaLaConfiguracionQueLeeElSiguienteArranque()
         Dim strDir As String = strDirectorioNuevo()
         Directory.CreateDirectory(strDir)
-        File.WriteAllText(Path.Combine(strDir, "Auto.txt"), "a")
         File.WriteAllText(Path.Combine(strDir, "Linea.txt"), "b")
-        subEscribeConfiguracion(Path.Combine(strDir, "Auto.txt"), False)
+        ' Primer arranque: sin fichero de configuración
+        File.Delete(strFicheroConfiguracion())
 
         ' El programa en otro proceso (la salida lo termina): fichero en la línea de comandos
         Dim psi As New ProcessStartInfo("mono", """" & GetType(ProgramaTests).Assembly.Location & """ """ & Path.Combine(strDir, "Linea.txt") & """")
@@ -59,14 +59,14 @@ Public Class ProgramaTests
         Dim strSalida As String = prc.StandardOutput.ReadToEnd()
         Assert.True(prc.WaitForExit(60000))
         Assert.Equal(0, prc.ExitCode)
-        Assert.Contains("ABIERTO:Auto", strSalida)
         Assert.Contains("ABIERTO:Linea", strSalida)
 
         Dim frm As frmMDIPrincipal = frmArranca(True)
         Try
             Assert.True(DirectCast(objMiembro(frm, "mnuArcGuardaConfiguracion"), ToolStripMenuItem).Checked)
-            Assert.True(DirectCast(objMiembro(frm, "mnuArcAperturaAutomatica"), ToolStripMenuItem).Checked)
-            Assert.Equal("Auto", Assert.Single(frm.MdiChildren).Text)
+            Assert.False(DirectCast(objMiembro(frm, "mnuArcAperturaAutomatica"), ToolStripMenuItem).Checked)
+            Assert.Empty(frm.MdiChildren)
+            Assert.Empty(lstErrores)
         Finally
             subCierra(frm)
         End Try
