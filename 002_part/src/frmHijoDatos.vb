@@ -56,6 +56,8 @@ Public Class frmHijoDatos
 
     ' Tipo de fichero del libro (CONST_TIPO_VTS o CONST_TIPO_XLS)
     Private _intTipoFichero As Integer
+    ' La hoja tiene cambios sin guardar
+    Private _blnCambiaDatos As Boolean
 
 #End Region
 
@@ -181,6 +183,7 @@ Public Class frmHijoDatos
 
         If Not IO.Directory.Exists(proUbicacionFichero) Then IO.Directory.CreateDirectory(proUbicacionFichero)
         AxF1Book.Write(strRutaFichero(), CShort(_intTipoFichero))
+        _blnCambiaDatos = False
 
     End Sub
 
@@ -229,7 +232,26 @@ Public Class frmHijoDatos
         AxF1Book.ShowColHeading = mnuHerCabeceras.Checked
     End Sub
 
+    Private Sub AxF1Book_EndEdit(ByVal sender As Object, ByVal e As System.EventArgs) Handles AxF1Book.EndEdit
+        _blnCambiaDatos = True
+    End Sub
+
+    ''' <summary>
+    ''' Con cambios sin guardar pregunta si se guardan; al salir de la aplicación
+    ''' también ofrece cancelar (la salida se detiene).
+    ''' </summary>
     Private Sub frmHijoDatos_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+
+        If _blnCambiaDatos Then
+            Select Case New frmMensaje("Atención", "¿Desea guardar el documento: " & proNombreFichero & " ?", _
+                                       If(gblnSalidaAplicacion, frmMensaje.enuTiposMensajes.gSiNoCancelar, frmMensaje.enuTiposMensajes.gSiNo)).ShowDialog()
+                Case DialogResult.Yes
+                    subGuarda()
+                Case DialogResult.Cancel
+                    e.Cancel = True
+                    Exit Sub
+            End Select
+        End If
 
         proCierraVentana = True
 

@@ -68,6 +68,9 @@ Namespace AxTTF160
         Private _intPrimeraFila As Integer = 0
         Private _fntNegrita As Font
 
+        ' El usuario ha cambiado una celda
+        Public Event EndEdit As EventHandler
+
         Public Sub New()
             _colHojas.Add(New clsHoja)
             dgvHoja.Dock = DockStyle.Fill
@@ -617,6 +620,7 @@ Namespace AxTTF160
 
         Private Sub dgvHoja_CellValuePushed(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles dgvHoja.CellValuePushed
             EntryRC(e.RowIndex + 1 + _intPrimeraFila, e.ColumnIndex + 1) = Convert.ToString(e.Value)
+            RaiseEvent EndEdit(Me, EventArgs.Empty)
         End Sub
 
         ' Las celdas bloqueadas de una hoja protegida no se editan
