@@ -462,7 +462,8 @@ Public Class frmHijoNeuronaPagina
     ''' </summary>
     Private Sub subSimulacionCambiaEstado(ByVal enuSimulacionNuevoEstado As enuSimulacionEstados)
 
-        If _enuSimulacionEstado = enuSimulacionEstados.gInicia Then
+        ' Finaliza desbloquea las propiedades también desde Congela
+        If _enuSimulacionEstado = enuSimulacionEstados.gInicia Or (_enuSimulacionEstado = enuSimulacionEstados.gCongela And enuSimulacionNuevoEstado = enuSimulacionEstados.gPara) Then
 
             If enuSimulacionNuevoEstado = enuSimulacionEstados.gCongela Then
 

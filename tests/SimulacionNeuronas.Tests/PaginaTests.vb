@@ -84,6 +84,12 @@ Public Class PaginaTests
             Assert.True(cnt(Of cntAxon)(frmPagina, "CntAxon1").proPropiedadesActivas)
             Assert.True(cnt(Of ToolStripButton)(frmPagina, "cmdtsbInicia").Enabled)
             Assert.False(cnt(Of ToolStripButton)(frmPagina, "cmdtsbFinaliza").Enabled)
+
+            ' Finaliza tras Congela también desbloquea las propiedades
+            subPulsa(frmPagina, "mnuSimInicio")
+            subPulsa(frmPagina, "cmdtsbCongela")
+            subPulsa(frmPagina, "mnuSimFinaliza")
+            Assert.True(generador.proPropiedadesActivas)
         Finally
             subCierra(frm)
         End Try
