@@ -584,7 +584,7 @@ Partial Public Class cntGenerador
     <Category("Neuronas-Formato"), Description("Eje X: Unidad Final"), ToolboxItem(True)> _
     Public Property proEjeXUnidadFinal() As Single
         Get
-            Return CntGraficoPagina1.proGrafico(0).proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesX, 0)
+            Return _sngUnidadFinal
         End Get
         Set(ByVal Value As Single)
             _sngUnidadFinal = Value
@@ -775,6 +775,7 @@ Partial Public Class cntGenerador
 
     Private Sub mnuModoRafaga_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuModoRafaga.Click
         Me.proPulsosTiempoRafagasActivas = Not Me.proPulsosTiempoRafagasActivas
+        RaiseEvent evtCambio(CONST_TIPO_OBJETO, _intNumeroGenerador, enuTipoAccion.gPropiedades)
     End Sub
 
 End Class
