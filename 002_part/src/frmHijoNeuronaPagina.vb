@@ -759,6 +759,8 @@ Public Class frmHijoNeuronaPagina
         Else
 
             _blnCambiaPropiedades = True
+            ' Sólo el cambio de vista (minimizada) recoloca los controles
+            If shtTipoAccion <> enuTipoAccion.gModo Then Exit Sub
 
             Select Case shtTipoObjeto
 
