@@ -203,11 +203,27 @@ Public Class frmHijoNeuronaPagina
 
         ' Dibuja el contenido del PictureBox sobre el Bitmap
         pnlBaseObjetos.DrawToBitmap(bmpFotografia, New Rectangle(0, 0, pnlBaseObjetos.Width, pnlBaseObjetos.Height))
+        subDibujaControles(pnlBaseObjetos, bmpFotografia)
 
         ' Copia el Bitmap en el Portapapeles
         Clipboard.SetDataObject(bmpFotografia, True)
 
     End Sub
+    ' Mono dibuja un control pero no sus hijos: cada uno se dibuja en su propia imagen (los ejes
+    ' de 004 quitan la traslación del Graphics) y ésta en su sitio
+    Private Sub subDibujaControles(ByVal ctlPadre As Control, ByVal bmpPadre As Bitmap)
+        For i As Integer = ctlPadre.Controls.Count - 1 To 0 Step -1
+            Dim ctlHijo As Control = ctlPadre.Controls(i)
+            If ctlHijo.Visible And ctlHijo.Width > 0 And ctlHijo.Height > 0 Then
+                Using bmpHijo As New Bitmap(ctlHijo.Width, ctlHijo.Height), grpPadre As Graphics = Graphics.FromImage(bmpPadre)
+                    ctlHijo.DrawToBitmap(bmpHijo, New Rectangle(0, 0, ctlHijo.Width, ctlHijo.Height))
+                    subDibujaControles(ctlHijo, bmpHijo)
+                    grpPadre.DrawImage(bmpHijo, ctlHijo.Left, ctlHijo.Top)
+                End Using
+            End If
+        Next
+    End Sub
+
     ''' <summary>
     ''' Controls are reset and given defaults first, and the file is read last, so stored values
     ''' override the defaults. Exceptions are added to clsError instead of being thrown.
@@ -704,6 +720,7 @@ Public Class frmHijoNeuronaPagina
 
         ' Dibuja el contenido del PictureBox sobre el Bitmap
         pnlBaseObjetos.DrawToBitmap(bmpFotografia, New Rectangle(0, 0, pnlBaseObjetos.Width, pnlBaseObjetos.Height))
+        subDibujaControles(pnlBaseObjetos, bmpFotografia)
 
         e.Graphics.DrawImage(bmpFotografia, New PointF(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top))
 

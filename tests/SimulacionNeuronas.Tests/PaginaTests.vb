@@ -147,8 +147,11 @@ Public Class PaginaTests
                     .GetField("Clipboard", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
                 img = DirectCast(clsPortapapeles.GetType().GetMethod("GetImage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(clsPortapapeles, Nothing), Image)
             End If
-            Assert.IsType(Of Bitmap)(img)
+            Dim bmp As Bitmap = Assert.IsType(Of Bitmap)(img)
             Assert.Equal(pnl.Size, img.Size)
+            ' No es de un solo color: los controles de la página están dibujados
+            Dim intFondo As Integer = bmp.GetPixel(0, 0).ToArgb
+            Assert.True(Enumerable.Range(0, bmp.Width * bmp.Height \ 9).Any(Function(i) bmp.GetPixel(i * 9 Mod bmp.Width, i * 9 \ bmp.Width).ToArgb <> intFondo))
         Finally
             subCierra(frm)
         End Try
