@@ -556,8 +556,6 @@ Partial Class frmHijoNeuronaPagina
         'frmHijoNeuronaPagina
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        ' Sin escalado: Mono escalaba la página y los gráficos de los controles quedaban recortados
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(1042, 646)
         Me.Controls.Add(Me.tsBarraHerramientas)
         Me.Controls.Add(Me.mnuPrincipal)

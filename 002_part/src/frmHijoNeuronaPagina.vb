@@ -101,6 +101,11 @@ Public Class frmHijoNeuronaPagina
 
     End Sub
 
+    ' Sin escalado: Mono escalaba la página (dos veces si se abría antes de cargarse la ventana
+    ' principal) y los gráficos de los controles quedaban recortados
+    Protected Overrides Sub ScaleCore(ByVal dx As Single, ByVal dy As Single)
+    End Sub
+
 #End Region
 
 #Region "Procesos"
