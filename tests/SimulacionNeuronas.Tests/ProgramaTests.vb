@@ -8,10 +8,10 @@ Imports V15_LibClasesVB
 Public Class ProgramaTests
 
     ' Configuración como la escribe subGuardaConfiguracion, con apertura automática del fichero dado
-    Private Shared Sub subEscribeConfiguracion(ByVal strAperturaFichero As String, ByVal blnGuarda As Boolean)
+    Private Shared Sub subEscribeConfiguracion(ByVal strAperturaFichero As String)
         Directory.CreateDirectory(strDirectorioDatos())
         File.WriteAllText(strFicheroConfiguracion(), "[General]" & vbCrLf & "versión=Versión 1.0" & vbCrLf & "Nivel Log=0" & vbCrLf &
-                          "Guarda Configuración=" & blnGuarda.ToString & vbCrLf & "Apertura Automática Activa=True" & vbCrLf &
+                          "Guarda Configuración=True" & vbCrLf & "Apertura Automática Activa=True" & vbCrLf &
                           "Apertura Automática Fichero=" & strAperturaFichero & vbCrLf & "Apertura Automática Maximiza=False" & vbCrLf)
     End Sub
 
@@ -24,7 +24,7 @@ Public Class ProgramaTests
         Dim strDir As String = strDirectorioNuevo()
         Directory.CreateDirectory(strDir)
         File.WriteAllText(Path.Combine(strDir, "Apuntes.txt"), "Potencial de reposo -80 mV")
-        subEscribeConfiguracion(Path.Combine(strDir, "Apuntes.txt"), True)
+        subEscribeConfiguracion(Path.Combine(strDir, "Apuntes.txt"))
 
         Dim frm As frmMDIPrincipal = frmArranca(True)
         Try
