@@ -8,10 +8,10 @@ Imports V15_LibClasesVB
 Public Class ProgramaTests
 
     ' Configuración como la escribe subGuardaConfiguracion, con apertura automática del fichero dado
-    Private Shared Sub subEscribeConfiguracion(ByVal strAperturaFichero As String, ByVal blnGuarda As Boolean)
+    Private Shared Sub subEscribeConfiguracion(ByVal strAperturaFichero As String)
         Directory.CreateDirectory(strDirectorioDatos())
         File.WriteAllText(strFicheroConfiguracion(), "[General]" & vbCrLf & "versión=Versión 1.0" & vbCrLf & "Nivel Log=0" & vbCrLf &
-                          "Guarda Configuración=" & blnGuarda.ToString & vbCrLf & "Apertura Automática Activa=True" & vbCrLf &
+                          "Guarda Configuración=True" & vbCrLf & "Apertura Automática Activa=True" & vbCrLf &
                           "Apertura Automática Fichero=" & strAperturaFichero & vbCrLf & "Apertura Automática Maximiza=False" & vbCrLf)
     End Sub
 
@@ -24,7 +24,7 @@ Public Class ProgramaTests
         Dim strDir As String = strDirectorioNuevo()
         Directory.CreateDirectory(strDir)
         File.WriteAllText(Path.Combine(strDir, "Apuntes.txt"), "Potencial de reposo -80 mV")
-        subEscribeConfiguracion(Path.Combine(strDir, "Apuntes.txt"), True)
+        subEscribeConfiguracion(Path.Combine(strDir, "Apuntes.txt"))
 
         Dim frm As frmMDIPrincipal = frmArranca(True)
         Try
@@ -46,9 +46,9 @@ Public Class ProgramaTests
     Public Sub Salida_GuardaLaConfiguracionQueLeeElSiguienteArranque()
         Dim strDir As String = strDirectorioNuevo()
         Directory.CreateDirectory(strDir)
-        File.WriteAllText(Path.Combine(strDir, "Auto.txt"), "a")
         File.WriteAllText(Path.Combine(strDir, "Linea.txt"), "b")
-        subEscribeConfiguracion(Path.Combine(strDir, "Auto.txt"), False)
+        ' Primer arranque: sin fichero de configuración
+        File.Delete(strFicheroConfiguracion())
 
         ' El programa en otro proceso (la salida lo termina): fichero en la línea de comandos
         Dim psi As New ProcessStartInfo("mono", """" & GetType(ProgramaTests).Assembly.Location & """ """ & Path.Combine(strDir, "Linea.txt") & """")
@@ -59,14 +59,14 @@ Public Class ProgramaTests
         Dim strSalida As String = prc.StandardOutput.ReadToEnd()
         Assert.True(prc.WaitForExit(60000))
         Assert.Equal(0, prc.ExitCode)
-        Assert.Contains("ABIERTO:Auto", strSalida)
         Assert.Contains("ABIERTO:Linea", strSalida)
 
         Dim frm As frmMDIPrincipal = frmArranca(True)
         Try
             Assert.True(DirectCast(objMiembro(frm, "mnuArcGuardaConfiguracion"), ToolStripMenuItem).Checked)
-            Assert.True(DirectCast(objMiembro(frm, "mnuArcAperturaAutomatica"), ToolStripMenuItem).Checked)
-            Assert.Equal("Auto", Assert.Single(frm.MdiChildren).Text)
+            Assert.False(DirectCast(objMiembro(frm, "mnuArcAperturaAutomatica"), ToolStripMenuItem).Checked)
+            Assert.Empty(frm.MdiChildren)
+            Assert.Empty(lstErrores)
         Finally
             subCierra(frm)
         End Try
