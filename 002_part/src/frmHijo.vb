@@ -112,6 +112,20 @@ Public MustInherit Class frmHijo
         End Try
     End Sub
 
+    ' Con cambios sin guardar pregunta si se guardan (al salir de la aplicación también ofrece
+    ' cancelar, y la salida se detiene); con Sí guarda con subGuardado. Devuelve True si se cancela
+    Protected Function blnCierreCancelado(ByVal blnCambios As Boolean, ByVal subGuardado As Action) As Boolean
+        If Not blnCambios Then Return False
+        Select Case New V15_LibClasesVB.frmMensaje("Atención", "¿Desea guardar el documento: " & proNombreFichero & " ?", _
+                                   If(gblnSalidaAplicacion, V15_LibClasesVB.frmMensaje.enuTiposMensajes.gSiNoCancelar, V15_LibClasesVB.frmMensaje.enuTiposMensajes.gSiNo)).ShowDialog()
+            Case DialogResult.Yes
+                subGuardado()
+            Case DialogResult.Cancel
+                Return True
+        End Select
+        Return False
+    End Function
+
     ' Diálogo Guardar Como; si se acepta, el documento toma el nombre y la ubicación elegidos
     Protected Function blnGuardaComoDialogo(ByVal dlgGraba As SaveFileDialog, ByVal strFiltro As String, _
                                             Optional ByVal intIndiceFiltro As Integer = 0) As Boolean

@@ -163,15 +163,9 @@ Public Class frmHijoDatos
     ''' </summary>
     Private Sub frmHijoDatos_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
-        If _blnCambiaDatos Then
-            Select Case New frmMensaje("Atención", "¿Desea guardar el documento: " & proNombreFichero & " ?", _
-                                       If(gblnSalidaAplicacion, frmMensaje.enuTiposMensajes.gSiNoCancelar, frmMensaje.enuTiposMensajes.gSiNo)).ShowDialog()
-                Case DialogResult.Yes
-                    subGuarda()
-                Case DialogResult.Cancel
-                    e.Cancel = True
-                    Exit Sub
-            End Select
+        If blnCierreCancelado(_blnCambiaDatos, AddressOf subGuarda) Then
+            e.Cancel = True
+            Exit Sub
         End If
 
         proCierraVentana = True

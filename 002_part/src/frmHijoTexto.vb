@@ -188,22 +188,9 @@ Public Class frmHijoTexto
     ''' </summary>
     Private Sub frmHijoTexto_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
-        Dim frmPregunta As frmMensaje
-        Dim strMensaje As String = "¿Desea guardar el documento: " & proNombreFichero & " ?"
-
-        If _blnCambiaTexto Then
-            If gblnSalidaAplicacion Then
-                frmPregunta = New frmMensaje("Atención", strMensaje, frmMensaje.enuTiposMensajes.gSiNoCancelar)
-            Else
-                frmPregunta = New frmMensaje("Atención", strMensaje, frmMensaje.enuTiposMensajes.gSiNo)
-            End If
-            Select Case frmPregunta.ShowDialog()
-                Case DialogResult.Yes
-                    subGuarda()
-                Case DialogResult.Cancel
-                    e.Cancel = True
-                    Exit Sub
-            End Select
+        If blnCierreCancelado(_blnCambiaTexto, AddressOf subGuarda) Then
+            e.Cancel = True
+            Exit Sub
         End If
 
         proCierraVentana = True
