@@ -554,8 +554,8 @@ Public Class frmHijoAdquisicionGraficos
 #Region " Subrutinas generales "
 
     ''' <summary>
-    ''' The page is written first by subGuarda. The file is then reopened in Append mode, so the
-    ''' [Datos Generales] section follows whatever subGuarda wrote.
+    ''' The page is written first by subGuarda, to its own .pagina file. The .GPD is then rewritten
+    ''' with the [Datos Generales] section alone, so each save leaves one current section.
     ''' </summary>
     Private Sub subGuardaCambios()
         Dim intI, intJ As Integer
@@ -566,7 +566,7 @@ Public Class frmHijoAdquisicionGraficos
         Call proGraficoPagina.subGuarda(clsError)
 
         intArchivoNumero = FreeFile()
-        FileOpen(intArchivoNumero, proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION, OpenMode.Append)
+        FileOpen(intArchivoNumero, proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION, OpenMode.Output)
         PrintLine(intArchivoNumero, "[Datos Generales]")
         PrintLine(intArchivoNumero, "Versión=" & CONST_VERSION_FICHERO_DATOS)
         ' Written as the enum's integer value and read back with CType in subLeeDatosGrafico.

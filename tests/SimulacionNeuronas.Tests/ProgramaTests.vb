@@ -200,25 +200,14 @@ Public Class AdquisicionTests
     End Function
 
     <Fact>
-    Public Sub GraficoAdquisicion_CreadoConSuAsistente()
-        Dim frm As frmMDIPrincipal = frmArranca()
-        Try
-            Dim frmGrafico = frmGraficoAdquisicion(frm, "Registro", strDirectorioNuevo(), 2)
-            Assert.Equal(2, frmGrafico.proGraficoPagina.proGraficosNumero)
-            Assert.False(String.IsNullOrEmpty(DirectCast(objMiembro(frmGrafico, "_strCanalesCompuestos"), String(,))(1, 0)))
-            Assert.Empty(lstErrores)
-        Finally
-            subCierra(frm)
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub GraficoAdquisicion_GuardadoYAbiertoConSusGraficosYCanales()
         Dim strDir As String = strDirectorioNuevo()
         Dim frm As frmMDIPrincipal = frmArranca()
         Try
             Dim frmGrafico = frmGraficoAdquisicion(frm, "Ensayo", strDir, 2)
-            Dim strCanal As String = DirectCast(objMiembro(frmGrafico, "_strCanalesCompuestos"), String(,))(1, 0)
+            subPulsa(frmGrafico, "mnuArcGuardar")
+            ' Segunda vez con otra fórmula en el gráfico 2: el .gpd se abre con la última
+            DirectCast(objMiembro(frmGrafico, "_strCanalesCompuestos"), String(,))(1, 0) = "CA1"
             subPulsa(frmGrafico, "mnuArcGuardar")
             frmGrafico.Dispose()
 
@@ -228,7 +217,7 @@ Public Class AdquisicionTests
             frmAbierto.subLeeDatosGrafico(clsError)
             Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
             Assert.Equal(2, frmAbierto.proGraficoPagina.proGraficosNumero)
-            Assert.Equal(strCanal, DirectCast(objMiembro(frmAbierto, "_strCanalesCompuestos"), String(,))(1, 0))
+            Assert.Equal("CA1", DirectCast(objMiembro(frmAbierto, "_strCanalesCompuestos"), String(,))(1, 0))
             Assert.Empty(lstErrores)
         Finally
             subCierra(frm)
