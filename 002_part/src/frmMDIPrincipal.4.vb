@@ -160,7 +160,7 @@ Partial Public Class frmMDIPrincipal
         ' Devices are added only under the acquisition license, in the order recording, serial,
         ' USBDRV, and only those whose flag is set.
         If gblnLicenciaAdquisicionDisponible Then
-            gstrLicArchivosDisponibles += "|Archivo Gráficos Adquisición (*.gpd)|*.gpd"
+            gstrLicArchivosDisponibles += "|Archivo Gráficos Adquisición (*.gpd)|*.gpd;*.GPD"
             If _clsAdquisicion.proLicActivoDispositivoGrabacion Then _clsAdquisicion.subDispositivoAnade(clsError, New V15_LibreriaDispositivos.clsDispositivoGrabacion(_clsAdquisicion))
             If _clsAdquisicion.proLicActivoDispositivoSerie Then _clsAdquisicion.subDispositivoAnade(clsError, New V15_LibreriaDispositivos.clsDispositivoSerie(_clsAdquisicion))
             If _clsAdquisicion.proLicActivoDispositivoUSBDRV Then _clsAdquisicion.subDispositivoAnade(clsError, New V15_LibreriaDispositivos.clsDispositivoUSBDRV(_clsAdquisicion))
