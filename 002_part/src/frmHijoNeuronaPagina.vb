@@ -478,8 +478,9 @@ Public Class frmHijoNeuronaPagina
 
     ''' <summary>
     ''' The three checks below all test the old state, which changes only at the end. That keeps
-    ''' exactly one block running per call. The new state is stored even when no block matched. The
-    ''' menu and toolbar offer only commands that lead to a handled transition.
+    ''' one block running per call, except Finaliza after Congela, which runs the first block (it
+    ''' unlocks the properties) and the third. The new state is stored even when no block matched.
+    ''' The menu and toolbar offer only commands that lead to a handled transition.
     ''' </summary>
     Private Sub subSimulacionCambiaEstado(ByVal enuSimulacionNuevoEstado As enuSimulacionEstados)
 
@@ -782,7 +783,7 @@ Public Class frmHijoNeuronaPagina
 
             _blnCambiaPropiedades = True
             ' Sólo el cambio de vista (minimizada) recoloca los controles
-            If shtTipoAccion <> enuTipoAccion.gModo Then Exit Sub
+            If shtTipoAccion <> enuNeuronaTipoAccion.gModo Then Exit Sub
 
             Select Case shtTipoObjeto
 

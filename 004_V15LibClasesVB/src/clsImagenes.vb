@@ -505,8 +505,8 @@ Get
 End Get
 End Property
 ''' <summary>
-''' Reads the picture from disk on each call through bmpImagen. gUniversidad and gFacultad load PIC0005 and PIC0004, so file numbers
-''' do not follow enum order.
+''' Reads the picture from disk on each call through bmpImagen. gUniversidad and gFacultad
+''' load PIC0005 and PIC0004, so file numbers do not follow enum order.
 ''' </summary>
 Public ReadOnly Property proImgImagen(ByVal enuImagen As enuImagenes) As Image
 Get

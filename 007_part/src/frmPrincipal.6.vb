@@ -184,8 +184,8 @@ Partial Public Class frmPrincipal
             .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.gEjesX, 0) = clrMarco
             .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gEjesX, 0) = clsGraficoEje.enuEscalaTipo.gFechaCorta
 
-            ' El eje de tiempo empieza a medianoche del día en que se crea el gráfico (aún sin trazos);
-            ' al cambiar el estilo se conserva el inicio que fijó la adquisición o la reproducción.
+            ' The time axis starts at midnight of the day the chart is created (still without traces).
+            ' A later restyle keeps the start that the acquisition or the replay set.
             If .proTrazoNumero = 0 Then .proEjeUnidadesUnidadInicialFecha(clsGrafico.enuGrupoEjes.gEjesX, 0) = Now.Date
             .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gEjesX, 0) = _shtVisualizaSenalesNumeroUnidades
 
