@@ -216,11 +216,15 @@ Public MustInherit Class clsDispositivoPlaca
         Next
     End Sub
 
+    Private _objTestAnteriores() As Object                      ' Valores instantáneos de antes de la ventana de test
+
     ''' <summary>
     ''' Orden de las ventanas de test: modo instantáneo con la escala, las muestras, el canal base y
-    ''' el número de canales elegidos, sin grabación, y el comando sin datos (la ventana pone los suyos)
+    ''' el número de canales elegidos, sin grabación, y el comando sin datos (la ventana pone los suyos).
+    ''' La primera vez guarda los valores del dispositivo, que subTestRestaura devuelve al cerrar la ventana.
     ''' </summary>
     Friend Sub subTestPrepara(ByVal intComando As Integer, ByVal strEscala As String, ByVal strMuestras As String, ByVal strCanalBase As String, ByVal strNumeroCanales As String)
+        If IsNothing(_objTestAnteriores) Then _objTestAnteriores = New Object() {proInstEscalaTemporal, proInstMuestrasMaximas, proInstCanalBase, proInstNumeroCanales, proInstGrabacionActiva}
         proInstEscalaTemporal = CInt(strEscala)
         proInstMuestrasMaximas = CShort(strMuestras)
         proInstCanalBase = CShort(strCanalBase)
@@ -229,6 +233,20 @@ Public MustInherit Class clsDispositivoPlaca
         proInstMiliSegundoInicial = timeGetTime()
         _intEmisionComando = intComando
         _intEmisionNumeroDatos = 0
+    End Sub
+
+    ''' <summary>
+    ''' Cierre de las ventanas de test: la escala, las muestras, el canal base, el número de canales y
+    ''' la grabación vuelven a los de antes de la primera prueba (sin pruebas no hay nada que devolver)
+    ''' </summary>
+    Friend Sub subTestRestaura()
+        If IsNothing(_objTestAnteriores) Then Exit Sub
+        proInstEscalaTemporal = _objTestAnteriores(0)
+        proInstMuestrasMaximas = _objTestAnteriores(1)
+        proInstCanalBase = _objTestAnteriores(2)
+        proInstNumeroCanales = _objTestAnteriores(3)
+        proInstGrabacionActiva = _objTestAnteriores(4)
+        _objTestAnteriores = Nothing
     End Sub
 
     ''' <summary>

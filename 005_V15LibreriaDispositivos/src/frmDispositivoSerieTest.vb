@@ -886,6 +886,7 @@ Public Class frmDispositivoSerieTest
         Else
             ' Permite el cierre del formulario
             e.Cancel = False
+            _clsDispositivoSerie.subTestRestaura()
         End If
 
     End Sub

@@ -664,6 +664,7 @@ Partial Public Class frmDispositivoUSBDRVTest
             e.Cancel = True
         Else
             e.Cancel = False
+            _clsDispositivoUSBDRV.subTestRestaura()
         End If
     End Sub
 

@@ -61,6 +61,34 @@ Public Class DispositivoUSBTests
         Next
     End Sub
 
+    ' Una medida en la ventana de test (minutos, canal base 3, 3 canales, 10 M): al cerrarla el dispositivo
+    ' tiene los valores instantáneos y la grabación de antes de abrirla
+    <Fact>
+    Public Sub VentanaTest_AlCerrar_DispositivoConSusValores()
+        Dim strCarpeta As String = DispositivoSerieTests.strCarpetaNueva()
+        Dim clsPlaca As New clsDispositivoUSBDRV(New clsAdquisicion(strCarpeta, strCarpeta, strCarpeta, strCarpeta, 6, 6, enuNivelLog.gNinguno, New clsError, HerramientasTests.clsImagenesPrueba()))
+        clsPlaca.proInstMuestrasMaximas = 5
+        clsPlaca.proInstCanalBase = 2
+        clsPlaca.proInstNumeroCanales = 4
+        clsPlaca.proInstGrabacionActiva = True
+        Dim frmTest As New frmDispositivoUSBDRVTest(clsPlaca, New clsError)
+        frmTest.Show()
+        CObj(frmTest.Controls.Find("cntComando", True)(0)).subIdFija(CShort(clsDispositivoUSBDRV.enuComandos.gMedida))
+        CObj(frmTest.Controls.Find("cntCanalBase", True)(0)).subIdFija(3)
+        CObj(frmTest.Controls.Find("cntNumeroCanales", True)(0)).subIdFija(3)
+        CObj(frmTest.Controls.Find("cntMuestras", True)(0)).subIdFija(10)
+        CObj(frmTest.Controls.Find("cntEscalaTemporal", True)(0)).subIdFija(enuEscalaTemporal.gMinutos)
+
+        Dim clsError As clsError = HerramientasTests.clsEjecuta(frmTest, "subEjecucionInicia")
+        Assert.Equal(10, clsPlaca.proInstMuestrasMaximas)
+        DispositivoSerieTests.subEspera(Function() False, 300)
+        HerramientasTests.subEjecuta(frmTest, "subEjecucionPara", clsError)
+        frmTest.Close()
+
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        Assert.Equal(New Object() {enuEscalaTemporal.gSegundos, 5S, 2S, 4S, True}, New Object() {clsPlaca.proInstEscalaTemporal, clsPlaca.proInstMuestrasMaximas, clsPlaca.proInstCanalBase, clsPlaca.proInstNumeroCanales, clsPlaca.proInstGrabacionActiva})
+    End Sub
+
     ' Otro VID/PID: el controlador no cuenta ningún dispositivo y la orden no se envía
     <Fact>
     Public Sub DispositivoNoConectado_EstadoApagado()
