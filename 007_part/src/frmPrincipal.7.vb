@@ -647,6 +647,7 @@ Partial Public Class frmPrincipal
             _clsAdquisicion.subLogEntradaLinea(_clsAdquisicion.proModoTexto & "-Para-Error: " & clsError.proTextoMensajes)
             'actualizacion de estado por el mensaje anterior
             subAdqAjustaEstado(Nothing)
+            _clsAdquisicion.proDispositivoGrabacion.subInstPara(clsError) 'suelta el .DAT de la reproducción, como Para
             'muestra anomalia
             Dim frmI As New frmError
             frmI.enuMuestraError("frmPrin cmdtbNavAtras_Click", clsError)
@@ -671,6 +672,7 @@ Partial Public Class frmPrincipal
             _clsAdquisicion.subLogEntradaLinea(_clsAdquisicion.proModoTexto & "-Para-Error: " & clsError.proTextoMensajes)
             'actualizacion de estado por el mensaje anterior
             subAdqAjustaEstado(Nothing)
+            _clsAdquisicion.proDispositivoGrabacion.subInstPara(clsError) 'suelta el .DAT de la reproducción, como Para
             'muestra anomalia
             Dim frmI As New frmError
             frmI.enuMuestraError("frmPrin cmdtbNavDelante_Click", clsError)
@@ -694,6 +696,7 @@ Partial Public Class frmPrincipal
             _clsAdquisicion.subLogEntradaLinea(_clsAdquisicion.proModoTexto & "-Para-Error: " & clsError.proTextoMensajes)
             'actualizacion de estado por el mensaje anterior
             subAdqAjustaEstado(Nothing)
+            _clsAdquisicion.proDispositivoGrabacion.subInstPara(clsError) 'suelta el .DAT de la reproducción, como Para
             'muestra anomalia
             Dim frmI As New frmError
             frmI.enuMuestraError("frmPrin cmdtbNavDelanteX_Click", clsError)
@@ -717,6 +720,7 @@ Partial Public Class frmPrincipal
             _clsAdquisicion.subLogEntradaLinea(_clsAdquisicion.proModoTexto & "-Para-Error: " & clsError.proTextoMensajes)
             'actualizacion de estado por el mensaje anterior
             subAdqAjustaEstado(Nothing)
+            _clsAdquisicion.proDispositivoGrabacion.subInstPara(clsError) 'suelta el .DAT de la reproducción, como Para
             'muestra anomalia
             Dim frmI As New frmError
             frmI.enuMuestraError("frmPrin cmdtbNavAtrasX_Click", clsError)

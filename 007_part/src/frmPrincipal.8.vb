@@ -384,6 +384,7 @@ Partial Public Class frmPrincipal
             ' Passing Nothing keeps this call's outcome out of clsErr, so the dialog below reports
             ' only the navigation error.
             subAdqAjustaEstado(Nothing)
+            _clsAdquisicion.proDispositivoGrabacion.subInstPara(clsErr) 'suelta el .DAT de la reproducción, como Para
 
             Dim frmE As New V15_LibClasesVB.frmError
             frmE.enuMuestraError("frmPrin mnuAdqNavDelante_Click", clsErr)
@@ -410,6 +411,7 @@ Partial Public Class frmPrincipal
             ' adjustment, then the dialog.
             _clsAdquisicion.subLogEntradaLinea(_clsAdquisicion.proModoTexto & "-" & "Para-Error: " & clsErr.proTextoMensajes)
             subAdqAjustaEstado(Nothing)
+            _clsAdquisicion.proDispositivoGrabacion.subInstPara(clsErr) 'suelta el .DAT de la reproducción, como Para
 
             Dim frmE As New V15_LibClasesVB.frmError
             frmE.enuMuestraError("frmPrin mnuAdqNavAtras_Click", clsErr)

@@ -116,17 +116,7 @@ Public Class AdquisicionTests
         Dim frm As frmPrincipal = H.frmArranca(False)
         Try
             ' copia de la grabación con una muestra más a las 00:00 del final del marco de 5 días
-            Dim strCopia As String = Path.ChangeExtension(_clsAdq.strGrabacion, Nothing) & "_0000"
-            File.Copy(_clsAdq.strGrabacion, strCopia & ".BUF", True)
-            Dim lstDatos As List(Of String) = File.ReadAllLines(Path.ChangeExtension(_clsAdq.strGrabacion, ".DAT")).ToList()
-            Dim strUltima As String = lstDatos(lstDatos.Count - 2)
-            lstDatos.Insert(lstDatos.Count - 1, AdquisicionSerie.strSegundo(_clsAdq.Puntos("Senales00")(0).Key.Date.AddDays(5)) & strUltima.Substring(strUltima.IndexOf(";"c)))
-            File.WriteAllText(strCopia & ".DAT", String.Join(vbCrLf, lstDatos) & vbCrLf)
-            Dim clsGrabacion As clsDispositivoGrabacion = DirectCast(H.objMiembro(H.objMiembro(frm, "_clsAdquisicion"), "proDispositivoGrabacion"), clsDispositivoGrabacion)
-            ' la ruta como la da la ventana de grabaciones: ubicación \ nombre
-            clsGrabacion.proFicheroDatos = gstrDirectorioDatos & "\GrabacionesBuffer\" & Path.GetFileName(strCopia) & ".BUF"
-            H.subPulsa(frm, "mnuAdqDispositivoGrabacion")
-            H.subPulsa(frm, "mnuAdqInicia")
+            strReproduceCopia(frm, "_0000")
             For Each strPagina As String In {"Contadores", "Senales"}
                 For intJaula As Integer = 0 To 1
                     For shtTrazo As Short = 0 To 2
@@ -147,5 +137,39 @@ Public Class AdquisicionTests
             frm.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub UnErrorAlAvanzarParaLaReproduccionYSueltaElDAT()
+        Dim frm As frmPrincipal = H.frmArranca(False)
+        Try
+            ' tras la muestra de las 00:00, una línea dañada que el paso Delante lee: la reproducción para con error
+            Dim strCopia As String = strReproduceCopia(frm, "_error", "x")
+            H.subPulsa(frm, "cmdtbNavDelante")
+            ' Modificar Datos reescribe el .DAT abriéndolo así (clsRecorreBuffer.subFijoEscribeRegistro)
+            Using New FileStream(strCopia & ".DAT", FileMode.Open, FileAccess.ReadWrite, FileShare.Read)
+            End Using
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reproduce una copia de la grabación con una muestra más a las 00:00 del final del marco de
+    ''' 5 días y, tras ella, las líneas dadas; devuelve la copia sin extensión
+    ''' </summary>
+    Private Function strReproduceCopia(ByVal frm As frmPrincipal, ByVal strSufijo As String, ParamArray strLineas() As String) As String
+        Dim strCopia As String = Path.ChangeExtension(_clsAdq.strGrabacion, Nothing) & strSufijo
+        File.Copy(_clsAdq.strGrabacion, strCopia & ".BUF", True)
+        Dim lstDatos As List(Of String) = File.ReadAllLines(Path.ChangeExtension(_clsAdq.strGrabacion, ".DAT")).ToList()
+        Dim strUltima As String = lstDatos(lstDatos.Count - 2)
+        lstDatos.InsertRange(lstDatos.Count - 1, strLineas.Prepend(AdquisicionSerie.strSegundo(_clsAdq.Puntos("Senales00")(0).Key.Date.AddDays(5)) & strUltima.Substring(strUltima.IndexOf(";"c))))
+        File.WriteAllText(strCopia & ".DAT", String.Join(vbCrLf, lstDatos) & vbCrLf)
+        Dim clsGrabacion As clsDispositivoGrabacion = DirectCast(H.objMiembro(H.objMiembro(frm, "_clsAdquisicion"), "proDispositivoGrabacion"), clsDispositivoGrabacion)
+        ' la ruta como la da la ventana de grabaciones: ubicación \ nombre
+        clsGrabacion.proFicheroDatos = gstrDirectorioDatos & "\GrabacionesBuffer\" & Path.GetFileName(strCopia) & ".BUF"
+        H.subPulsa(frm, "mnuAdqDispositivoGrabacion")
+        H.subPulsa(frm, "mnuAdqInicia")
+        Return strCopia
+    End Function
 
 End Class
