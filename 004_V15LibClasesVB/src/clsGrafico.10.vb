@@ -53,6 +53,12 @@ Partial Public Class clsGrafico
             sngSoporteOtroLargo = e.PageSettings.PaperSize.Height - e.PageSettings.Margins.Bottom - e.PageSettings.Margins.Top
 
         End If
+        'Mono mide y pinta el texto en la impresora en puntos sea cual sea PageUnit (Display, centésimas de pulgada):
+        'en la impresora se pinta en puntos, con las medidas pasadas a puntos (1/100" = 0,72 puntos)
+        If Not DirectCast(sender, Printing.PrintDocument).PrintController.IsPreview Then
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            intMargenInferior *= 0.72 : intMargenSuperior *= 0.72 : sngSoporteOtroAncho *= 0.72 : sngSoporteOtroLargo *= 0.72
+        End If
 
         ' Each print page is drawn by the same routine as the on-screen chart, inside the area
         ' left over after the margins.
