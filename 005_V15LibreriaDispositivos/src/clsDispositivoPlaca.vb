@@ -89,7 +89,6 @@ Public MustInherit Class clsDispositivoPlaca
             .proInstNumeroCanales = proInstNumeroCanales
             .proDemaEventos = proDemaEventos
             If .ShowDialog() <> Windows.Forms.DialogResult.OK Then Return False
-            proInstEscalaTemporal = .proInstEscalaTemporal
             proInstMuestrasMaximas = .proInstMuestrasMaximas
             proInstEntradasAD = .proInstEntradasAD
             proInstEntradasIO = .proInstEntradasIO

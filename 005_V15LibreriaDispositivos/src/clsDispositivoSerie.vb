@@ -129,6 +129,7 @@ Public Class clsDispositivoSerie
             .proHardware = proHardware
             .cntEscalaTemporal.subIdFija(proInstEscalaTemporal)
             If blnPropiedadesMuestra(frmPropiedades) Then
+                If .cntEscalaTemporal.strIdSelecionado() <> "" Then proInstEscalaTemporal = .proInstEscalaTemporal   ' una escala que la ventana no lista (la de muestras) se conserva
                 proPuerto = .proPuerto
                 proHardware = .proHardware
             End If

@@ -164,6 +164,7 @@ Public Class clsDispositivoUSBDRV
             .proPropiedadesPermisos = enuPermisos
             .cntEscalaTemporal.subIdFija(proInstEscalaTemporal)
             If blnPropiedadesMuestra(frmPropiedades) Then
+                If .cntEscalaTemporal.strIdSelecionado() <> "" Then proInstEscalaTemporal = .proInstEscalaTemporal   ' una escala que la ventana no lista (la de muestras) se conserva
                 If .proMatchVID <> proMatchVID Or .proMatchPID <> proMatchPID Or .proInstancia <> proInstancia Then subInstCierra()
                 proMatchVID = .proMatchVID
                 proMatchPID = .proMatchPID

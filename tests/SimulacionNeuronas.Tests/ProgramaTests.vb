@@ -174,6 +174,8 @@ Public Class AdquisicionTests
     Private Shared Function clsAdquisicionTrasLicencia(ByVal frm As frmMDIPrincipal) As V15_LibreriaDispositivos.clsAdquisicion
         Dim clsError As New clsError
         Dim clsAdq = DirectCast(objMiembro(frm, "_clsAdquisicion"), V15_LibreriaDispositivos.clsAdquisicion)
+        clsAdq.proLicActivoModoInstantaneo = True   ' los dos modos, como la licencia "X"
+        clsAdq.proLicActivoModoDemanda = True
         clsAdq.subDispositivoAnade(clsError, New V15_LibreriaDispositivos.clsDispositivoUSBDRV(clsAdq))
         subLlama(frm, "subUSBDRVConfigura", clsError)
         clsAdq.subDispositivoActualFijaUSBDRV()
@@ -259,6 +261,25 @@ Public Class AdquisicionTests
             Next
         Finally
             clsAdq.proDispositivoUSBDRV.subInstPara(clsError)
+            subCierra(frm)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PropiedadesUSB_AceptarTomaLasMuestrasYConservaLaEscalaDeMuestras()
+        Dim frm As frmMDIPrincipal = frmArranca()
+        Dim clsAdq = clsAdquisicionTrasLicencia(frm)
+        Try
+            ' Adquisición > Propiedades, Instantáneo: 5 M y Aceptar; la escala de 002 (gUnidades) no está en la lista
+            subAtiende(Of V15_LibreriaDispositivos.frmDispositivoUSBDRVPropiedades)(
+                Sub(f)
+                    f.proInstMuestrasMaximas = 5
+                    subPulsa(f, "cmdAceptar")
+                End Sub)
+            subLlama(frm, "subAdquisicionPropiedades")
+            Assert.Equal(5S, clsAdq.proDispositivoUSBDRV.proInstMuestrasMaximas)
+            Assert.Equal(enuEscalaTemporal.gUnidades, clsAdq.proDispositivoUSBDRV.proInstEscalaTemporal)
+        Finally
             subCierra(frm)
         End Try
     End Sub
