@@ -164,6 +164,7 @@ Partial Public Class frmMDIPrincipal
         _clsAdquisicion.proDispositivoUSBDRV.proEmisionDatos(2) = udtEventoDemanda.btyDatosComando(3)
         _clsAdquisicion.proDispositivoUSBDRV.proInstGrabacionActiva = False   ' la demanda graba con su evento Graba, no en el buffer del instantáneo
         _clsAdquisicion.proDispositivoUSBDRV.subInstInicia(clsError)
+        _clsAdquisicion.proDispositivoUSBDRV.subInstPara(clsError)   ' la lectura de demanda es una muestra: el dispositivo no sigue muestreando
         ' The stored timestamp is the next scheduled date. The Graba operation later writes this
         ' buffer as it stands.
         _udtDemandaDatoBuffer.dtmFecha = udtEventoDemanda.dtmFechaSiguiente

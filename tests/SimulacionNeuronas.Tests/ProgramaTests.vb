@@ -249,12 +249,19 @@ Public Class AdquisicionTests
             udtMedida.subReserva(0, 18)
             udtMedida.subCargaEvento(clsAdq.proDispositivoUSBDRV.proDemaEventos.Split("~"c)(0))
             udtMedida.btyDatosComando(3) = 4
+            udtMedida.dtmFechaSiguiente = #1/29/2024 10:15:00 AM#
             subLlama(frm, "subAdquisicionDemandaOperacionAdquiere", clsError, udtMedida)
             Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+            ' Medio segundo sin eventos (la placa muestrea a 10 M/s en instantáneo): no hay más lecturas
+            Dim dtmFin As Date = Now.AddMilliseconds(500)
+            Do While Now < dtmFin
+                Application.DoEvents()
+            Loop
 
-            ' Lo que graba el evento Graba. La placa simulada da en cada canal 2,5 + 2 sen(t + canal) V: tres canales seguidos
-            ' leídos a la vez cumplen (v0 - 2,5) + (v2 - 2,5) = 2 cos(1) (v1 - 2,5)
+            ' Lo que graba el evento Graba: la lectura del evento, con su hora. La placa simulada da en cada canal
+            ' 2,5 + 2 sen(t + canal) V: tres canales seguidos leídos a la vez cumplen (v0 - 2,5) + (v2 - 2,5) = 2 cos(1) (v1 - 2,5)
             Dim udtDato = DirectCast(objMiembro(frm, "_udtDemandaDatoBuffer"), V15_LibreriaDispositivos.clsAdquisicion.udtDatoBuffer)
+            Assert.Equal(udtMedida.dtmFechaSiguiente, udtDato.dtmFecha)
             Dim sngV() As Single = udtDato.sngValores.Take(4).Select(Function(v) v - 2.5F).ToArray()
             For k As Integer = 1 To 2
                 Assert.InRange(sngV(k - 1) + sngV(k + 1) - 2 * Math.Cos(1) * sngV(k), -0.02, 0.02)
