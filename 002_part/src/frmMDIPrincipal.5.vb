@@ -437,11 +437,10 @@ Partial Public Class frmMDIPrincipal
         Dim dblTiempo As Double
 
         ' Samples that arrive after an error or a stop are dropped. A stopped reader also stops
-        ' the replay.
+        ' the replay; it stops with its last sample, which is still drawn.
         If clsError.proHayErrores Or _clsAdquisicion.proEstado = enuEstado.Parada Then Exit Sub
         If _clsAdquisicion.proDispositivoGrabacion.proEstado = clsRecorreBuffer.enuEstadoLectura.Parada Then
             subGrabacionInstParaAdq(clsError)
-            Exit Sub
         End If
 
         For shtNumeroMDI = MdiChildren.Length - 1 To CShort(0) Step -1

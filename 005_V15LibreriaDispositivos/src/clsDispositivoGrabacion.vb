@@ -42,6 +42,7 @@ Public Class clsDispositivoGrabacion
 
     Public Sub New(ByRef clsAdquisicion As clsAdquisicion)
         MyBase.New(enuTipo.gGrabacion, clsAdquisicion)
+        proDemaEventos = "00;Visualiza;001;1;" & CInt(clsAdquisicion.enuTipo.gVisualiza).ToString("X2")   ' demanda: cada segundo mira si la reproducción acabó (subGrabacionDemaOperacionVisualiza de 002)
     End Sub
 
 #Region "Reproducción"

@@ -290,4 +290,48 @@ Public Class AdquisicionTests
             subCierra(frm)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub DemandaGrabacion_LaReproduccionPintaLosValoresDeLaGrabacion()
+        Dim frm As frmMDIPrincipal = frmArranca()
+        Dim clsAdq = DirectCast(objMiembro(frm, "_clsAdquisicion"), V15_LibreriaDispositivos.clsAdquisicion)
+        Dim clsError As New clsError
+        Try
+            ' Grabación de demanda de dos muestras de 8 canales, a 10 muestras por segundo
+            Dim strBuf As String = strDirectorioNuevo() & "\2024_01_29_10_15_00_BufferMotor.BUF"
+            Directory.CreateDirectory(Path.GetDirectoryName(strBuf.Replace("\", "/")))
+            File.WriteAllText(strBuf.Replace("\", "/"), "[General]" & vbCrLf & "Modo=1" & vbCrLf & "Fecha=2024_01_29_10_15_00" & vbCrLf & "Escala=0" & vbCrLf & "Número Muestras Escala=10" & vbCrLf &
+                              "Número Entradas Analógicas=8" & vbCrLf & "Número Entradas Digitales=1" & vbCrLf & "[Datos Finales]" & vbCrLf & "Fin Grabación=2024_01_29_10_15_10" & vbCrLf)
+            File.WriteAllText(strBuf.Replace("\", "/").Replace(".BUF", ".DAT"), "[Datos]" & vbCrLf & "29/01/2024 10:15:00;1,5;0;0;0;0;0;0;0;0;" & vbCrLf &
+                              "29/01/2024 10:15:10;3,25;0;0;0;0;0;0;0;0;" & vbCrLf & "[/Datos]" & vbCrLf)
+
+            ' Un gráfico de demanda y el dispositivo Grabación con esa grabación en reproducción automática
+            clsAdq.proModo = V15_LibreriaDispositivos.clsAdquisicion.enuModo.gDemanda
+            Dim frmGrafico = frmGraficoAdquisicion(frm, "Reproduccion", strDirectorioNuevo(), 1)
+            clsAdq.subDispositivoAnade(clsError, New V15_LibreriaDispositivos.clsDispositivoGrabacion(clsAdq))
+            subLlama(frm, "subGrabacionConfigura", clsError)
+            clsAdq.subDispositivoActualFijaGrabacion()
+            clsAdq.proDispositivoGrabacion.proFicheroDatos = strBuf
+            clsAdq.proDispositivoGrabacion.proModoEjecucion = V15_LibreriaDispositivos.clsDispositivoGrabacion.enuModoEjecucion.gReproduceAuto
+
+            ' Inicia y su tarea de demanda, que vuelve cuando su evento ve acabada la reproducción (o a los 10 s)
+            Dim tmrGuarda As New Timer With {.Interval = 10000}
+            AddHandler tmrGuarda.Tick, Sub() clsAdq.proEstado = V15_LibreriaDispositivos.clsAdquisicion.enuEstado.Parada
+            tmrGuarda.Start()
+            subLlama(frm, "subAdquisicionInicia")
+            subLlama(frm, "tmrAdquisicionDemandaActivaTareas_Tick", Nothing, EventArgs.Empty)
+            tmrGuarda.Dispose()
+
+            ' El trazo del canal 0 tiene las dos muestras, con su fecha y su valor
+            Dim clsTrazo = DirectCast(objMiembro(frmGrafico.proGraficoPagina.proGrafico(0), "_clsTrazo"), clsGraficoTrazo())(0)
+            Dim dtmX As Date, sngY As Single
+            Assert.Equal(2, clsTrazo.proBufferNumero)
+            clsTrazo.subBufferLeeMuestra(clsError, 1, dtmX, sngY)
+            Assert.Equal(#1/29/2024 10:15:10 AM#, dtmX)
+            Assert.Equal(3.25F, sngY)
+            Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        Finally
+            subCierra(frm)
+        End Try
+    End Sub
 End Class
