@@ -23,6 +23,17 @@ Partial Public Class clsGrafico
 #Region "Interacción con el usuario-----------------------------------------------------------------------------------------"
 
 
+    ''' <summary>
+    ''' Mono mide y pinta el texto en la impresora en puntos sea cual sea PageUnit (Display, centésimas de
+    ''' pulgada): en la impresora la página se pinta en puntos y las medidas en centésimas se multiplican por
+    ''' el factor devuelto (1/100" = 0,72 puntos); la presentación preliminar sigue en centésimas (factor 1)
+    ''' </summary>
+    Friend Shared Function sngEscalaImpresora(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) As Single
+        If DirectCast(sender, Printing.PrintDocument).PrintController.IsPreview Then Return 1
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        Return 0.72
+    End Function
+
     Private Sub _pdImprimeDocumento_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles _pdImprimeDocumento.PrintPage
 
         Dim objError As New clsError
@@ -53,12 +64,8 @@ Partial Public Class clsGrafico
             sngSoporteOtroLargo = e.PageSettings.PaperSize.Height - e.PageSettings.Margins.Bottom - e.PageSettings.Margins.Top
 
         End If
-        'Mono mide y pinta el texto en la impresora en puntos sea cual sea PageUnit (Display, centésimas de pulgada):
-        'en la impresora se pinta en puntos, con las medidas pasadas a puntos (1/100" = 0,72 puntos)
-        If Not DirectCast(sender, Printing.PrintDocument).PrintController.IsPreview Then
-            e.Graphics.PageUnit = GraphicsUnit.Point
-            intMargenInferior *= 0.72 : intMargenSuperior *= 0.72 : sngSoporteOtroAncho *= 0.72 : sngSoporteOtroLargo *= 0.72
-        End If
+        Dim sngEscala As Single = sngEscalaImpresora(sender, e)
+        intMargenInferior *= sngEscala : intMargenSuperior *= sngEscala : sngSoporteOtroAncho *= sngEscala : sngSoporteOtroLargo *= sngEscala
 
         ' Each print page is drawn by the same routine as the on-screen chart, inside the area
         ' left over after the margins.

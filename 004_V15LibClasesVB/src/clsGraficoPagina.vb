@@ -668,12 +668,8 @@ Public Class clsGraficoPagina
             shtAnchuraTotal = e.PageSettings.PaperSize.Width - e.PageSettings.Margins.Left - e.PageSettings.Margins.Right 'Anchura total de la página aplicando políticas de impresión
             shtAlturaTotal = e.PageSettings.PaperSize.Height - e.PageSettings.Margins.Bottom - e.PageSettings.Margins.Top 'Altura total de la página aplicando políticas de impresión
         End If
-        'Mono mide y pinta el texto en la impresora en puntos sea cual sea PageUnit (Display, centésimas de pulgada):
-        'en la impresora se pinta en puntos, con las medidas pasadas a puntos (1/100" = 0,72 puntos)
-        If Not DirectCast(sender, Printing.PrintDocument).PrintController.IsPreview Then
-            e.Graphics.PageUnit = GraphicsUnit.Point
-            shtMargenSuperior *= 0.72 : shtMargenInferior *= 0.72 : shtAnchuraTotal *= 0.72 : shtAlturaTotal *= 0.72
-        End If
+        Dim sngEscala As Single = clsGrafico.sngEscalaImpresora(sender, e)
+        shtMargenSuperior *= sngEscala : shtMargenInferior *= sngEscala : shtAnchuraTotal *= sngEscala : shtAlturaTotal *= sngEscala
 
         Try
             'Imprimimos tantos gráficos como se hayan establecido por página
