@@ -42,7 +42,14 @@ Public Class clsDispositivoGrabacion
 
     Public Sub New(ByRef clsAdquisicion As clsAdquisicion)
         MyBase.New(enuTipo.gGrabacion, clsAdquisicion)
-        proDemaEventos = "00;Visualiza;001;1;" & CInt(clsAdquisicion.enuTipo.gVisualiza).ToString("X2")   ' demanda: cada segundo mira si la reproducción acabó (subGrabacionDemaOperacionVisualiza de 002)
+        ' Demanda: un evento Visualiza cada segundo mira si la reproducción acabó (subGrabacionDemaOperacionVisualiza de 002)
+        Dim udtVisualiza As New clsAdquisicion.udtEventoDemanda
+        udtVisualiza.subReserva(0, 1)
+        udtVisualiza.strNombre = "Visualiza"
+        udtVisualiza.shtPeriodo = 1
+        udtVisualiza.blnActivo = True
+        udtVisualiza.btyDatosComando(0) = clsAdquisicion.enuTipo.gVisualiza
+        proDemaEventos = udtVisualiza.strPasaEventoTexto()
     End Sub
 
 #Region "Reproducción"
