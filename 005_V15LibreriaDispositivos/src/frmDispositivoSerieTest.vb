@@ -673,6 +673,7 @@ Public Class frmDispositivoSerieTest
         Try
             _shtComado = CInt(cntComando.strIdSelecionado)
             subVisualizacionCreaTrazos(clsError)
+            If clsError.proHayErrores Then Exit Sub
 
             With _clsDispositivoSerie
                 .proPuerto = CInt(cntDispositivoSeriePuerto.strIdSelecionado)

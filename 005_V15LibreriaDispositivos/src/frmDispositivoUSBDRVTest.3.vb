@@ -511,6 +511,7 @@ Partial Public Class frmDispositivoUSBDRVTest
         Try
             _shtComado = CInt(cntComando.strIdSelecionado)
             Call subVisualizacionCreaTrazos(clsError)
+            If clsError.proHayErrores Then Exit Sub
 
             With _clsDispositivoUSBDRV
                 .subTestPrepara(_shtComado, cntEscalaTemporal.strIdSelecionado, cntMuestras.strIdSelecionado, cntCanalBase.strIdSelecionado, cntNumeroCanales.strIdSelecionado)

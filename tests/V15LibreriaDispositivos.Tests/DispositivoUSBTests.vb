@@ -89,6 +89,28 @@ Public Class DispositivoUSBTests
         Assert.Equal(New Object() {enuEscalaTemporal.gSegundos, 5S, 2S, 4S, True}, New Object() {clsPlaca.proInstEscalaTemporal, clsPlaca.proInstMuestrasMaximas, clsPlaca.proInstCanalBase, clsPlaca.proInstNumeroCanales, clsPlaca.proInstGrabacionActiva})
     End Sub
 
+    ' Diez canales en la ventana de test: el gráfico no admite tantos trazos; el error vuelve y la
+    ' placa no se arranca
+    <Fact>
+    Public Sub VentanaTest_TrazosRechazados_NoArrancaLaPlaca()
+        Dim strCarpeta As String = DispositivoSerieTests.strCarpetaNueva()
+        Dim clsPlaca As New clsDispositivoUSBDRV(New clsAdquisicion(strCarpeta, strCarpeta, strCarpeta, strCarpeta, 6, 6, enuNivelLog.gNinguno, New clsError, HerramientasTests.clsImagenesPrueba()))
+        Dim intMuestras As Integer = 0
+        AddHandler clsPlaca.evtInstProximoDato, Sub(s As Object, e As EventArgs, clsErrorMuestra As clsError, udtBuffer As clsAdquisicion.udtDatoBuffer) intMuestras += 1
+        Dim frmTest As New frmDispositivoUSBDRVTest(clsPlaca, New clsError)
+        frmTest.Show()
+        CObj(frmTest.Controls.Find("cntComando", True)(0)).subIdFija(CShort(clsDispositivoUSBDRV.enuComandos.gMedida))
+        CObj(frmTest.Controls.Find("cntNumeroCanales", True)(0)).subIdFija(10)
+
+        Dim clsError As clsError = HerramientasTests.clsEjecuta(frmTest, "subEjecucionInicia")
+        DispositivoSerieTests.subEspera(Function() False, 300)
+        clsPlaca.subInstPara(New clsError)
+        frmTest.Close()
+
+        Assert.Contains("último trazo", clsError.proTextoMensajes)
+        Assert.Equal(0, intMuestras)
+    End Sub
+
     ' Otro VID/PID: el controlador no cuenta ningún dispositivo y la orden no se envía
     <Fact>
     Public Sub DispositivoNoConectado_EstadoApagado()
