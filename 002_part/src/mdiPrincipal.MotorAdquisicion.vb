@@ -497,6 +497,8 @@ Partial Public Class frmMDIPrincipal
         If _clsAdquisicion.proModo = clsAdquisicion.enuModo.enuDemanda Then
             ' Para tareas continuas demanda
             tmrAdquisicionDemandaTemporizadorActividad.Stop()
+            ' The recording device's reader is stopped as in instantaneous mode, so it releases the .DAT.
+            If _clsAdquisicion.proDispositivoActual.proTipo = clsDispositivo.enuTipo.gGrabacion Then subGrabacionInstParaAdq(clsError)
             If tmrAdquisicionDemandaActivaTareas.Enabled Then
                 tmrAdquisicionDemandaActivaTareas.Enabled = False
             End If

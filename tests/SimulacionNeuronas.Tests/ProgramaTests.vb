@@ -280,36 +280,45 @@ Public Class AdquisicionTests
         End Try
     End Sub
 
+    ' Una grabación de demanda de intMuestras muestras de 8 canales, una cada 10 s (1,5; 3,25; 5...), leída a 10
+    ' muestras por segundo, en el dispositivo Grabación en reproducción automática; con un gráfico de demanda.
+    ' Inicia y su tarea de demanda, que vuelve cuando la adquisición está parada (o a los 10 s); devuelve el .DAT.
+    Private Shared Function strReproduceDemanda(ByVal frm As frmMDIPrincipal, ByVal intMuestras As Integer, ByRef frmGrafico As frmHijoAdquisicionGraficos) As String
+        Dim clsAdq = DirectCast(objMiembro(frm, "_clsAdquisicion"), V15_LibreriaDispositivos.clsAdquisicion)
+        Dim clsError As New clsError
+        Dim strBuf As String = strDirectorioNuevo() & "\2024_01_29_10_15_00_BufferMotor.BUF"
+        Dim strDat As String = strBuf.Replace("\", "/").Replace(".BUF", ".DAT")
+        Directory.CreateDirectory(Path.GetDirectoryName(strDat))
+        File.WriteAllText(strBuf.Replace("\", "/"), "[General]" & vbCrLf & "Modo=1" & vbCrLf & "Fecha=2024_01_29_10_15_00" & vbCrLf & "Escala=0" & vbCrLf & "Número Muestras Escala=10" & vbCrLf &
+                          "Número Entradas Analógicas=8" & vbCrLf & "Número Entradas Digitales=1" & vbCrLf & "[Datos Finales]" & vbCrLf &
+                          "Fin Grabación=" & #1/29/2024 10:15:00 AM#.AddSeconds(10 * (intMuestras - 1)).ToString("yyyy_MM_dd_HH_mm_ss") & vbCrLf)
+        File.WriteAllText(strDat, "[Datos]" & vbCrLf & String.Concat(Enumerable.Range(0, intMuestras).Select(Function(k) #1/29/2024 10:15:00 AM#.AddSeconds(10 * k).ToString("dd/MM/yyyy HH:mm:ss") & ";" & (1.5 + 1.75 * k).ToString() & ";0;0;0;0;0;0;0;0;" & vbCrLf)) & "[/Datos]" & vbCrLf)
+
+        clsAdq.proModo = V15_LibreriaDispositivos.clsAdquisicion.enuModo.gDemanda
+        frmGrafico = frmGraficoAdquisicion(frm, "Reproduccion", strDirectorioNuevo(), 1)
+        clsAdq.subDispositivoAnade(clsError, New V15_LibreriaDispositivos.clsDispositivoGrabacion(clsAdq))
+        subLlama(frm, "subGrabacionConfigura", clsError)
+        clsAdq.subDispositivoActualFijaGrabacion()
+        clsAdq.proDispositivoGrabacion.proFicheroDatos = strBuf
+        clsAdq.proDispositivoGrabacion.proModoEjecucion = V15_LibreriaDispositivos.clsDispositivoGrabacion.enuModoEjecucion.gReproduceAuto
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+
+        Dim tmrGuarda As New Timer With {.Interval = 10000}
+        AddHandler tmrGuarda.Tick, Sub() clsAdq.proEstado = V15_LibreriaDispositivos.clsAdquisicion.enuEstado.Parada
+        tmrGuarda.Start()
+        subLlama(frm, "subAdquisicionInicia")
+        subLlama(frm, "tmrAdquisicionDemandaActivaTareas_Tick", Nothing, EventArgs.Empty)
+        tmrGuarda.Dispose()
+        Return strDat
+    End Function
+
     <Fact>
     Public Sub DemandaGrabacion_LaReproduccionPintaLosValoresDeLaGrabacion()
         Dim frm As frmMDIPrincipal = frmArranca()
-        Dim clsAdq = DirectCast(objMiembro(frm, "_clsAdquisicion"), V15_LibreriaDispositivos.clsAdquisicion)
         Dim clsError As New clsError
+        Dim frmGrafico As frmHijoAdquisicionGraficos = Nothing
         Try
-            ' Grabación de demanda de dos muestras de 8 canales, a 10 muestras por segundo
-            Dim strBuf As String = strDirectorioNuevo() & "\2024_01_29_10_15_00_BufferMotor.BUF"
-            Directory.CreateDirectory(Path.GetDirectoryName(strBuf.Replace("\", "/")))
-            File.WriteAllText(strBuf.Replace("\", "/"), "[General]" & vbCrLf & "Modo=1" & vbCrLf & "Fecha=2024_01_29_10_15_00" & vbCrLf & "Escala=0" & vbCrLf & "Número Muestras Escala=10" & vbCrLf &
-                              "Número Entradas Analógicas=8" & vbCrLf & "Número Entradas Digitales=1" & vbCrLf & "[Datos Finales]" & vbCrLf & "Fin Grabación=2024_01_29_10_15_10" & vbCrLf)
-            File.WriteAllText(strBuf.Replace("\", "/").Replace(".BUF", ".DAT"), "[Datos]" & vbCrLf & "29/01/2024 10:15:00;1,5;0;0;0;0;0;0;0;0;" & vbCrLf &
-                              "29/01/2024 10:15:10;3,25;0;0;0;0;0;0;0;0;" & vbCrLf & "[/Datos]" & vbCrLf)
-
-            ' Un gráfico de demanda y el dispositivo Grabación con esa grabación en reproducción automática
-            clsAdq.proModo = V15_LibreriaDispositivos.clsAdquisicion.enuModo.gDemanda
-            Dim frmGrafico = frmGraficoAdquisicion(frm, "Reproduccion", strDirectorioNuevo(), 1)
-            clsAdq.subDispositivoAnade(clsError, New V15_LibreriaDispositivos.clsDispositivoGrabacion(clsAdq))
-            subLlama(frm, "subGrabacionConfigura", clsError)
-            clsAdq.subDispositivoActualFijaGrabacion()
-            clsAdq.proDispositivoGrabacion.proFicheroDatos = strBuf
-            clsAdq.proDispositivoGrabacion.proModoEjecucion = V15_LibreriaDispositivos.clsDispositivoGrabacion.enuModoEjecucion.gReproduceAuto
-
-            ' Inicia y su tarea de demanda, que vuelve cuando su evento ve acabada la reproducción (o a los 10 s)
-            Dim tmrGuarda As New Timer With {.Interval = 10000}
-            AddHandler tmrGuarda.Tick, Sub() clsAdq.proEstado = V15_LibreriaDispositivos.clsAdquisicion.enuEstado.Parada
-            tmrGuarda.Start()
-            subLlama(frm, "subAdquisicionInicia")
-            subLlama(frm, "tmrAdquisicionDemandaActivaTareas_Tick", Nothing, EventArgs.Empty)
-            tmrGuarda.Dispose()
+            strReproduceDemanda(frm, 2, frmGrafico)
 
             ' El trazo del canal 0 tiene las dos muestras, con su fecha y su valor
             Dim clsTrazo = DirectCast(objMiembro(frmGrafico.proGraficoPagina.proGrafico(0), "_clsTrazo"), clsGraficoTrazo())(0)
@@ -320,6 +329,27 @@ Public Class AdquisicionTests
             Assert.Equal(3.25F, sngY)
             Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
         Finally
+            subCierra(frm)
+        End Try
+    End Sub
+
+    ' Para a los 300 ms de una reproducción de 100 muestras: el lector se para y suelta el .DAT
+    <Fact>
+    Public Sub DemandaGrabacion_ParaDetieneLaReproduccionYSueltaElDAT()
+        Dim frm As frmMDIPrincipal = frmArranca()
+        Dim tmrPara As New Timer With {.Interval = 300}
+        AddHandler tmrPara.Tick, Sub()
+                                     tmrPara.Stop()
+                                     subLlama(frm, "subAdquisicionPara")
+                                 End Sub
+        Try
+            tmrPara.Start()
+            Dim strDat As String = strReproduceDemanda(frm, 100, Nothing)
+            Assert.False(tmrPara.Enabled)
+            File.Open(strDat, FileMode.Open, FileAccess.Write).Dispose()
+            Assert.Empty(lstErrores)
+        Finally
+            tmrPara.Dispose()
             subCierra(frm)
         End Try
     End Sub
