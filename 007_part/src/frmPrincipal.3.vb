@@ -469,6 +469,7 @@ Partial Public Class frmPrincipal
             ' error dialog is shown.
             _clsAdquisicion.subLogEntradaLinea(_clsAdquisicion.proModoTexto + "-Para-Error: " + clsError.proTextoMensajes)
             Call subAdqAjustaEstado(Nothing)
+            _clsAdquisicion.proDispositivoGrabacion.subInstPara(clsError) 'suelta el .DAT de la reproducción, como Para
             '
             frmError = New frmError
             Call frmError.enuMuestraError(CONST_ERROR_2, clsError)

@@ -116,7 +116,7 @@ Public Class AdquisicionTests
         Dim frm As frmPrincipal = H.frmArranca(False)
         Try
             ' copia de la grabación con una muestra más a las 00:00 del final del marco de 5 días
-            strReproduceCopia(frm, "_0000")
+            strReproduceCopia(frm, "_0000", False)
             For Each strPagina As String In {"Contadores", "Senales"}
                 For intJaula As Integer = 0 To 1
                     For shtTrazo As Short = 0 To 2
@@ -139,15 +139,20 @@ Public Class AdquisicionTests
     End Sub
 
     <Fact>
-    Public Sub UnErrorAlAvanzarParaLaReproduccionYSueltaElDAT()
+    Public Sub UnErrorAlIniciarOAlAvanzarParaLaReproduccionYSueltaElDAT()
         Dim frm As frmPrincipal = H.frmArranca(False)
+        ' Modificar Datos reescribe el .DAT abriéndolo así (clsRecorreBuffer.subFijoEscribeRegistro)
+        Dim subAbreParaEscribir = Sub(strCopia As String)
+                                      Using New FileStream(strCopia & ".DAT", FileMode.Open, FileAccess.ReadWrite, FileShare.Read)
+                                      End Using
+                                  End Sub
         Try
+            ' una línea dañada tras la primera muestra: Inicia, al cargar el primer marco, vuelve con error
+            subAbreParaEscribir(strReproduceCopia(frm, "_error_inicio", True, "x"))
             ' tras la muestra de las 00:00, una línea dañada que el paso Delante lee: la reproducción para con error
-            Dim strCopia As String = strReproduceCopia(frm, "_error", "x")
+            Dim strCopia As String = strReproduceCopia(frm, "_error", False, "x")
             H.subPulsa(frm, "cmdtbNavDelante")
-            ' Modificar Datos reescribe el .DAT abriéndolo así (clsRecorreBuffer.subFijoEscribeRegistro)
-            Using New FileStream(strCopia & ".DAT", FileMode.Open, FileAccess.ReadWrite, FileShare.Read)
-            End Using
+            subAbreParaEscribir(strCopia)
         Finally
             frm.Dispose()
         End Try
@@ -155,14 +160,16 @@ Public Class AdquisicionTests
 
     ''' <summary>
     ''' Reproduce una copia de la grabación con una muestra más a las 00:00 del final del marco de
-    ''' 5 días y, tras ella, las líneas dadas; devuelve la copia sin extensión
+    ''' 5 días y las líneas dadas, tras la primera muestra (blnTrasLaPrimera) o tras la de las 00:00;
+    ''' devuelve la copia sin extensión
     ''' </summary>
-    Private Function strReproduceCopia(ByVal frm As frmPrincipal, ByVal strSufijo As String, ParamArray strLineas() As String) As String
+    Private Function strReproduceCopia(ByVal frm As frmPrincipal, ByVal strSufijo As String, ByVal blnTrasLaPrimera As Boolean, ParamArray strLineas() As String) As String
         Dim strCopia As String = Path.ChangeExtension(_clsAdq.strGrabacion, Nothing) & strSufijo
         File.Copy(_clsAdq.strGrabacion, strCopia & ".BUF", True)
         Dim lstDatos As List(Of String) = File.ReadAllLines(Path.ChangeExtension(_clsAdq.strGrabacion, ".DAT")).ToList()
         Dim strUltima As String = lstDatos(lstDatos.Count - 2)
-        lstDatos.InsertRange(lstDatos.Count - 1, strLineas.Prepend(AdquisicionSerie.strSegundo(_clsAdq.Puntos("Senales00")(0).Key.Date.AddDays(5)) & strUltima.Substring(strUltima.IndexOf(";"c))))
+        lstDatos.Insert(lstDatos.Count - 1, AdquisicionSerie.strSegundo(_clsAdq.Puntos("Senales00")(0).Key.Date.AddDays(5)) & strUltima.Substring(strUltima.IndexOf(";"c)))
+        lstDatos.InsertRange(If(blnTrasLaPrimera, 2, lstDatos.Count - 1), strLineas)
         File.WriteAllText(strCopia & ".DAT", String.Join(vbCrLf, lstDatos) & vbCrLf)
         Dim clsGrabacion As clsDispositivoGrabacion = DirectCast(H.objMiembro(H.objMiembro(frm, "_clsAdquisicion"), "proDispositivoGrabacion"), clsDispositivoGrabacion)
         ' la ruta como la da la ventana de grabaciones: ubicación \ nombre
