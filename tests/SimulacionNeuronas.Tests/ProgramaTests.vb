@@ -283,7 +283,7 @@ Public Class AdquisicionTests
     ' Una grabación de demanda de intMuestras muestras de 8 canales, una cada 10 s (1,5; 3,25; 5...), leída a 10
     ' muestras por segundo, en el dispositivo Grabación en reproducción automática; con un gráfico de demanda.
     ' Inicia y su tarea de demanda, que vuelve cuando la adquisición está parada (o a los 10 s); devuelve el .DAT.
-    Private Shared Function strReproduceDemanda(ByVal frm As frmMDIPrincipal, ByVal intMuestras As Integer, ByRef frmGrafico As frmHijoAdquisicionGraficos) As String
+    Private Shared Function strReproduceDemanda(ByVal frm As frmMDIPrincipal, ByVal intMuestras As Integer) As String
         Dim clsAdq = DirectCast(objMiembro(frm, "_clsAdquisicion"), V15_LibreriaDispositivos.clsAdquisicion)
         Dim clsError As New clsError
         Dim strBuf As String = strDirectorioNuevo() & "\2024_01_29_10_15_00_BufferMotor.BUF"
@@ -295,7 +295,7 @@ Public Class AdquisicionTests
         File.WriteAllText(strDat, "[Datos]" & vbCrLf & String.Concat(Enumerable.Range(0, intMuestras).Select(Function(k) #1/29/2024 10:15:00 AM#.AddSeconds(10 * k).ToString("dd/MM/yyyy HH:mm:ss") & ";" & (1.5 + 1.75 * k).ToString() & ";0;0;0;0;0;0;0;0;" & vbCrLf)) & "[/Datos]" & vbCrLf)
 
         clsAdq.proModo = V15_LibreriaDispositivos.clsAdquisicion.enuModo.gDemanda
-        frmGrafico = frmGraficoAdquisicion(frm, "Reproduccion", strDirectorioNuevo(), 1)
+        frmGraficoAdquisicion(frm, "Reproduccion", strDirectorioNuevo(), 1)
         clsAdq.subDispositivoAnade(clsError, New V15_LibreriaDispositivos.clsDispositivoGrabacion(clsAdq))
         subLlama(frm, "subGrabacionConfigura", clsError)
         clsAdq.subDispositivoActualFijaGrabacion()
@@ -316,9 +316,9 @@ Public Class AdquisicionTests
     Public Sub DemandaGrabacion_LaReproduccionPintaLosValoresDeLaGrabacion()
         Dim frm As frmMDIPrincipal = frmArranca()
         Dim clsError As New clsError
-        Dim frmGrafico As frmHijoAdquisicionGraficos = Nothing
         Try
-            strReproduceDemanda(frm, 2, frmGrafico)
+            strReproduceDemanda(frm, 2)
+            Dim frmGrafico = frm.MdiChildren.OfType(Of frmHijoAdquisicionGraficos)().Single()
 
             ' El trazo del canal 0 tiene las dos muestras, con su fecha y su valor
             Dim clsTrazo = DirectCast(objMiembro(frmGrafico.proGraficoPagina.proGrafico(0), "_clsTrazo"), clsGraficoTrazo())(0)
@@ -344,7 +344,7 @@ Public Class AdquisicionTests
                                  End Sub
         Try
             tmrPara.Start()
-            Dim strDat As String = strReproduceDemanda(frm, 100, Nothing)
+            Dim strDat As String = strReproduceDemanda(frm, 100)
             Assert.False(tmrPara.Enabled)
             File.Open(strDat, FileMode.Open, FileAccess.Write).Dispose()
             Assert.Empty(lstErrores)

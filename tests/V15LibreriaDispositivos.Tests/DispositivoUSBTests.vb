@@ -61,10 +61,11 @@ Public Class DispositivoUSBTests
         Next
     End Sub
 
-    ' Una medida en la ventana de test (minutos, canal base 3, 3 canales, 10 M): al cerrarla el dispositivo
+    ' En la ventana de test, diez canales: el gráfico no admite tantos trazos; el error vuelve y la placa no
+    ' se arranca. Luego una medida (minutos, canal base 3, 3 canales, 10 M): al cerrarla el dispositivo
     ' tiene los valores instantáneos y la grabación de antes de abrirla
     <Fact>
-    Public Sub VentanaTest_AlCerrar_DispositivoConSusValores()
+    Public Sub VentanaTest_TrazosRechazadosNoArrancan_AlCerrarDispositivoConSusValores()
         Dim strCarpeta As String = DispositivoSerieTests.strCarpetaNueva()
         Dim clsPlaca As New clsDispositivoUSBDRV(New clsAdquisicion(strCarpeta, strCarpeta, strCarpeta, strCarpeta, 6, 6, enuNivelLog.gNinguno, New clsError, HerramientasTests.clsImagenesPrueba()))
         clsPlaca.proInstMuestrasMaximas = 5
@@ -73,13 +74,21 @@ Public Class DispositivoUSBTests
         clsPlaca.proInstGrabacionActiva = True
         Dim frmTest As New frmDispositivoUSBDRVTest(clsPlaca, New clsError)
         frmTest.Show()
+        Dim intMuestras As Integer = 0
+        AddHandler clsPlaca.evtInstProximoDato, Sub(s As Object, e As EventArgs, clsErrorMuestra As clsError, udtBuffer As clsAdquisicion.udtDatoBuffer) intMuestras += 1
         CObj(frmTest.Controls.Find("cntComando", True)(0)).subIdFija(CShort(clsDispositivoUSBDRV.enuComandos.gMedida))
+        CObj(frmTest.Controls.Find("cntNumeroCanales", True)(0)).subIdFija(10)
+        Dim clsError As clsError = HerramientasTests.clsEjecuta(frmTest, "subEjecucionInicia")
+        DispositivoSerieTests.subEspera(Function() False, 300)
+        Assert.Contains("último trazo", clsError.proTextoMensajes)
+        Assert.Equal(0, intMuestras)
+
         CObj(frmTest.Controls.Find("cntCanalBase", True)(0)).subIdFija(3)
         CObj(frmTest.Controls.Find("cntNumeroCanales", True)(0)).subIdFija(3)
         CObj(frmTest.Controls.Find("cntMuestras", True)(0)).subIdFija(10)
         CObj(frmTest.Controls.Find("cntEscalaTemporal", True)(0)).subIdFija(enuEscalaTemporal.gMinutos)
 
-        Dim clsError As clsError = HerramientasTests.clsEjecuta(frmTest, "subEjecucionInicia")
+        clsError = HerramientasTests.clsEjecuta(frmTest, "subEjecucionInicia")
         Assert.Equal(10, clsPlaca.proInstMuestrasMaximas)
         DispositivoSerieTests.subEspera(Function() False, 300)
         HerramientasTests.subEjecuta(frmTest, "subEjecucionPara", clsError)
@@ -87,28 +96,6 @@ Public Class DispositivoUSBTests
 
         Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
         Assert.Equal(New Object() {enuEscalaTemporal.gSegundos, 5S, 2S, 4S, True}, New Object() {clsPlaca.proInstEscalaTemporal, clsPlaca.proInstMuestrasMaximas, clsPlaca.proInstCanalBase, clsPlaca.proInstNumeroCanales, clsPlaca.proInstGrabacionActiva})
-    End Sub
-
-    ' Diez canales en la ventana de test: el gráfico no admite tantos trazos; el error vuelve y la
-    ' placa no se arranca
-    <Fact>
-    Public Sub VentanaTest_TrazosRechazados_NoArrancaLaPlaca()
-        Dim strCarpeta As String = DispositivoSerieTests.strCarpetaNueva()
-        Dim clsPlaca As New clsDispositivoUSBDRV(New clsAdquisicion(strCarpeta, strCarpeta, strCarpeta, strCarpeta, 6, 6, enuNivelLog.gNinguno, New clsError, HerramientasTests.clsImagenesPrueba()))
-        Dim intMuestras As Integer = 0
-        AddHandler clsPlaca.evtInstProximoDato, Sub(s As Object, e As EventArgs, clsErrorMuestra As clsError, udtBuffer As clsAdquisicion.udtDatoBuffer) intMuestras += 1
-        Dim frmTest As New frmDispositivoUSBDRVTest(clsPlaca, New clsError)
-        frmTest.Show()
-        CObj(frmTest.Controls.Find("cntComando", True)(0)).subIdFija(CShort(clsDispositivoUSBDRV.enuComandos.gMedida))
-        CObj(frmTest.Controls.Find("cntNumeroCanales", True)(0)).subIdFija(10)
-
-        Dim clsError As clsError = HerramientasTests.clsEjecuta(frmTest, "subEjecucionInicia")
-        DispositivoSerieTests.subEspera(Function() False, 300)
-        clsPlaca.subInstPara(New clsError)
-        frmTest.Close()
-
-        Assert.Contains("último trazo", clsError.proTextoMensajes)
-        Assert.Equal(0, intMuestras)
     End Sub
 
     ' Otro VID/PID: el controlador no cuenta ningún dispositivo y la orden no se envía
