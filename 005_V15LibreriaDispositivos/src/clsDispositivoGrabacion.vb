@@ -58,7 +58,11 @@ Public Class clsDispositivoGrabacion
     ''' </summary>
     Public Sub subPuntoInicial(ByRef clsError As V15_LibClasesVB.clsError)
         If _clsRecorreBuffer IsNot Nothing Then _clsRecorreBuffer.subLibera()
-        _clsRecorreBuffer = New clsRecorreBuffer(_strFicheroDatos, clsError, proAdquisicion.proImagenes)
+        Try
+            _clsRecorreBuffer = New clsRecorreBuffer(_strFicheroDatos, clsError, proAdquisicion.proImagenes)
+        Catch ex As Exception
+            clsError.subAnadeMensaje(ex)
+        End Try
         If clsError.proHayErrores Then
             _clsRecorreBuffer = Nothing
             Exit Sub

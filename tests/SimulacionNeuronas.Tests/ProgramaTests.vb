@@ -353,4 +353,32 @@ Public Class AdquisicionTests
             subCierra(frm)
         End Try
     End Sub
+
+    ' Grabación sin fichero elegido (como en un primer arranque): Inicia da el error del dispositivo y la adquisición
+    ' vuelve a parada, en instantáneo y en demanda (donde la tarea de demanda lo registra y para)
+    <Fact>
+    Public Sub GrabacionSinFichero_IniciaDaSuErrorYQuedaParada()
+        Dim frm As frmMDIPrincipal = frmArranca()
+        Dim clsAdq = DirectCast(objMiembro(frm, "_clsAdquisicion"), V15_LibreriaDispositivos.clsAdquisicion)
+        Dim clsError As New clsError
+        Try
+            clsAdq.subDispositivoAnade(clsError, New V15_LibreriaDispositivos.clsDispositivoGrabacion(clsAdq))
+            subLlama(frm, "subGrabacionConfigura", clsError)
+            clsAdq.subDispositivoActualFijaGrabacion()
+            Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+            Assert.Equal("", clsAdq.proDispositivoGrabacion.proFicheroDatos)
+
+            subLlama(frm, "subAdquisicionInicia")
+            Assert.Equal(V15_LibreriaDispositivos.clsAdquisicion.enuEstado.Parada, clsAdq.proEstado)
+            Assert.Single(lstErrores)
+
+            clsAdq.proModo = V15_LibreriaDispositivos.clsAdquisicion.enuModo.gDemanda
+            subLlama(frm, "subAdquisicionInicia")
+            subLlama(frm, "tmrAdquisicionDemandaActivaTareas_Tick", Nothing, EventArgs.Empty)
+            Assert.Equal(V15_LibreriaDispositivos.clsAdquisicion.enuEstado.Parada, clsAdq.proEstado)
+            Assert.Contains("Antes de iniciar", lstErrores.Last())
+        Finally
+            subCierra(frm)
+        End Try
+    End Sub
 End Class
