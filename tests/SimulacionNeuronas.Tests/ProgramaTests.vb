@@ -280,12 +280,22 @@ Public Class AdquisicionTests
         End Try
     End Sub
 
+    ' El dispositivo Grabación añadido y configurado como en el arranque con su licencia, y elegido
+    Private Shared Function clsAdquisicionGrabacion(ByVal frm As frmMDIPrincipal) As V15_LibreriaDispositivos.clsAdquisicion
+        Dim clsAdq = DirectCast(objMiembro(frm, "_clsAdquisicion"), V15_LibreriaDispositivos.clsAdquisicion)
+        Dim clsError As New clsError
+        clsAdq.subDispositivoAnade(clsError, New V15_LibreriaDispositivos.clsDispositivoGrabacion(clsAdq))
+        subLlama(frm, "subGrabacionConfigura", clsError)
+        clsAdq.subDispositivoActualFijaGrabacion()
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        Return clsAdq
+    End Function
+
     ' Una grabación de demanda de intMuestras muestras de 8 canales, una cada 10 s (1,5; 3,25; 5...), leída a 10
     ' muestras por segundo, en el dispositivo Grabación en reproducción automática; con un gráfico de demanda.
     ' Inicia y su tarea de demanda, que vuelve cuando la adquisición está parada (o a los 10 s); devuelve el .DAT.
     Private Shared Function strReproduceDemanda(ByVal frm As frmMDIPrincipal, ByVal intMuestras As Integer) As String
         Dim clsAdq = DirectCast(objMiembro(frm, "_clsAdquisicion"), V15_LibreriaDispositivos.clsAdquisicion)
-        Dim clsError As New clsError
         Dim strBuf As String = strDirectorioNuevo() & "\2024_01_29_10_15_00_BufferMotor.BUF"
         Dim strDat As String = strBuf.Replace("\", "/").Replace(".BUF", ".DAT")
         Directory.CreateDirectory(Path.GetDirectoryName(strDat))
@@ -296,12 +306,9 @@ Public Class AdquisicionTests
 
         clsAdq.proModo = V15_LibreriaDispositivos.clsAdquisicion.enuModo.gDemanda
         frmGraficoAdquisicion(frm, "Reproduccion", strDirectorioNuevo(), 1)
-        clsAdq.subDispositivoAnade(clsError, New V15_LibreriaDispositivos.clsDispositivoGrabacion(clsAdq))
-        subLlama(frm, "subGrabacionConfigura", clsError)
-        clsAdq.subDispositivoActualFijaGrabacion()
+        clsAdquisicionGrabacion(frm)
         clsAdq.proDispositivoGrabacion.proFicheroDatos = strBuf
         clsAdq.proDispositivoGrabacion.proModoEjecucion = V15_LibreriaDispositivos.clsDispositivoGrabacion.enuModoEjecucion.gReproduceAuto
-        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
 
         Dim tmrGuarda As New Timer With {.Interval = 10000}
         AddHandler tmrGuarda.Tick, Sub() clsAdq.proEstado = V15_LibreriaDispositivos.clsAdquisicion.enuEstado.Parada
@@ -359,13 +366,8 @@ Public Class AdquisicionTests
     <Fact>
     Public Sub GrabacionSinFichero_IniciaDaSuErrorYQuedaParada()
         Dim frm As frmMDIPrincipal = frmArranca()
-        Dim clsAdq = DirectCast(objMiembro(frm, "_clsAdquisicion"), V15_LibreriaDispositivos.clsAdquisicion)
-        Dim clsError As New clsError
+        Dim clsAdq = clsAdquisicionGrabacion(frm)
         Try
-            clsAdq.subDispositivoAnade(clsError, New V15_LibreriaDispositivos.clsDispositivoGrabacion(clsAdq))
-            subLlama(frm, "subGrabacionConfigura", clsError)
-            clsAdq.subDispositivoActualFijaGrabacion()
-            Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
             Assert.Equal("", clsAdq.proDispositivoGrabacion.proFicheroDatos)
 
             subLlama(frm, "subAdquisicionInicia")
