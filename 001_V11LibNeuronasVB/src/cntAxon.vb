@@ -157,6 +157,8 @@ Public Class cntAxon
 
         clsgrafico1.proEjeUnidadesUnidadInicial(0, 0) = 0
         clsgrafico1.proEjeUnidadesUnidadFinal(0, 0) = 75
+        _sngUnidadInicial = 0
+        _sngUnidadFinal = 75
 
         clsgrafico1.proEjeUnidadesUnidadInicial(1, 0) = 0
         clsgrafico1.proEjeUnidadesUnidadFinal(1, 0) = 1
@@ -596,6 +598,9 @@ Public Property proModoIconoMinimizado() As Boolean
     End Sub
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
-        e.Graphics.DrawLine(New Pen(Color.Red), 0, 0, 100, 100)
+        MyBase.OnPaint(e)
+        Using penTrazo As New Pen(Color.Red)
+            e.Graphics.DrawLine(penTrazo, 0, 0, 100, 100)
+        End Using
     End Sub
 End Class
