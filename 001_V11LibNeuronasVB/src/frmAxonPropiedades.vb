@@ -73,8 +73,8 @@ Public Class frmAxonPropiedades
 
     Public Property proEjeXUnidadFinal() As Single
         Get
-            ' CInt rounds to a whole number first, e.g. "7.6" gives 8.
-            Return CInt(Me.txtUnidadFinal.Text)
+            ' Converted like the start unit, so a fraction such as "7.6" is kept.
+            Return CDbl(Me.txtUnidadFinal.Text)
         End Get
         Set(ByVal varEjeXUnidadFinal As Single)
             Me.txtUnidadFinal.Text = varEjeXUnidadFinal
