@@ -105,12 +105,12 @@ Public Class frmGeneradorPropiedades
     End Property
 
     ''' <summary>
-    ''' CInt rounds, so text "75.6" reads back as 76 even though the property is Single.
+    ''' CSng keeps the fractional part, so text "75.6" reads back as 75.6.
     ''' </summary>
     Public Property proEjeXUnidadFinal As Single
         Get
             'Devuelve
-            proEjeXUnidadFinal = CInt(txtUnidadFinal.Text)
+            proEjeXUnidadFinal = CSng(txtUnidadFinal.Text)
         End Get
         Set(ByVal Value As Single)
             'Asigna
