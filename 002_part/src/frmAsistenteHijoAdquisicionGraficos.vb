@@ -747,6 +747,10 @@ Public Class frmAsistenteHijoAdquisicionGraficos
                 ' Analog traces use compound channels edited as text. Digital traces pick a single
                 ' channel from cboCanal.
                 _blnCanalesCompuestosTrazos = True
+                txtAmplitudMaxima.Visible = True
+                lblAmplitudMaxima.Visible = True
+                txtAmplitudMinima.Visible = True
+                lblAmplitudMinima.Visible = True
 
             Case frmHijoAdquisicionGraficos.enuTipoAdquisicionGrafico.gDigital
                 Me.Text = Me.Text.Replace("Analógicos", "")
