@@ -89,6 +89,7 @@ Public Class frmCanalesCompuestosEditorCanal
         If txtCanalCompuesto.Text = "" Then
             X = New V15_LibClasesVB.frmMensaje("Atención", "Se debe seleccionar al menos un canal", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptar)
             X.ShowDialog()
+            X.Dispose()
         Else
             Me.Close()
             cmdAceptar.DialogResult = System.Windows.Forms.DialogResult.OK
