@@ -142,6 +142,10 @@ Partial Public Class frmCanalesCompuestosPropiedades
 
         If _blnIniciaClase = True Then
 
+            If _blnCanalesCompuestosTrazos = False Then
+                _strConfiguracionCanales(_shtGraficoActivo, _shtTrazoActivo) = cboCanal.SelectedIndex.ToString
+            End If
+
             _shtGraficoActivo = cboNumeroGrafos.SelectedIndex
             _shtNumeroTrazosGrafico = _clsPagina.proGrafico(_shtGraficoActivo).proTrazoNumero
             ' Switching graph always starts at trace 0 of the new graph.
@@ -222,6 +226,8 @@ Partial Public Class frmCanalesCompuestosPropiedades
             txtCanalCompuesto.Text = frmCanalCompuesto.proValorCompuestoCanal
 
         End If
+
+        frmCanalCompuesto.Dispose()
 
     End Sub
 
