@@ -1198,9 +1198,9 @@ Public Class frmHijoAdquisicionGraficos
         Dim shtJ As Short
         Dim shtCanalActivoNumero As Short
         Dim shtValoresBits As Short
-        ' The array has proSenalesAnalogicasActivasNumero + 1 elements and is indexed by trace
-        ' number in the digital branch.
-        Dim sngValores(_clsAdquisicion.proSenalesAnalogicasActivasNumero) As Single
+        ' The array has one element per trace of the chart with the most traces and is indexed
+        ' by trace number in the digital branch.
+        Dim sngValores(proGraficoPagina.proTrazosNumeroMaximo - 1) As Single
 
         Select Case _enuGraficoTipo
             Case enuTipoAdquisicionGrafico.gAnalogico
