@@ -173,12 +173,13 @@ Partial Public Class frmMDIPrincipal
                 ' end time goes below the [General] section.
                 FileOpen(intNumeroFichero, gstrDirectorioInicial & "\GrabacionesBuffer\" & _strAdquisicionDemandaNombreFicheroGrabacionActual & ".BUF", OpenMode.Append, OpenAccess.Write, OpenShare.LockWrite)
                 PrintLine(intNumeroFichero, "[Datos Finales]")
-                PrintLine(intNumeroFichero, "Fin Grabación=" & [Date].Now.Date.Year.ToString("0000") & "_" &
-                                            [Date].Now.Date.Month.ToString("00") & "_" &
-                                            [Date].Now.Date.Day.ToString("00") & "_" &
-                                            [Date].Now.Hour.ToString("00") & "_" &
-                                            [Date].Now.Minute.ToString("00") & "_" &
-                                            [Date].Now.Second.ToString("00"))
+                dtmFechaActual = [Now]
+                PrintLine(intNumeroFichero, "Fin Grabación=" & dtmFechaActual.Date.Year.ToString("0000") & "_" &
+                                            dtmFechaActual.Date.Month.ToString("00") & "_" &
+                                            dtmFechaActual.Date.Day.ToString("00") & "_" &
+                                            dtmFechaActual.Hour.ToString("00") & "_" &
+                                            dtmFechaActual.Minute.ToString("00") & "_" &
+                                            dtmFechaActual.Second.ToString("00"))
                 FileClose(intNumeroFichero)
                 _clsAdquisicion.subLogEntradaLinea(_clsAdquisicion.proModoTexto & " Fin Grabación " & _dtmAdquisicionDemandaFechaInicio)
             End If
