@@ -290,7 +290,7 @@ Partial Public Class frmMDIPrincipal
     Private Sub subSerieDemaConfigura(ByRef clsError As clsError)
         Dim intMens As Short
 
-        _clsAdquisicion.proDispositivoUSBDRV.subInstInicia(clsError)
+        _clsAdquisicion.proDispositivoSerie.subInstInicia(clsError)
 
         For intMens = CShort(MdiChildren.Length - 1) To 0 Step -1
             If TypeOf MdiChildren(intMens) Is frmHijoAdquisicion Then
@@ -302,10 +302,10 @@ Partial Public Class frmMDIPrincipal
 
         ' Inicia
 
-        _clsAdquisicion.proDispositivoUSBDRV.proEmisionComando = CType(udtEventoDemanda.btyDatosComando(1), clsDispositivoUSBDRV.enuComandos)
-        _clsAdquisicion.proDispositivoUSBDRV.proEmisionDatos(1) = udtEventoDemanda.btyDatosComando(2)
-        _clsAdquisicion.proDispositivoUSBDRV.proEmisionDatos(2) = udtEventoDemanda.btyDatosComando(3)
-        _clsAdquisicion.proDispositivoUSBDRV.subInstInicia(clsError)
+        _clsAdquisicion.proDispositivoSerie.proEmisionComando = CType(udtEventoDemanda.btyDatosComando(1), clsDispositivoSerie.enuComandos)
+        _clsAdquisicion.proDispositivoSerie.proEmisionDatos(1) = udtEventoDemanda.btyDatosComando(2)
+        _clsAdquisicion.proDispositivoSerie.proEmisionDatos(2) = udtEventoDemanda.btyDatosComando(3)
+        _clsAdquisicion.proDispositivoSerie.subInstInicia(clsError)
         _udtDemandaDatoBuffer.dtmFecha = udtEventoDemanda.dtmFechaSiguiente
 
     End Sub
@@ -375,7 +375,7 @@ Partial Public Class frmMDIPrincipal
             ' The loop starts at 1 because the first control keeps its own location.
             For intAux = 1 To .Controls.Count - 1
                 tamAnt = .Controls(intAux - 1).Size
-                .Controls(intAux).Location = New Point(tamAnt.Width, 0)
+                .Controls(intAux).Location = New Point(.Controls(intAux - 1).Location.X + tamAnt.Width, 0)
             Next intAux
         End With
 
