@@ -10,9 +10,10 @@ Partial Public Class frmMDIPrincipal
     ''' </summary>
     Private Sub mnuHerMotorAnalisis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHerMotorAnalisis.Click
         'Motor de acceso de datos.
-        Dim frmHerAnalisisDatos As New frmHerramientasAnalisisDatos(gstrDirectorioInicial & CONST_DIRECTORIO_BUFFER, gstrDirectorioInicial & CONST_DIRECTORIO_PLANTILLAS, gclsImagenes)
-        ' Modal: the main window stays blocked until the tool closes.
-        frmHerAnalisisDatos.ShowDialog()
+        Using frmHerAnalisisDatos As New frmHerramientasAnalisisDatos(gstrDirectorioInicial & CONST_DIRECTORIO_BUFFER, gstrDirectorioInicial & CONST_DIRECTORIO_PLANTILLAS, gclsImagenes)
+            ' Modal: the main window stays blocked until the tool closes.
+            frmHerAnalisisDatos.ShowDialog()
+        End Using
     End Sub
     Private Sub mnuHerMotorAccess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHerMotorAccess.Click
         '   Creamos el objeto de acceso a datos
