@@ -12,6 +12,7 @@ Public Class frmNuevoDocumento
     Private _strNombreFichero As String
     Private _strUbicacion As String
     Private _enuTipoDocumento As enuTipoDocumentoPlantilla
+    Private _blnNombrePropuesto As Boolean
 
     ''' <summary>
     ''' This runs from the constructor after InitializeComponent, so the designer items already
@@ -149,9 +150,16 @@ Public Class frmNuevoDocumento
     End Sub
 
     Private Sub frmNuevoDocumento_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        ' This runs on every activation, not only the first, and replaces whatever the name field
-        ' holds.
-        txtNombreFichero.Text = "Documento" & gintContadorDocumento.ToString
+        ' This runs on every activation, but proposes the name only on the first activation
+        ' of each showing, so later activations keep what the name field holds.
+        If Not _blnNombrePropuesto Then
+            txtNombreFichero.Text = "Documento" & gintContadorDocumento.ToString
+            _blnNombrePropuesto = True
+        End If
+    End Sub
+
+    Private Sub frmNuevoDocumento_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible Then _blnNombrePropuesto = False
     End Sub
 
     Public ReadOnly Property proNombreArchivo() As String
