@@ -77,10 +77,10 @@ Public Class cntBarraProgreso
 
         ' Pixels per unit, e.g. Width 200 with range 0..50 gives 4, so Value 10 fills 40 px.
         Dim sngMultiplicador As Single = Width / Math.Abs(Maximum - Minimum)
-        Dim sngAncho As Single = Math.Abs(Value) * sngMultiplicador
+        Dim sngAncho As Single = Math.Abs(Value - Minimum) * sngMultiplicador
         ' Double division, so Value 1 over range 3 shows every decimal digit, as
         ' 33.3333333333333%.
-        Dim strPorcentaje As String = (Math.Abs(Value) * 100 / Math.Abs(Maximum - Minimum)).ToString() & "%"
+        Dim strPorcentaje As String = (Math.Abs(Value - Minimum) * 100 / Math.Abs(Maximum - Minimum)).ToString() & "%"
         'Pintar la barra
         e.Graphics.FillRectangle(_sbBarraColor, 0, 0, sngAncho, Height)
         'Establecer suavizado
@@ -147,8 +147,8 @@ Public Class cntBarraProgreso
         ' The vertical bar grows from the top edge downward, e.g. Height 300 with range 0..100 and
         ' Value 20 fills 60 px.
         Dim sngMultiplicador As Single = Height / Math.Abs(Maximum - Minimum)
-        Dim sngAlto As Single = Math.Abs(Value) * sngMultiplicador
-        Dim strPorcentaje As String = (Math.Abs(Value) * 100 / Math.Abs(Maximum - Minimum)).ToString() & "%"
+        Dim sngAlto As Single = Math.Abs(Value - Minimum) * sngMultiplicador
+        Dim strPorcentaje As String = (Math.Abs(Value - Minimum) * 100 / Math.Abs(Maximum - Minimum)).ToString() & "%"
         'Pintar la barra
         e.Graphics.FillRectangle(_sbBarraColor, 0, 0, Width, sngAlto)
         'Establecer suavizado
@@ -257,13 +257,12 @@ Public Class cntBarraProgreso
         Select Case proOrientacion
             Case enuOrientacion.gHorizontal
                 ' Maps the pointer position onto the range, e.g. Width 200, Maximum - Minimum 100,
-                ' e.X 50 gives 25; CShort rounds halves to even and throws OverflowException
-                ' outside the Short range.
-                intValor = CShort(CDbl(e.X * (Maximum - Minimum)) / Width)
+                ' e.X 50 gives Minimum + 25; CInt rounds halves to even.
+                intValor = Minimum + CInt(CDbl(e.X) * (Maximum - Minimum) / Width)
             Case enuOrientacion.gVertical
                 ' Vertical mode measures from the top edge, matching the bar that fills downward
                 ' from y = 0.
-                intValor = CShort(CDbl(e.Y * (Maximum - Minimum)) / Height)
+                intValor = Minimum + CInt(CDbl(e.Y) * (Maximum - Minimum) / Height)
         End Select
         ' Clamping keeps Value within range when dragging beyond either edge, since the pointer
         ' can report negative or out-of-range coordinates.
