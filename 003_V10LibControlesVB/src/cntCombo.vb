@@ -84,9 +84,9 @@ Public Class cntCombo
 
             strIdSelecionado = cbCombo00.SelectedItem
             ' Entries are read as written by subAddItem. For "[12] Pago" the part after the first
-            ' "[" is "12] Pago", cut before the last "]" to give "12". With no selection the item
+            ' "[" is "12] Pago", cut before the first "]" to give "12". With no selection the item
             ' is Nothing, the split throws, and the result is "".
-            strIdSelecionado = strIdSelecionado.Split("[")(1).Substring(0, strIdSelecionado.Split("[")(1).LastIndexOf("]"))
+            strIdSelecionado = strIdSelecionado.Split("[")(1).Substring(0, strIdSelecionado.Split("[")(1).IndexOf("]"))
         Catch ex As Exception
             strIdSelecionado = ""
         End Try
@@ -109,7 +109,7 @@ Public Class cntCombo
 
             strTextoSelecionado = cbCombo00.SelectedItem
             ' Adding 2 skips the "] " separator, so "[12] Pago" gives "Pago".
-            strTextoSelecionado = strTextoSelecionado.Split("[")(1).Substring(strTextoSelecionado.Split("[")(1).LastIndexOf("]") + 2)
+            strTextoSelecionado = strTextoSelecionado.Split("[")(1).Substring(strTextoSelecionado.Split("[")(1).IndexOf("]") + 2)
         Catch ex As Exception
             strTextoSelecionado = ""
         End Try
@@ -120,7 +120,7 @@ Public Class cntCombo
 
         For shtContador As Short = 0 To cbCombo00.Items.Count - 1
             strIntId = cbCombo00.Items.Item(shtContador).ToString
-            strIntId = strIntId.Substring(0, strIntId.LastIndexOf("]"))
+            strIntId = strIntId.Substring(0, strIntId.IndexOf("]"))
             ' For "[7] Siete" the previous line leaves "[7", and this takes length-1 characters
             ' after the "[" to give "7". This relies on the item starting with "[".
             strIntId = strIntId.Substring(strIntId.LastIndexOf("[") + 1, strIntId.Length - 1)
