@@ -83,8 +83,8 @@ Public Class cntComboImagen
                 pbItem2.Visible = False
                 pbItem3.Visible = False
                 'SI NO HAY ELEMENTOS PEQUEÑA LISTA MOSTRAR CON SEÑAL VISUAL (100*5)
-                If IsNothing(_bItems) Then
-                    ' With no items ever added, a 5 pixel strip shows that the list is empty.
+                If IsNothing(_bItems) OrElse _bItems.Length = 0 Then
+                    ' With no items, a 5 pixel strip shows that the list is empty.
                     pbFondo.Height = 5
                 Else
                     'ITEM1
@@ -158,13 +158,24 @@ Public Class cntComboImagen
         ' The measured text width is stored so a caller can draw more after the text through
         ' proImagenGraphics, starting at proImagenPosicionX.
         _sngItemsPosicionPixelX(_shtItemsNumero) = tam.Width
-        g.DrawString(_strItems(_shtItemsNumero), _fTipoLetra, New System.Drawing.SolidBrush(Me.ForeColor), 0, (pbValorActual.Height - tam.Height) / 2)
+        Using br As New System.Drawing.SolidBrush(Me.ForeColor)
+            g.DrawString(_strItems(_shtItemsNumero), _fTipoLetra, br, 0, (pbValorActual.Height - tam.Height) / 2)
+        End Using
+        g.Dispose()
         pbValorActual.Refresh()
         _shtItemsNumero += 1
     End Sub
     Public Sub subClearItem()
         ' ReDim to -1 leaves empty arrays, not Nothing. The scroll bar is reset so the next list
         ' starts at its first item.
+        pbItem1.Image = Nothing
+        pbItem2.Image = Nothing
+        pbItem3.Image = Nothing
+        If Not IsNothing(_bItems) Then
+            For Each bItem As Drawing.Bitmap In _bItems
+                If Not IsNothing(bItem) Then bItem.Dispose()
+            Next
+        End If
         ReDim _strItems(-1)
         ReDim _bItems(-1)
         pbValorActual.Image = Nothing
@@ -182,7 +193,7 @@ Public Class cntComboImagen
             strId = _strItems(_shtItemsSelectedIndex)
             ' For "[12] Caja" this gives "[12", and the next line gives "12". Any exception,
             ' including no selection (index -1), returns "".
-            strId = strId.Substring(0, strId.LastIndexOf("]"))
+            strId = strId.Substring(0, strId.IndexOf("]"))
             strId = strId.Substring(strId.LastIndexOf("[") + 1, strId.Length - 1)
         Catch ex As Exception
             strId = ""
@@ -209,7 +220,7 @@ Public Class cntComboImagen
         ' the selection is left as it was.
         For I As Int16 = 0 To _shtItemsNumero - 1
             strId = _strItems(I)
-            strId = strId.Substring(0, strId.LastIndexOf("]"))
+            strId = strId.Substring(0, strId.IndexOf("]"))
             strId = strId.Substring(strId.LastIndexOf("[") + 1, strId.Length - 1)
             If IsNumeric(strId) Then
                 If CInt(strId) = shtId Then
@@ -406,10 +417,10 @@ Public Class cntComboImagen
         subDesplegableActualiza()
     End Sub
     Private Sub vsbNavegacion_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles vsbNavegacion.Scroll
-        pbItem1.Image = _bItems(vsbNavegacion.Value)
+        pbItem1.Image = _bItems(e.NewValue)
         ' Each scroll redraws the three visible rows from the new position.
-        pbItem2.Image = _bItems(vsbNavegacion.Value + 1)
-        pbItem3.Image = _bItems(vsbNavegacion.Value + 2)
+        pbItem2.Image = _bItems(e.NewValue + 1)
+        pbItem3.Image = _bItems(e.NewValue + 2)
     End Sub
 #End Region
 End Class
