@@ -84,7 +84,7 @@ Public Class cntEtiqueta
         subFijaDimensiones()
     End Sub
 
-    Private Sub tTexto_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tTexto_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lTexto.TextChanged
         RaiseEvent evtTextChanged(sender, e)
     End Sub
 
