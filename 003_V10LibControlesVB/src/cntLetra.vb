@@ -81,7 +81,7 @@ Public Class cntLetra
             clsTipoLetraHlp.Font = _clsTipoLetra
             resultado = clsTipoLetraHlp.ShowDialog()
             If resultado = DialogResult.OK Then
-                _clsTipoLetra = clsTipoLetraHlp.Font
+                proFont = clsTipoLetraHlp.Font
             End If
             clsTipoLetraHlp.Dispose()
         Catch ex As Exception
@@ -97,8 +97,8 @@ Public Class cntLetra
         Set(ByVal Value As Font)
             _clsTipoLetra = Value
             ' Value must not be Nothing, because the tooltip reads its name, size and style, for
-            ' example "Tahoma 9 Regular". The dialog writes the field directly, so the tooltip
-            ' changes only through this setter.
+            ' example "Tahoma 9 Regular". The dialog also sets the font through this setter, so the
+            ' tooltip changes only here.
             Me.ttAyuda.SetToolTip(Me.lEtiqueta, _clsTipoLetra.Name & " " & CStr(_clsTipoLetra.Size) & " " & _clsTipoLetra.Style.ToString)
         End Set
     End Property
