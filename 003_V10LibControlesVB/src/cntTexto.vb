@@ -176,6 +176,7 @@ Public Class cntTexto
             ' With a fixed-size label, the label absorbs the difference and the container keeps
             ' its width.
             tTexto.Width = Value
+            If lEtiqueta.AutoSize Then Me.Width = lEtiqueta.Width + Value
             subFijaDimensiones()
         End Set
     End Property
