@@ -109,8 +109,8 @@ Public Class clsGeneradorFuncionesLineal
 
 		'  '''''''''' Tiempo Continuo '''''''''''''''''
 		If _blnPeriodo Then
-			If _sngPeriodo < sngTiempo Then
-				' Wraps only once time is past one period. E.g. period 20, time 47 gives 47 - 2*20
+			If _sngPeriodo <= sngTiempo Then
+				' Wraps from one period on. E.g. period 20, time 47 gives 47 - 2*20
 				' = 7, which is on the rising ramp.
 				sngTiempoAux = sngTiempo - Math.Floor(sngTiempo / _sngPeriodo) * _sngPeriodo
 			End If

@@ -109,9 +109,8 @@ Public Class clsGeneradorFuncionesRadial
         With Me
             'Circular periodo
             If (_blnPeriodo = True) Then
-                ' The time wraps only when it is strictly greater than the period, so t equal to
-                ' the period stays at that value. For example, t=25 with period 10 gives 5.
-                If (_sngPeriodo < sngTiempo) Then sngTiempoModificado = sngTiempo - Math.Floor(sngTiempo / _sngPeriodo) * _sngPeriodo
+                ' The time wraps from one period on, so t equal to the period gives 0. For example, t=25 with period 10 gives 5.
+                If (_sngPeriodo <= sngTiempo) Then sngTiempoModificado = sngTiempo - Math.Floor(sngTiempo / _sngPeriodo) * _sngPeriodo
             End If
 
             If (sngTiempoModificado < _sngt0) Then

@@ -62,6 +62,7 @@ Public Class clsGeneradorFuncionesSenoidal
 
       End If
     End With
+    frmGeneradorFuncionesSenoidalPropiedades.Dispose()
   End Sub
   Overrides Sub subConfiguracionLee(ByRef clsError As clsError, ByVal strFichero As String, ByVal strSeccion As String)
     Try
@@ -100,21 +101,21 @@ Public Class clsGeneradorFuncionesSenoidal
   End Sub
 
   Overrides Function sngProximoDato(ByVal sngTiempo As Single) As Single
-    Dim shtPeriodoNumero As Short
+    Dim intPeriodoNumero As Integer
     Dim sngValor As Single = 0
     Dim sngtp As Single = sngTiempo
     Dim sngti3 As Single
-    ' Casting to Short throws OverflowException once the period count passes 32767. The count is
-    ' taken even when cycling is off.
-    shtPeriodoNumero = CType(Math.Floor(sngTiempo / _sngPeriodo), Short)
+    ' The period count is an Integer, so long runs do not overflow. It is taken even when
+    ' cycling is off.
+    intPeriodoNumero = CType(Math.Floor(sngTiempo / _sngPeriodo), Integer)
     Dim sngW As Single = CType(2 * Math.PI * (_sngFrecuencia / 1000), Single)
     ' End of the half-wave. With the defaults (200 / 1000 = 0.2 cycles per time unit, so a
     ' period of 5 units), it is 3 + 2.5 = 5.5.
     sngti3 = _sngt1 + CType((1 / (_sngFrecuencia / 1000)) / 2, Single)
     If _blnPeriodo Then
-      ' Wraps time only after the first period. With a period of 7, time 9 gives 2, while time 7
-      ' itself is not wrapped.
-      If _sngPeriodo < sngTiempo Then
+      ' Wraps time from the end of the first period on. With a period of 7, time 9 gives 2, and
+      ' time 7 gives 0.
+      If _sngPeriodo <= sngTiempo Then
         sngtp = CType((sngTiempo - Math.Floor(sngTiempo / _sngPeriodo) * _sngPeriodo), Single)
       End If
     End If
@@ -127,7 +128,7 @@ Public Class clsGeneradorFuncionesSenoidal
       ' Flips the sign state only on the first sample that falls in the sine segment of the
       ' expected period. The counter starts at 1, so period 0 stays upright and later periods
       ' alternate.
-      If (shtPeriodoNumero = _shtFuncionInvertidoAlternanciaModifica) Then
+      If (intPeriodoNumero = _shtFuncionInvertidoAlternanciaModifica) Then
         _blnFuncionInvertidoAlternanciaEstado = Not _blnFuncionInvertidoAlternanciaEstado
         _shtFuncionInvertidoAlternanciaModifica += CType(1, Short)
       End If

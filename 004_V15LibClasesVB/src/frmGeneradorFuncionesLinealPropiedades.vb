@@ -126,7 +126,7 @@ Public Class frmGeneradorFuncionesLinealPropiedades
     ''' clsGeneradorFuncionesLineal.sngProximoDato).
     ''' </summary>
     Private Function sngValorFuncion(ByVal sngTiempo As Single) As Single
-        If _sngFuncionPeriodo > 0 And _sngFuncionPeriodo < sngTiempo Then
+        If _sngFuncionPeriodo > 0 And _sngFuncionPeriodo <= sngTiempo Then
             sngTiempo = sngTiempo - CSng(Math.Floor(sngTiempo / _sngFuncionPeriodo)) * _sngFuncionPeriodo
         End If
 
