@@ -214,6 +214,7 @@ Partial Public Class clsGrafico
 
             ' Sizing must run before the frame is painted, because the frame is laid out from the
             ' surface's current Width and Height.
+            If _gGraphics IsNot Nothing Then _gGraphics.Dispose()
             _gGraphics = _imgSuperficieGrafico.CreateGraphics
 
             'Posicion y dimension del grafico proTostitucional no principal
@@ -605,7 +606,7 @@ Partial Public Class clsGrafico
         '-----------------------------------------------------
         Try
             'Nos salimos si es incorrecto el número de trazo
-            If (_shtTrazosContador < shtNumeroTrazo) Or (_shtTrazosContador < 0) Then Exit Sub
+            If (shtNumeroTrazo >= _shtTrazosContador) Or (shtNumeroTrazo < 0) Then Exit Sub
 
             'Le pedimos al trazo que active el formulario
             _clsTrazo(shtNumeroTrazo).subPropiedades(clsError)
@@ -627,7 +628,7 @@ Partial Public Class clsGrafico
     Public Sub subTrazoOrdenaDatosEjeX(ByRef clsError As clsError)
 
         'Llamamos al ordenador del buffer para todos los trazos
-        For shtTrazo As Short = 0 To _clsTrazo.Length - 1
+        For shtTrazo As Short = 0 To _shtTrazosContador - 1
             _clsTrazo(shtTrazo).subBufferOrdenaDatosEjeX(clsError)
         Next
     End Sub
