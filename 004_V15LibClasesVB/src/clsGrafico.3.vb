@@ -24,7 +24,7 @@ Partial Public Class clsGrafico
 
         ' An out-of-range index zeroes both pixel outputs. The later early exits leave them as the
         ' caller passed them.
-        If shtNumeroTrazo < 0 Or shtNumeroTrazo > _shtTrazosContador Then
+        If shtNumeroTrazo < 0 Or shtNumeroTrazo >= _shtTrazosContador Then
             sngPixelX = 0
             sngPixelY = 0
             Exit Sub
@@ -56,7 +56,7 @@ Partial Public Class clsGrafico
                                    ByRef sngPixelY As Single, _
                                    ByRef _sngPintadoTrazoBarraLarga As Single)
 
-        If shtNumeroTrazo < 0 Or shtNumeroTrazo > _shtTrazosContador Then
+        If shtNumeroTrazo < 0 Or shtNumeroTrazo >= _shtTrazosContador Then
             sngPixelX = 0
             sngPixelY = 0
             Exit Sub
@@ -84,7 +84,7 @@ Partial Public Class clsGrafico
                                    ByRef sngPixelY As Single, _
                                    ByRef _sngPintadoTrazoBarraLarga As Single)
 
-        If shtNumeroTrazo < 0 Or shtNumeroTrazo > _shtTrazosContador Then
+        If shtNumeroTrazo < 0 Or shtNumeroTrazo >= _shtTrazosContador Then
             sngPixelX = 0
             sngPixelY = 0
             Exit Sub
@@ -113,7 +113,7 @@ Partial Public Class clsGrafico
                                    ByRef sngPixelY As Single, _
                                    ByRef _sngPintadoTrazoBarraLarga As Single)
 
-        If shtNumeroTrazo < 0 Or shtNumeroTrazo > _shtTrazosContador Then
+        If shtNumeroTrazo < 0 Or shtNumeroTrazo >= _shtTrazosContador Then
             sngPixelX = 0
             sngPixelY = 0
             Exit Sub
@@ -309,9 +309,9 @@ Partial Public Class clsGrafico
             If _clsTrazo(shtNumeroTazo).proEjeXEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaCorta Or _clsTrazo(shtNumeroTazo).proEjeXEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaLarga Then Exit Sub
             If _clsTrazo(shtNumeroTazo).proEjeYEscalaTipo <> clsGraficoEje.enuEscalaTipo.gFechaCorta And _clsTrazo(shtNumeroTazo).proEjeYEscalaTipo <> clsGraficoEje.enuEscalaTipo.gFechaLarga Then Exit Sub
 
-            ' Scrolling starts once X reaches start + number × proEjeYUnidadesIncrementoUnidad; an
+            ' Scrolling starts once X reaches start + number × proEjeXUnidadIncrementoUnidad; an
             ' X equal to that value already scrolls.
-            If sngCoordenadaX >= _clsTrazo(shtNumeroTazo).proEjeXUnidadInicial + _clsTrazo(shtNumeroTazo).proEjeXUnidadesNumero * _clsTrazo(shtNumeroTazo).proEjeYUnidadesIncrementoUnidad Then
+            If sngCoordenadaX >= _clsTrazo(shtNumeroTazo).proEjeXUnidadInicial + _clsTrazo(shtNumeroTazo).proEjeXUnidadesNumero * _clsTrazo(shtNumeroTazo).proEjeXUnidadIncrementoUnidad Then
                 sngUnidadIncremento = _clsTrazo(shtNumeroTazo).proEjeXUnidadIncrementoUnidad
                 If proDinamicoScrollTipo = clsGrafico.enuScrollTipo.gSaltos Then
                     'Valores iniciales y finales
