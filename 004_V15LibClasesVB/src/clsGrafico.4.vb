@@ -66,7 +66,7 @@ Partial Public Class clsGrafico
 
             'Calculo de saltos: Creamos fecha teórica global para todos los trazos y en funcíon de ella vamos saltando
             dtmFecha = DateAdd(_clsTrazo(shtNumeroTazo).proEjeXUnidadesIncrementoFechaIntervalo, _
-                                _clsTrazo(shtNumeroTazo).proEjeXUnidadesNumero * _clsTrazo(shtNumeroTazo).proEjeYUnidadesIncrementoUnidad, _
+                                _clsTrazo(shtNumeroTazo).proEjeXUnidadesNumero * _clsTrazo(shtNumeroTazo).proEjeXUnidadesIncrementoUnidadFecha, _
                                 _clsTrazo(shtNumeroTazo).proEjeXUnidadInicialFecha)
 
             ' A point before the window end skips scrolling and is painted straight away with the
@@ -283,6 +283,7 @@ Partial Public Class clsGrafico
                 bmpCopia.Save(strFichero & ".WMF", Imaging.ImageFormat.Wmf)
         End Select
 
+        grafDisquete.Dispose()
         bmpCopia.Dispose()
 
 
@@ -332,6 +333,7 @@ Partial Public Class clsGrafico
                     bmpCopia.Save(flGraba.FileName, Imaging.ImageFormat.Wmf)
             End Select
 
+            grafDisquete.Dispose()
             bmpCopia.Dispose()
 
         End If
@@ -357,6 +359,7 @@ Partial Public Class clsGrafico
         ' The second argument keeps the data on the clipboard after the application exits.
         System.Windows.Forms.Clipboard.SetDataObject(bmpCopia, True)
 
+        grafDisquete.Dispose()
         bmpCopia.Dispose()
 
     End Sub
@@ -387,8 +390,10 @@ Partial Public Class clsGrafico
         Dim shtContador As Int16
 
         For shtContador = 0 To _clsTrazo.Length - 1
-            _clsTrazo(shtContador).subBufferBorraUnidadTemporalRelativa(clsError, _
-                                                                        sngUnidadRelativa)
+            If IsNothing(_clsTrazo(shtContador)) = False Then
+                _clsTrazo(shtContador).subBufferBorraUnidadTemporalRelativa(clsError, _
+                                                                            sngUnidadRelativa)
+            End If
         Next
 
     End Sub
