@@ -185,6 +185,7 @@ Partial Public Class clsGrafico
                 subLee(clsError, .FileName, -1, -1)
             End If
         End With
+        cdgAbrir.Dispose()
 
     End Sub
 
@@ -233,6 +234,7 @@ Partial Public Class clsGrafico
 
         Dim ofrm As New frmGraficoListadoDatos(clsError, _clsImagenes, _clsTrazo, proTitulo, proTipo)
         ofrm.ShowDialog()
+        ofrm.Dispose()
 
     End Sub
 
@@ -251,7 +253,9 @@ Partial Public Class clsGrafico
 
                 'Pongo el recordatorio del Path en la Imagen
                 If Not IsNothing(_pDibujoLibre(shtDibujoLibrePos)) And Not (IsNothing(_gpDibujoLibre(shtDibujoLibrePos))) Then
-                    _imgSuperficieGrafico.CreateGraphics.DrawPath(_pDibujoLibre(shtDibujoLibrePos), _gpDibujoLibre(shtDibujoLibrePos))
+                    Using g As Graphics = _imgSuperficieGrafico.CreateGraphics
+                        g.DrawPath(_pDibujoLibre(shtDibujoLibrePos), _gpDibujoLibre(shtDibujoLibrePos))
+                    End Using
                     blnPintado = True
                 End If
 
