@@ -258,7 +258,7 @@ Partial Public Class clsGrafico
         gGrafico.FillRectangle(_clsEjesNeutros(0).proColorFondoSolidBrush, _
                                sngPosicionX, _
                                sngPosicionY, _
-                               sngPintadoZonaTrazosPosicionX, _
+                               sngPintadoZonaTrazosPosicionX - sngPosicionX, _
                                sngAncho)
 
         ' Right margin strip over the full frame height, beginning at the plot's right edge.
@@ -435,7 +435,7 @@ Partial Public Class clsGrafico
         gGrafico.FillRectangle(_clsEjesNeutros(0).proColorFondoSolidBrush, _
                                sngPosicionX, _
                                sngPosicionY, _
-                               sngPintadoZonaTrazosPosicionX, _
+                               sngPintadoZonaTrazosPosicionX - sngPosicionX, _
                                sngAncho)
 
         gGrafico.FillRectangle(_clsEjesNeutros(0).proColorFondoSolidBrush, _
@@ -598,7 +598,7 @@ Partial Public Class clsGrafico
         gGrafico.FillRectangle(_clsEjesNeutros(0).proColorFondoSolidBrush, _
                                sngPosicionX, _
                                sngPosicionY, _
-                               sngPintadoZonaTrazosPosicionX, _
+                               sngPintadoZonaTrazosPosicionX - sngPosicionX, _
                                sngAncho)
 
         gGrafico.FillRectangle(_clsEjesNeutros(0).proColorFondoSolidBrush, _
