@@ -64,7 +64,7 @@ Partial Public Class clsGrafico
                 End Select
 
                 ' Pongo los literales con los valores
-                If _sngPintadoFraccionPosicionX + _sngPintadoZonaTrazosLargo < _intCursorPixelX + sizCursorDatosTamano.Width Then
+                If _sngPintadoZonaTrazosPosicionX + _sngPintadoZonaTrazosLargo < _intCursorPixelX + sizCursorDatosTamano.Width Then
                     sngCursorDatosPosicionX = _intCursorPixelX - sizCursorDatosTamano.Width
                 Else
                     sngCursorDatosPosicionX = _intCursorPixelX
@@ -175,11 +175,11 @@ Partial Public Class clsGrafico
                     ' Pero el eje X es una fecha, leemos la del trazo
                     If (_enuTipo <> clsGrafico.enuTipo.gActogramaDinamico And _
                     _enuTipo <> clsGrafico.enuTipo.gDoublePlotDinamico) And _
-                    (_clsTrazo(0).proEjeYEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaCorta Or _
-                    _clsTrazo(0).proEjeYEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaLarga) Then
+                    (_clsTrazo(shtContador).proEjeYEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaCorta Or _
+                    _clsTrazo(shtContador).proEjeYEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaLarga) Then
                         ' El eje Y es una fecha, leemos el valor Y
                         _clsTrazo(shtContador).subBufferLeeMuestra(clsError, _clsTrazo(shtContador).proBufferNumero - 1, datFechaX, datFechaY)
-                        If _clsTrazo(shtContador).proEjeXEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaCorta Then
+                        If _clsTrazo(shtContador).proEjeYEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaCorta Then
                             strTextos(shtContador + 1) = _clsTrazo(shtContador).proTitulo & ": " & datFechaY.ToString("dd/MM/yy HH:mm:ss")
                         Else
                             strTextos(shtContador + 1) = _clsTrazo(shtContador).proTitulo & ": " & datFechaY.ToString("dd/MM/yyyy HH:mm:ss")
@@ -195,7 +195,7 @@ Partial Public Class clsGrafico
                     _clsTrazo(shtContador).proEjeYEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaLarga Then
                         ' Pero el eje Y es una fecha, leemos la del trazo
                         _clsTrazo(shtContador).subBufferLeeMuestra(clsError, _clsTrazo(shtContador).proBufferNumero - 1, sngNumeroX, datFechaY)
-                        If _clsTrazo(shtContador).proEjeXEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaCorta Then
+                        If _clsTrazo(shtContador).proEjeYEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaCorta Then
                             strTextos(shtContador + 1) = _clsTrazo(shtContador).proTitulo & ": " & datFechaY.ToString("dd/MM/yy HH:mm:ss")
                         Else
                             strTextos(shtContador + 1) = _clsTrazo(shtContador).proTitulo & ": " & datFechaY.ToString("dd/MM/yyyy HH:mm:ss")
