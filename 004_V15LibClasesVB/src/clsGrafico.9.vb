@@ -754,12 +754,28 @@ Partial Public Class clsGrafico
         Set(ByVal Value As Short)
 
             '------------ Plumas y buffers de almacen ---------------
+            Dim intAux As Short
+            If Not IsNothing(_gpDibujoLibre) Then
+                For intAux = 0 To _gpDibujoLibre.Length - 1
+                    If Not IsNothing(_gpDibujoLibre(intAux)) Then
+                        _gpDibujoLibre(intAux).Dispose()
+                    End If
+                Next intAux
+            End If
+
+            If Not IsNothing(_pDibujoLibre) Then
+                For intAux = 0 To _pDibujoLibre.Length - 1
+                    If Not IsNothing(_pDibujoLibre(intAux)) Then
+                        _pDibujoLibre(intAux).Dispose()
+                    End If
+                Next intAux
+            End If
+
             ReDim _gpDibujoLibre(Value)
             ' ReDim without Preserve throws away the earlier arrays, so every path and pen slot
             ' starts as Nothing. VB upper bounds are inclusive: a depth of 3 gives four slots, 0
             ' to 3, and the accessors reach only 0 to 2.
             ReDim _pDibujoLibre(Value)
-            Dim intAux As Short
             ' After this loop every path slot holds a GraphicsPath, so proDibujoLibreAlmacen never
             ' returns Nothing for a depth it accepts.
             For intAux = 0 To _gpDibujoLibre.Length - 1
@@ -770,12 +786,6 @@ Partial Public Class clsGrafico
                     ' With Winding fill, the overlapping loops of one stroke fill solid instead of
                     ' leaving the even-odd holes of Alternate mode.
                     _gpDibujoLibre(intAux).FillMode = Drawing2D.FillMode.Winding
-                End If
-            Next intAux
-
-            For intAux = 0 To _pDibujoLibre.Length - 1
-                If Not IsNothing(_pDibujoLibre(intAux)) Then
-                    _pDibujoLibre(intAux).Dispose()
                 End If
             Next intAux
 
