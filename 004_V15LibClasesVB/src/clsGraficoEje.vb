@@ -215,11 +215,11 @@ Public Class clsGraficoEje
         Dim strDatosTipoLetra() As String = strTipoLetra.Split(CONST_SEPARADOR)
 
         ' The fields must appear in the order written by strTipoLetraTexto, separated by '~', so a
-        ' font name containing '~' shifts every later field. The size passes through CInt, so 10.5
-        ' comes back as a whole-number size. The last field is the -1 or 0 written from the
+        ' font name containing '~' shifts every later field. The size is read back as Single, so
+        ' 10.5 comes back as 10.5. The last field is the -1 or 0 written from the
         ' Boolean.
         Return New Font(strDatosTipoLetra(0), _
-                        CInt(strDatosTipoLetra(1)), _
+                        CSng(strDatosTipoLetra(1)), _
                         CType(CInt(strDatosTipoLetra(2)), FontStyle), _
                         CType(CInt(strDatosTipoLetra(3)), GraphicsUnit), _
                         CByte(strDatosTipoLetra(4)), CBool(strDatosTipoLetra(5)))
@@ -1802,7 +1802,7 @@ Public Class clsGraficoEje
                 'Buscamos la altura del día
                 Me._sngUnidadesActogramaDoublePlotEjeYDistanciaEntreDias = sngPintadoZonaTrazosAncho / (Me._shtUnidadesNumero * Me._sngUnidadesIncrementoUnidadFecha)
 
-                sngIngremento = Me._sngUnidadesActogramaDoublePlotEjeYDistanciaEntreDias / (sngValorFinal + Math.Abs(sngValorInicial))
+                sngIngremento = Me._sngUnidadesActogramaDoublePlotEjeYDistanciaEntreDias / (sngValorFinal - sngValorInicial)
                 ' Both branches below compute value − initial. For initial ≤ 0, value + |initial|
                 ' is the same number.
                 If Me._blnUnidadesOrdenInverso Then
@@ -1960,11 +1960,11 @@ Public Class clsGraficoEje
             Me.proUnidadesUnidadInicial = sngValorMinimo
             Me.proUnidadesUnidadFinal = sngValorMaximo
 
-            shtNumeroDigitosPrecision = Me.proUnidadesNumeroDigitosPrecision + 1
+            shtNumeroDigitosPrecision = Me.proUnidadesNumeroDigitosPrecision
             sngIncrementoOriginal = Me.proUnidadesIncrementoUnidad
             ' Searches for the smallest number of decimals at which the increment and twice the
-            ' increment round to different values, starting one digit above the current precision.
-            ' For an increment of 0.001 from precision 0: at 1 and 2 digits both round to 0, at 3
+            ' increment round to different values, starting at the current precision.
+            ' For an increment of 0.001 from precision 0: at 0, 1 and 2 digits both round to 0, at 3
             ' they differ, so the precision becomes 3. An increment of 0 never differs and ends at
             ' the cap.
             Do While True
