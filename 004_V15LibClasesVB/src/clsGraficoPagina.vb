@@ -112,6 +112,7 @@ Public Class clsGraficoPagina
     Public Sub subGraficoBorra(ByRef clsError As clsError)
         Dim errError As Exception
 
+        If _shtGraficosNumero = 0 Then Exit Sub
         Try
             'Liberamos los recursos ocupados por el Gráfico
             _clsGraficos(_shtGraficosNumero - 1).subLiberaMemoria(clsError)
@@ -192,16 +193,18 @@ Public Class clsGraficoPagina
                             shtGrafico = 0
                             'Ponemos los de la Primera Fila
                             For shtColumna = 0 To shtColumnasNumero - 1
-                                If _clsGraficos(shtColumna).proVisible Then
-                                    _clsGraficos(shtGrafico).subPintaDimensiona(clsError, CSng(_cntContenedor.Width / shtColumnasNumero * shtColumna), 0, CSng(_cntContenedor.Width / shtColumnasNumero), CSng(_cntContenedor.Height / 2))
+                                Do Until _clsGraficos(shtGrafico).proVisible
                                     shtGrafico += 1
-                                End If
+                                Loop
+                                _clsGraficos(shtGrafico).subPintaDimensiona(clsError, CSng(_cntContenedor.Width / shtColumnasNumero * shtColumna), 0, CSng(_cntContenedor.Width / shtColumnasNumero), CSng(_cntContenedor.Height / 2))
+                                shtGrafico += 1
                             Next shtColumna
                             For shtFila = 0 To shtFilasNumero - 1
-                                If _clsGraficos(shtFila).proVisible Then
-                                    _clsGraficos(shtGrafico).subPintaDimensiona(clsError, CSng(_cntContenedor.Width / shtFilasNumero * shtFila), CSng(_cntContenedor.Height / 2), CSng(_cntContenedor.Width / shtFilasNumero), CSng(_cntContenedor.Height / 2))
+                                Do Until _clsGraficos(shtGrafico).proVisible
                                     shtGrafico += 1
-                                End If
+                                Loop
+                                _clsGraficos(shtGrafico).subPintaDimensiona(clsError, CSng(_cntContenedor.Width / shtFilasNumero * shtFila), CSng(_cntContenedor.Height / 2), CSng(_cntContenedor.Width / shtFilasNumero), CSng(_cntContenedor.Height / 2))
+                                shtGrafico += 1
                             Next shtFila
                         End If 'If shtNumeroGraficosVisbles = 1 then
                 End Select
@@ -324,14 +327,15 @@ Public Class clsGraficoPagina
     End Sub
 
     Public Sub subImagenGraba(ByRef clsError As clsError, ByVal strFichero As String, ByVal enuTipo As clsGrafico.enuImagenTipo)
-        Dim bmpImagen As Drawing.Bitmap
-        Dim graCanvas As Drawing.Graphics
+        Dim bmpImagen As Drawing.Bitmap = Nothing
+        Dim graCanvas As Drawing.Graphics = Nothing
         Dim shtGrafico As Integer
         Dim shtColumnasNumero As Integer, shtFilasNumero As Integer
         Dim errError As Exception
 
-        ' The image always uses the two-row split over all charts, whatever the distribution or
-        ' visibility. Example: 3 charts give 1 on the top half and 2 on the bottom half.
+        ' The image uses the two-row split over all charts, whatever the distribution or
+        ' visibility, and a single chart fills the whole image. Example: 3 charts give 1 on the
+        ' top half and 2 on the bottom half.
         shtColumnasNumero = CInt(Math.Floor(_shtGraficosNumero / 2))
         shtFilasNumero = CInt(Math.Floor(_shtGraficosNumero / 2) + _shtGraficosNumero Mod 2)
         shtGrafico = 0
@@ -342,16 +346,20 @@ Public Class clsGraficoPagina
             ' screen.
             bmpImagen = New Drawing.Bitmap(_cntContenedor.Width, _cntContenedor.Height, Imaging.PixelFormat.Format32bppArgb)
             graCanvas = Drawing.Graphics.FromImage(bmpImagen)
-            'Pintamos la primera mitad de gráficos
-            For shtColumna As Short = 0 To shtColumnasNumero - 1
-                _clsGraficos(shtGrafico).subPintaOtroSoporte(clsError, graCanvas, CInt(Me._cntContenedor.Width / shtColumnasNumero * shtColumna), 0, CInt(Me._cntContenedor.Width / shtColumnasNumero), CInt(Me._cntContenedor.Height / 2))
-                shtGrafico += 1
-            Next shtColumna
-            'Pintamos la segunda (generalmente completa)
-            For shtFila As Short = 0 To shtFilasNumero - 1
-                _clsGraficos(shtGrafico).subPintaOtroSoporte(clsError, graCanvas, CInt(Me._cntContenedor.Width / shtFilasNumero * shtFila), CInt(Me._cntContenedor.Height / 2), CInt(Me._cntContenedor.Width / shtFilasNumero), CInt(Me._cntContenedor.Height / 2))
-                shtGrafico += 1
-            Next shtFila
+            If _shtGraficosNumero <> 1 Then
+                'Pintamos la primera mitad de gráficos
+                For shtColumna As Short = 0 To shtColumnasNumero - 1
+                    _clsGraficos(shtGrafico).subPintaOtroSoporte(clsError, graCanvas, CInt(Me._cntContenedor.Width / shtColumnasNumero * shtColumna), 0, CInt(Me._cntContenedor.Width / shtColumnasNumero), CInt(Me._cntContenedor.Height / 2))
+                    shtGrafico += 1
+                Next shtColumna
+                'Pintamos la segunda (generalmente completa)
+                For shtFila As Short = 0 To shtFilasNumero - 1
+                    _clsGraficos(shtGrafico).subPintaOtroSoporte(clsError, graCanvas, CInt(Me._cntContenedor.Width / shtFilasNumero * shtFila), CInt(Me._cntContenedor.Height / 2), CInt(Me._cntContenedor.Width / shtFilasNumero), CInt(Me._cntContenedor.Height / 2))
+                    shtGrafico += 1
+                Next shtFila
+            Else
+                _clsGraficos(shtGrafico).subPintaOtroSoporte(clsError, graCanvas, 0, 0, _cntContenedor.Width, _cntContenedor.Height)
+            End If
 
             Select Case enuTipo
                 Case clsGrafico.enuImagenTipo.gBMP
@@ -372,6 +380,9 @@ Public Class clsGraficoPagina
         Catch errError
             clsError.subAnadeMensaje(CONST_DESCRIPTOR_FORMULARIO & " subImagenGrabaFichero:" + errError.Message)
             Exit Sub
+        Finally
+            If Not IsNothing(graCanvas) Then graCanvas.Dispose()
+            If Not IsNothing(bmpImagen) Then bmpImagen.Dispose()
         End Try
     End Sub
     Public Sub subImagenGrabaComo(ByRef clsError As clsError)
@@ -440,6 +451,7 @@ Public Class clsGraficoPagina
                         Case 6
                             bmpImagen.Save(Dlg_ArchAImprimir.FileName, Imaging.ImageFormat.Wmf)
                     End Select
+                    graCanvas.Dispose()
                     bmpImagen.Dispose()
                 End If 'If Dlg_ArchAImprimir.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dlg_ArchAImprimir.Dispose()
@@ -485,6 +497,7 @@ Public Class clsGraficoPagina
             ' Passing True asks for the image to stay on the clipboard after the application
             ' closes.
             Windows.Forms.Clipboard.SetDataObject(bmpImagen, True)
+            graCanvas.Dispose()
             bmpImagen.Dispose()
         Catch errError
             clsError.subAnadeMensaje(CONST_DESCRIPTOR_FORMULARIO & " subImagenCopiaPortaPapeles:" + errError.Message)
@@ -560,11 +573,11 @@ Public Class clsGraficoPagina
         If Dlg_RegistroSalida.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' The chosen path is split at the last backslash into directory and title, so the
             ' following subGuarda writes to that same file. The extension is cut off by the length
-            ' of ".pagina", which relies on the chosen name ending with it.
+            ' of ".pagina" when the chosen name ends with it.
             Me._strDirectorio = Dlg_RegistroSalida.FileName.Substring(0, Dlg_RegistroSalida.FileName.LastIndexOf("\"))
             Me._strTitulo = Dlg_RegistroSalida.FileName.Substring(Dlg_RegistroSalida.FileName.LastIndexOf("\") + 1)
             'Quitamos la extensión
-            Me._strTitulo = Me._strTitulo.Substring(0, Me._strTitulo.Length - CONST_FICHERO_DATOS_EXTENSION.Length)
+            If Me._strTitulo.EndsWith(CONST_FICHERO_DATOS_EXTENSION, System.StringComparison.OrdinalIgnoreCase) Then Me._strTitulo = Me._strTitulo.Substring(0, Me._strTitulo.Length - CONST_FICHERO_DATOS_EXTENSION.Length)
 
             Call subGuarda(clsError)
         End If
@@ -591,7 +604,7 @@ Public Class clsGraficoPagina
             proTitulo = modModuloGeneral.fntLeeParametroFicheroINI(strDatoSeccion, "General-Título", strFicheroDatos)
             ' Only the count is read here and no charts are created. The charts must already be in
             ' the array, and only those that are not Nothing read their own settings below.
-            _shtGraficosNumero = CInt(modModuloGeneral.fntLeeParametroFicheroINI(strDatoSeccion, "General-Número Gráficos", strFicheroDatos))
+            _shtGraficosNumero = CShort(Math.Min(CInt(modModuloGeneral.fntLeeParametroFicheroINI(strDatoSeccion, "General-Número Gráficos", strFicheroDatos)), _shtGraficosNumero))
             proGraficosNumeroPaginaImpresa = modModuloGeneral.fntLeeParametroFicheroINI(strDatoSeccion, "General-Número Gráficos Página Impresa", strFicheroDatos)
             proGraficosDistribucion = CInt(modModuloGeneral.fntLeeParametroFicheroINI(strDatoSeccion, "General-Distribución Gráficos", strFicheroDatos))
 
@@ -630,6 +643,7 @@ Public Class clsGraficoPagina
                 Call subLee(clsError, Dlg_RegistroEntrada.FileName, -1)
             End If
         End With 'Dlg_RegistroEntrada
+        Dlg_RegistroEntrada.Dispose()
     End Sub
     Public Sub subListadoValoresGrafico()
         Dim frmPrimerFormulario As frmPaginaDatos
@@ -679,7 +693,7 @@ Public Class clsGraficoPagina
                 ' printable height. Example: a height of 1000 with 2 per page gives two bands of
                 ' 500.
                 If shtGraficoImprime < Me._shtGraficosNumero Then
-                    _clsGraficos(shtGraficoImprime).subPintaOtroSoporte(clsE_error, e.Graphics, shtMargenSuperior, CInt(shtMargenInferior + (shtAlturaTotal / Me._shtGraficosNumeroPaginaImpresa * shtContador)), shtAnchuraTotal, CInt(shtAlturaTotal / Me._shtGraficosNumeroPaginaImpresa))
+                    _clsGraficos(shtGraficoImprime).subPintaOtroSoporte(clsE_error, e.Graphics, shtMargenSuperior, CInt(e.PageSettings.Margins.Top * sngEscala + (shtAlturaTotal / Me._shtGraficosNumeroPaginaImpresa * shtContador)), shtAnchuraTotal, CInt(shtAlturaTotal / Me._shtGraficosNumeroPaginaImpresa))
                     shtGraficoImprime += 1
                 End If
             Next shtContador
@@ -694,6 +708,7 @@ Public Class clsGraficoPagina
             End If
 
         Catch errError
+            clsE_error.subAnadeMensaje(errError.Message)
             frmError = New frmError()
             Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " _pdImprimeDocumento_PrintPage:", clsE_error)
             ' On failure the job is ended instead of asking for more pages, and the counter is
