@@ -91,7 +91,9 @@ Public Class clsGraficoPaginaGrupo
         Catch exError As Exception
             clsError.subAnadeMensaje(CONST_DESCRIPTOR_FORMULARIO & " subBorraTodosGraficosPaginas:" & exError.Message)
 
-            _clsGraficoPagina(_shtPaginaNumero) = Nothing
+            If Not IsNothing(_clsGraficoPagina) AndAlso _shtPaginaNumero < _clsGraficoPagina.Length Then
+                _clsGraficoPagina(_shtPaginaNumero) = Nothing
+            End If
         End Try
     End Sub
 
@@ -110,7 +112,9 @@ Public Class clsGraficoPaginaGrupo
         Catch exError As Exception
             clsError.subAnadeMensaje(CONST_DESCRIPTOR_FORMULARIO & " subPaginaBorra:" & exError.Message)
 
-            _clsGraficoPagina(_shtPaginaNumero) = Nothing
+            If Not IsNothing(_clsGraficoPagina) AndAlso _shtPaginaNumero < _clsGraficoPagina.Length Then
+                _clsGraficoPagina(_shtPaginaNumero) = Nothing
+            End If
         End Try
     End Sub
 
@@ -146,7 +150,7 @@ Public Class clsGraficoPaginaGrupo
             frmPaginaGrupoImpresion.subAnadePagina(shtPagina, Me(shtPagina).proTitulo)
         Next
 
-        frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa = proPaginasNumero
+        frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa = _shtNumeroGraficosPaginaImpresa
 
         If frmPaginaGrupoImpresion.ShowDialog = Windows.Forms.DialogResult.OK Then
             proGraficosNumeroPaginaImpresa = frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa
@@ -176,7 +180,7 @@ Public Class clsGraficoPaginaGrupo
             frmPaginaGrupoImpresion.subAnadePagina(shtPagina, Me(shtPagina).proTitulo)
         Next
 
-        frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa = proPaginasNumero
+        frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa = _shtNumeroGraficosPaginaImpresa
 
         If frmPaginaGrupoImpresion.ShowDialog = Windows.Forms.DialogResult.OK Then
             proGraficosNumeroPaginaImpresa = frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa
@@ -205,7 +209,7 @@ Public Class clsGraficoPaginaGrupo
             frmPaginaGrupoImpresion.subAnadePagina(shtPagina, Me(shtPagina).proTitulo)
         Next
 
-        frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa = proPaginasNumero
+        frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa = _shtNumeroGraficosPaginaImpresa
 
         If frmPaginaGrupoImpresion.ShowDialog = Windows.Forms.DialogResult.OK Then
             proGraficosNumeroPaginaImpresa = frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa
@@ -234,7 +238,7 @@ Public Class clsGraficoPaginaGrupo
             frmPaginaGrupoImpresion.subAnadePagina(shtPagina, Me(shtPagina).proTitulo)
         Next
 
-        frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa = proPaginasNumero
+        frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa = _shtNumeroGraficosPaginaImpresa
 
         If frmPaginaGrupoImpresion.ShowDialog = Windows.Forms.DialogResult.OK Then
             proGraficosNumeroPaginaImpresa = frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa
@@ -335,7 +339,7 @@ Public Class clsGraficoPaginaGrupo
             frmPaginaGrupoImpresion.subAnadePagina(shtPagina, Me(shtPagina).proTitulo)
         Next
 
-        frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa = proPaginasNumero
+        frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa = _shtNumeroGraficosPaginaImpresa
 
         If frmPaginaGrupoImpresion.ShowDialog = Windows.Forms.DialogResult.OK Then
             proGraficosNumeroPaginaImpresa = frmPaginaGrupoImpresion.proNumeroGraficosPaginaImpresa
@@ -353,7 +357,7 @@ Public Class clsGraficoPaginaGrupo
     End Sub
 
     Public Sub subGuarda(ByRef clsError As clsError)
-        Dim swFicheroSalida As StreamWriter
+        Dim swFicheroSalida As StreamWriter = Nothing
 
         Try
             ' A missing directory is created first so that opening the StreamWriter does not
@@ -375,6 +379,8 @@ Public Class clsGraficoPaginaGrupo
             swFicheroSalida.Close()
         Catch exError As Exception
             clsError.subAnadeMensaje(CONST_DESCRIPTOR_FORMULARIO & " subGuarda:" & exError.Message)
+        Finally
+            If Not IsNothing(swFicheroSalida) Then swFicheroSalida.Close()
         End Try
     End Sub
 
