@@ -33,7 +33,9 @@ Public Class clsHash
         ' Convertir string en array de bytes
         byteConvertido = ConvertStringToByteArray(strCadena)
         ' Crear el hash
-        byteHash = New SHA1CryptoServiceProvider().ComputeHash(byteConvertido)
+        Using objSha As New SHA1CryptoServiceProvider()
+            byteHash = objSha.ComputeHash(byteConvertido)
+        End Using
         ' Convertir el array de byte en string hexagecimal
         strResultado = ""
         For intPos = 0 To byteHash.Length - 1
