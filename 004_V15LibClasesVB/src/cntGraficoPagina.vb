@@ -62,6 +62,7 @@ End Sub
 '     Gestiona el evento de redimensionado
 '     --------------------------------------------
 Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
+    MyBase.OnResize(e)
     '=== Redimensionamiento de la imagen de la página 
     pGrafico.Width = Width
     ' The panel follows the control's size so the page fills it.
