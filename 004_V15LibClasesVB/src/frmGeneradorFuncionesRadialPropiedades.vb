@@ -203,11 +203,12 @@ Public Class frmGeneradorFuncionesRadialPropiedades
         With Me.cntGraficoPagina1.proGrafico(0)
 
             ' With a positive A0, the Y axis starts at 0 so the zero level before t0 stays
-            ' visible. Otherwise it starts at A0 - |r|. With A0 = 5 and r = 3, the axis runs from
-            ' 0 to 8 and still holds the lower arc at 2.
+            ' visible, or lower when the lower arc A0 - |r| drops below 0. Otherwise it starts at
+            ' A0 - |r|. With A0 = 5 and r = 3, the axis runs from 0 to 8 and still holds the lower
+            ' arc at 2.
             If _sngFuncionA0 > 0 Then
 
-                .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY) = 0
+                .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY) = System.Math.Min(0, _sngFuncionA0 - System.Math.Abs(_sngFuncionRadio))
 
             Else
 
@@ -299,15 +300,15 @@ Public Class frmGeneradorFuncionesRadialPropiedades
         ' and the centre is 6.
         sngiT1Central = _sngFuncionRadio + _sngFunciont1
         sngiA0 = _sngFuncionA0
-        shtPeriodosCompletados = Math.Floor(_sngTiempo / _sngFuncionPeriodo)
+        If _sngFuncionPeriodo > 0 Then shtPeriodosCompletados = Math.Floor(_sngTiempo / _sngFuncionPeriodo)
 
         If Me.cbCiclico.Checked Then
 
-            If _sngFuncionPeriodo < _sngTiempo Then
+            If _sngFuncionPeriodo <= _sngTiempo Then
 
                 ' This wraps the time into the current period. With period 10 and time 23.4, the
-                ' result is 23.4 - 2*10 = 3.4. The wrap applies only once the time is past one
-                ' period, so at exactly one period the raw time is used.
+                ' result is 23.4 - 2*10 = 3.4. The wrap applies from one period on, so at exactly
+                ' one period the time is 0.
                 sngTiempoAjustado = _sngTiempo - Math.Floor(_sngTiempo / _sngFuncionPeriodo) * _sngFuncionPeriodo
 
             End If
