@@ -202,7 +202,7 @@ Public Class frmGeneradorFuncionesSenoidalPropiedades
 
       ' Y axis range. A0 = 5 and A1 = 5 give 0..10; A0 = -2 and A1 = 3 give -5..5.
       If _sngFuncionA0 > 0 Then
-        .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 0) = 0
+        .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 0) = Math.Min(0, _sngFuncionA0 - Math.Abs(_sngFuncionA1))
       Else
         .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 0) = _sngFuncionA0 - Math.Abs(_sngFuncionA1)
       End If
@@ -294,12 +294,12 @@ Public Class frmGeneradorFuncionesSenoidalPropiedades
     sngY = 0
     sngTiempo = _sngTiempo
     ' Index of the current cycle, counted from 0, computed from the unwrapped time.
-    shtCiclo = Math.Floor(_sngTiempo / _sngFuncionPeriodo)
+    If _sngFuncionPeriodo > 0 Then shtCiclo = Math.Floor(_sngTiempo / _sngFuncionPeriodo)
     sngConstanteH = 2 * Math.PI * _sngFuncionFecuencia
 
     'Si es cíclico ajusta por el periodo
     If cbCiclico.Checked Then
-      If _sngFuncionPeriodo < _sngTiempo Then
+      If _sngFuncionPeriodo <= _sngTiempo Then
         ' Wraps the time into the current cycle. For example, with period 7 and time 15.3, two
         ' whole periods (14) are removed, leaving 1.3.
         sngTiempo = _sngTiempo - (Math.Floor(_sngTiempo / _sngFuncionPeriodo) * _sngFuncionPeriodo)
