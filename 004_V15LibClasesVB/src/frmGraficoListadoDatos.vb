@@ -108,6 +108,7 @@ Public Class frmGraficoListadoDatos
 
             ' j is reused here as the sample index. Sample j goes in sheet row j + 1 because rows
             ' start at 1.
+            blnImpar = False
             For j = 0 To clsTrazo(i).proBufferNumero - 1
 
                 If clsTrazo(i).proEjeXEscalaTipo = clsGraficoEje.enuEscalaTipo.gFechaCorta Or
@@ -250,7 +251,7 @@ Public Class frmGraficoListadoDatos
                 End If
 
                 ' Striping covers the whole row and is applied once per trace. The last trace that
-                ' reaches a row therefore sets its colour. blnImpar is not reset between traces.
+                ' reaches a row therefore sets its colour. blnImpar is reset at the start of each trace.
                 AxF1Book1.SetSelection(j + 1, 1, j + 1, AxF1Book1.MaxCol)
 
                 ' blnImpar starts False, so the first sample row gets cellFormatImpar (white) and
@@ -333,9 +334,14 @@ Public Class frmGraficoListadoDatos
         SaveFileDialog1.InitialDirectory = System.IO.Directory.GetCurrentDirectory()
         SaveFileDialog1.FileName = "DatosTexto"
 
-        If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
-            AxF1Book1.Write(SaveFileDialog1.FileName, 3)
-        End If
+        Try
+            If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
+                AxF1Book1.Write(SaveFileDialog1.FileName, 3)
+            End If
+        Catch excepcion As Exception
+            Dim frmError As New frmError
+            frmError.enuMuestraError("frmGraLisDa-Error al grabar", excepcion)
+        End Try
 
         SaveFileDialog1.Dispose()
 
