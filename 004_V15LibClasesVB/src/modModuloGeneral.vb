@@ -15,7 +15,7 @@ Private Declare Function fntWritePrivateProfileString Lib "kernel32" Alias "Writ
     ByVal lpApplicationName As String, _
     ByVal lpKeyName As String, _
     ByVal lpString As String, _
-    ByVal lpFileName As String) As Long
+    ByVal lpFileName As String) As Integer
 
 Public Sub subAnadeValorCombo(ByVal cboCombo As ComboBox)
 
@@ -104,7 +104,7 @@ Public Function clrNumeroColor(ByVal udtColor As enuColores) As Color
         Case enuColores.gDarkBLUE
             Return Color.DarkBlue
         Case enuColores.gLIGHTGREEN
-            Return Color.DarkGreen
+            Return Color.LightGreen
         Case enuColores.gDarkCYAN
             Return Color.DarkCyan
         Case enuColores.gDarkRed
