@@ -519,6 +519,9 @@ Public MustInherit Class clsDispositivo
         Catch ex As Exception
 
             ' Failures are collected in clsError and never propagate to the caller.
+            If intNumeroFichero <> 0 Then
+                FileClose(intNumeroFichero)
+            End If
             clsError.subAnadeMensaje(ex)
 
         End Try
