@@ -270,6 +270,9 @@ Public Class clsHerramientasFicheroDatos
             FileClose(intFichero)
 
         Catch ex As System.Exception
+            If Not _fsFicheroLectura Is Nothing Then
+                _fsFicheroLectura.Close()
+            End If
             clsError.subAnadeMensaje(ex)
         End Try
 
