@@ -74,8 +74,8 @@ Partial Public Class clsRecorreBuffer
         If clsError.proHayErrores Then Return
 
         _strFicheroConfiguracion = strFicheroConfiguracionBuffer
-        ' Replace is case-sensitive and changes every ".BUF" in the path, not only the extension.
-        _strFicheroDatos = _strFicheroConfiguracion.Replace(".BUF", ".DAT")
+        ' Only the extension of the file name is changed; folder names are left as they are.
+        _strFicheroDatos = IO.Path.ChangeExtension(_strFicheroConfiguracion, ".DAT")
         Try
             ' Parameters must be loaded before the mode check below reads proModo.
             subLeeParametrosBuffer(clsError)
