@@ -333,6 +333,7 @@ Public Class frmDispositivoSeriePropiedades
                                                                          blnDemaEstadoEvento(strRuta), _
                                                                          btyA)
         End If
+        frmDemaEventos.Dispose()
     End Sub
     Private Sub treDemanda_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles treDemDemanda.AfterSelect
         Dim strRuta As String
