@@ -139,6 +139,7 @@ Public Class clsDispositivoSerie
     Public Overrides Sub subDispositivoTest(ByRef clsError As V15_LibClasesVB.clsError, ByRef frmFomulario As System.Windows.Forms.IWin32Window)
         Dim frmTest As New frmDispositivoSerieTest(Me, clsError)
         frmTest.ShowDialog(frmFomulario)
+        frmTest.Dispose()
     End Sub
 #End Region
 

@@ -177,6 +177,7 @@ Public Class clsDispositivoUSBDRV
     Public Overrides Sub subDispositivoTest(ByRef clsError As V15_LibClasesVB.clsError, ByRef frmFomulario As System.Windows.Forms.IWin32Window)
         Dim frmTest As New frmDispositivoUSBDRVTest(Me, clsError)
         frmTest.ShowDialog(frmFomulario)
+        frmTest.Dispose()
     End Sub
 #End Region
 

@@ -893,6 +893,15 @@ Public Class frmDispositivoSerieTest
     End Sub
 
     ''' <summary>
+    ''' Releases the handlers attached to the caller-owned device when the form is destroyed.
+    ''' </summary>
+    Private Sub frmDispositivoSerieTest_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If IsNothing(_clsDispositivoSerie) Then Exit Sub
+        RemoveHandler _clsDispositivoSerie.evtInstProximoDato, AddressOf evtInstProximoDato
+        RemoveHandler _clsDispositivoSerie.evtInstUnidadTiempo, AddressOf evtInstUnidadTemporal
+    End Sub
+
+    ''' <summary>
     ''' Centres the panel in pGrafico using the form's outer Width. With Width 760 and the panel 611
     ''' wide, (760 - 611) / 2 = 74.5, which CInt rounds to the even 74.
     ''' </summary>

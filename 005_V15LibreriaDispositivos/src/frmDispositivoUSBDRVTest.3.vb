@@ -669,6 +669,15 @@ Partial Public Class frmDispositivoUSBDRVTest
         End If
     End Sub
 
+    ''' <summary>
+    ''' Releases the handlers attached to the caller-owned device when the form is destroyed.
+    ''' </summary>
+    Private Sub frmDispositivoUSBDRVTest_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If IsNothing(_clsDispositivoUSBDRV) Then Exit Sub
+        RemoveHandler _clsDispositivoUSBDRV.evtInstProximoDato, AddressOf evtInstProximoDato
+        RemoveHandler _clsDispositivoUSBDRV.evtInstUnidadTiempo, AddressOf evtInstUnidadTemporal
+    End Sub
+
     ' Mono escala el formulario (AutoScale) al cargarlo, tras el Resize, y desplaza el panel ya centrado: se centra otra vez en Load
     Private Sub frmDispositivoUSBDRVTest_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize, Me.Load
 
