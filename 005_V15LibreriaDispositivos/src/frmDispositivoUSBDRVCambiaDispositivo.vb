@@ -45,6 +45,8 @@ Public Class frmDispositivoUSBDRVCambiaDispositivo
                 objError.subAnadeMensaje("El campo VID debe tener 4 dígitos y hexadecimal")
             End If
 
+            nHex = cntInstancia.proCajaTexto
+
             ' Length errors for both fields are shown together; only a clean pass sets OK and
             ' closes the dialog.
             If objError.proHayErrores Then
@@ -89,8 +91,8 @@ Public Class frmDispositivoUSBDRVCambiaDispositivo
 
     Public Property proInstancia() As Integer
         Get
-            ' The text converts implicitly to Integer, so a non-numeric instance throws here,
-            ' since Aceptar never checks it.
+            ' The text converts implicitly to Integer; Aceptar tests the same conversion
+            ' before closing.
             Return cntInstancia.proCajaTexto
         End Get
         Set(ByVal value As Integer)
