@@ -418,6 +418,7 @@ Public Class frmDispositivoUSBDRVPropiedades
                                                                     blnDemaEstadoEvento(strPath),
                                                                     bytDatos)
         End If
+        objProEvento.Dispose()
 
 
     End Sub
@@ -480,6 +481,7 @@ Public Class frmDispositivoUSBDRVPropiedades
             proInstancia = objFor.proInstancia
             proHardware = objFor.proHardware
         End If
+        objFor.Dispose()
 
     End Sub
 
