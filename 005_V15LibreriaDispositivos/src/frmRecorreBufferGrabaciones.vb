@@ -214,7 +214,10 @@ Partial Public Class frmRecorreBufferGrabaciones
             End If
             frmMensaje = New frmMensaje("Borrado de grabación", "¿Desea borrar el archivo: " & strFichero & "?", frmMensaje.enuTiposMensajes.gAceptarCancelar)
 
-            If frmMensaje.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+            Dim blnAceptar As Boolean = (frmMensaje.ShowDialog = System.Windows.Forms.DialogResult.OK)
+            frmMensaje.Dispose()
+
+            If blnAceptar Then
 
                 ' The .DAT is deleted before the .BUF. If this delete fails, the .BUF stays, so
                 ' the recording is still listed and can be deleted again. File.Delete raises no
@@ -278,6 +281,7 @@ Partial Public Class frmRecorreBufferGrabaciones
             'Mostramos la información de la ventana y la mostramos
             lblFicheroGrabacion.Text = "..\" & lblFicheroGrabacion.Text
             frmGrabacionDetalle.ShowDialog()
+            frmGrabacionDetalle.Dispose()
 
         End If
 
