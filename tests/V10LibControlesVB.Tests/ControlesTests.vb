@@ -22,6 +22,10 @@ Public Class ControlesTests
         ' Un id que no existe deja la selección como estaba
         cmb.subIdFija(99)
         Assert.Equal("3", cmb.strIdSelecionado())
+        ' Corchetes en la descripción: el id acaba en el primer "]"
+        cmb.subAddItem("20", "Cuota [mes]")
+        cmb.subIdFija(20)
+        Assert.Equal("20", cmb.strIdSelecionado())
     End Sub
 
     <Fact>
@@ -105,6 +109,11 @@ Public Class ControlesTests
         subInvoca(bar, "cntBarraProgreso_MouseMove", bar, New MouseEventArgs(MouseButtons.Left, 0, 500, 5, 0))
         Assert.Equal(100, bar.Value)
         Assert.Equal(2, intAvisos)
+        ' Con un mínimo distinto de cero el valor se cuenta desde el mínimo
+        bar.Maximum = 110
+        bar.Minimum = 10
+        subInvoca(bar, "cntBarraProgreso_MouseMove", bar, New MouseEventArgs(MouseButtons.Left, 0, 50, 5, 0))
+        Assert.Equal(35, bar.Value)
     End Sub
 
 End Class

@@ -44,7 +44,7 @@ Public Class GeneradoresTests
 
         clsGenerador.subIniciaGenerador()
         subValores(clsGenerador, {{0.5, 0}, {2, 5}, {3.625, 5 + 5 * Math.Sin(Math.PI / 4)}, {4.25, 10}, {6, 5},
-                                  {11.25, 0}, {18.25, 10}})
+                                  {11.25, 0}, {18.25, 10}, {7, 0}, {280002, 5}})
     End Sub
 
     <Fact>
