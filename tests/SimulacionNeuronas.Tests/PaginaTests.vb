@@ -170,10 +170,11 @@ Public Class PaginaTests
             ' Propiedades de la página: Aceptar; vista preliminar: se guarda la primera página y se cierra
             subAtiendeEn(Function(f) f Is GetType(CommonDialog).GetField("form", B).GetValue(dlgPagina),
                          Sub(f) DirectCast(GetType(PageSetupDialog).GetField("button_ok", B).GetValue(dlgPagina), Button).PerformClick())
-            subAtiende(Of PrintPreviewDialog)(
+            ' La vista se atiende cuando ya tiene sus páginas generadas
+            Dim fntPaginas = Function(f As Form) DirectCast(GetType(PrintPreviewControl).GetField("page_infos", B).GetValue(DirectCast(f, PrintPreviewDialog).PrintPreviewControl), Printing.PreviewPageInfo())
+            subAtiendeEn(Function(f) TypeOf f Is PrintPreviewDialog AndAlso fntPaginas(f) IsNot Nothing,
                 Sub(f)
-                    Dim infos = DirectCast(GetType(PrintPreviewControl).GetField("page_infos", B).GetValue(f.PrintPreviewControl), Printing.PreviewPageInfo())
-                    imgPagina = New Bitmap(infos(0).Image)
+                    imgPagina = New Bitmap(fntPaginas(f)(0).Image)
                     f.Close()
                 End Sub)
             subPulsa(frmPagina, "mnuArcImprimir")
