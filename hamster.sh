@@ -1,13 +1,13 @@
 #!/usr/bin/env bash
-# Arranca Hamster (007_part, frmPrincipal) con Mono: compila los stand-ins nativos y el programa,
+# Arranca Hamster (frmPrincipal) con Mono: compila los stand-ins nativos y el programa,
 # pone una pantalla (Xvfb si no hay DISPLAY), la impresora PDF (stubs/impresora.sh) y la placa serie
 # de sustitución en COM1 (stubs/placaserie.sh, si está), y ejecuta Hamster.exe desde su carpeta.
 # Los datos van a ~/Prácticas Datos/Hamster V3.0 (V3.0-Hamster.ini, GrabacionesBuffer, Log).
 set -e
 raiz=$(cd "$(dirname "$0")" && pwd)
-bin="$raiz/007_part/src/bin/Debug/net48"
+bin="$raiz/Hamster/src/bin/Debug/net48"
 make -s -C "$raiz/stubs"
-dotnet build "$raiz/007_part/src/App.vbproj" -nologo -v q
+dotnet build "$raiz/Hamster/src/App.vbproj" -nologo -v q
 bash "$raiz/stubs/impresora.sh"
 pids=""
 trap 'kill $pids 2>/dev/null' EXIT

@@ -1,13 +1,13 @@
 #!/usr/bin/env bash
-# Arranca Simulación Neuronas (002_part, frmMDIPrincipal) con Mono: compila los stand-ins nativos y el
+# Arranca Simulación Neuronas (SimulacionNeuronas, frmMDIPrincipal) con Mono: compila los stand-ins nativos y el
 # programa, pone una pantalla (Xvfb si no hay DISPLAY) y la impresora PDF (stubs/impresora.sh), y ejecuta
 # SimulacionNeuronas.exe desde su carpeta. Un fichero dado (.txt, .vts, .xls, .grp, .SimNeurona) se abre
 # al arrancar. Los datos van a ~/Prácticas Datos/Simulación Neuronas V1.1 (V1.1-SimulacionNeuronas.ini).
 set -e
 raiz=$(cd "$(dirname "$0")" && pwd)
-bin="$raiz/002_part/src/bin/Debug/net48"
+bin="$raiz/SimulacionNeuronas/src/bin/Debug/net48"
 make -s -C "$raiz/stubs"
-dotnet build "$raiz/002_part/src/App.vbproj" -nologo -v q
+dotnet build "$raiz/SimulacionNeuronas/src/App.vbproj" -nologo -v q
 bash "$raiz/stubs/impresora.sh"
 pids=""
 trap 'kill $pids 2>/dev/null' EXIT
