@@ -84,12 +84,12 @@ Public Class frmCanalesCompuestosEditorCanal
 
 
     Private Sub cmdAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAceptar.Click
-        Dim X As V15_LibClasesVB.frmMensaje
+        Dim objMensaje As V15_LibClasesVB.frmMensaje
 
         If txtCanalCompuesto.Text = "" Then
-            X = New V15_LibClasesVB.frmMensaje("Atención", "Se debe seleccionar al menos un canal", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptar)
-            X.ShowDialog()
-            X.Dispose()
+            objMensaje = New V15_LibClasesVB.frmMensaje("Atención", "Se debe seleccionar al menos un canal", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gAceptar)
+            objMensaje.ShowDialog()
+            objMensaje.Dispose()
         Else
             Me.Close()
             cmdAceptar.DialogResult = System.Windows.Forms.DialogResult.OK

@@ -27,7 +27,7 @@ Public Class frmHijoAdquisicionGraficos
         gMultica = 4
     End Enum
     Public Structure udtOperacion
-        Dim b As enuCanalesCompuestosOperaciones
+        Dim enuOperacion As enuCanalesCompuestosOperaciones
         Dim shtCanal As Short
     End Structure
     Public Const CONST_EXTENSION As String = ".GPD"
@@ -778,7 +778,7 @@ Public Class frmHijoAdquisicionGraficos
                 ' Every slot the ReDim leaves unwritten reads as gNana (value 0), and the
                 ' evaluator treats a gNana slot after the first as the end of a formula. Writing
                 ' gNana into slot 0 marks where the formula starts.
-                udtOperacionesGraficoTrazos(intI, intJ, intL).b = enuCanalesCompuestosOperaciones.gNana
+                udtOperacionesGraficoTrazos(intI, intJ, intL).enuOperacion = enuCanalesCompuestosOperaciones.gNana
 
                 ' Each operator character stores the operand that ends before it into the current
                 ' slot. It then opens the next slot with its own operation. A slot's operation is
@@ -792,25 +792,25 @@ Public Class frmHijoAdquisicionGraficos
                         ' index. "CA12" and "12" both give 12.
                         udtOperacionesGraficoTrazos(intI, intJ, intL).shtCanal = CType(strCanal.Substring(intInicio, intNumero).Replace("CA", ""), Short)
                         intL += 1
-                        udtOperacionesGraficoTrazos(intI, intJ, intL).b = enuCanalesCompuestosOperaciones.gSuma
+                        udtOperacionesGraficoTrazos(intI, intJ, intL).enuOperacion = enuCanalesCompuestosOperaciones.gSuma
                         intInicio = intK + 1
                     ElseIf ch2 = "-" Then
                         intNumero = intK - intInicio
                         udtOperacionesGraficoTrazos(intI, intJ, intL).shtCanal = CType(strCanal.Substring(intInicio, intNumero).Replace("CA", ""), Short)
                         intL += 1
-                        udtOperacionesGraficoTrazos(intI, intJ, intL).b = enuCanalesCompuestosOperaciones.gResta
+                        udtOperacionesGraficoTrazos(intI, intJ, intL).enuOperacion = enuCanalesCompuestosOperaciones.gResta
                         intInicio = intK + 1
                     ElseIf ch2 = "/" Then
                         intNumero = intK - intInicio
                         udtOperacionesGraficoTrazos(intI, intJ, intL).shtCanal = CType(strCanal.Substring(intInicio, intNumero).Replace("CA", ""), Short)
                         intL += 1
-                        udtOperacionesGraficoTrazos(intI, intJ, intL).b = enuCanalesCompuestosOperaciones.gDivide
+                        udtOperacionesGraficoTrazos(intI, intJ, intL).enuOperacion = enuCanalesCompuestosOperaciones.gDivide
                         intInicio = intK + 1
                     ElseIf ch2 = "*" Then
                         intNumero = intK - intInicio
                         udtOperacionesGraficoTrazos(intI, intJ, intL).shtCanal = CType(strCanal.Substring(intInicio, intNumero).Replace("CA", ""), Short)
                         intL += 1
-                        udtOperacionesGraficoTrazos(intI, intJ, intL).b = enuCanalesCompuestosOperaciones.gMultica
+                        udtOperacionesGraficoTrazos(intI, intJ, intL).enuOperacion = enuCanalesCompuestosOperaciones.gMultica
                         intInicio = intK + 1
                     ElseIf ch2 = "~" Then
                         intNumero = intK - intInicio
@@ -861,7 +861,7 @@ Public Class frmHijoAdquisicionGraficos
         Dim valor As Single = 0
 
         Do
-            Select Case udtOperacionesGraficoTrazos(intNumeroGrafico, intNumeroTrazo, intK).b
+            Select Case udtOperacionesGraficoTrazos(intNumeroGrafico, intNumeroTrazo, intK).enuOperacion
                 Case enuCanalesCompuestosOperaciones.gNana
                     valor = udtDatoBuffer.sngValores(udtOperacionesGraficoTrazos(intNumeroGrafico, intNumeroTrazo, intK).shtCanal)
                 Case enuCanalesCompuestosOperaciones.gSuma
@@ -880,7 +880,7 @@ Public Class frmHijoAdquisicionGraficos
             ' also stops at the first later slot still holding gNana, which ends shorter formulas.
             If intK = intNumeroOperaciones Then
                 blnSaleFuera = True
-            ElseIf intK <> 0 And udtOperacionesGraficoTrazos(intNumeroGrafico, intNumeroTrazo, intK).b = enuCanalesCompuestosOperaciones.gNana Then
+            ElseIf intK <> 0 And udtOperacionesGraficoTrazos(intNumeroGrafico, intNumeroTrazo, intK).enuOperacion = enuCanalesCompuestosOperaciones.gNana Then
                 blnSaleFuera = True
             End If
 
