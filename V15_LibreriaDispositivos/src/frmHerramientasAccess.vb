@@ -333,6 +333,7 @@ Public Class frmHerramientasAccess
         Dim numeroEntradasDigitales As Integer
         Dim uDatoBuffer As New clsAdquisicion.udtDatoBuffer
         Dim clsRecorreBuffer As New clsRecorreBuffer
+        Dim strGrabacion As String
 
         If txtOrigenBD.Text = "" Then
             clsError.subAnadeMensaje("Debe seleccionar una base de datos")
@@ -358,16 +359,16 @@ Public Class frmHerramientasAccess
             _cnxConexion.CommandTimeout = 900
 
             clsRecordset.Open("SELECT * FROM GRABACIONES", _cnxConexion, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
-            ' From here the text box holds the stored recording name, used as table prefix, not
-            ' the file name.
-            txtDestinoGrabacion.Text = clsRecordset.Fields(0).Value
+            ' The stored recording name is the table prefix; the text box keeps the chosen output
+            ' name, so a second run writes there again.
+            strGrabacion = clsRecordset.Fields(0).Value
             clsRecordset.Close()
 
             ' Contamos el número de ciclos
             pgbActividad.Value = 0
             ' As in subGrabacionAccess, only ".DAT" becomes "_DAT", giving the name of the data
             ' table.
-            clsRecordset.Open("SELECT count(*) FROM " & txtDestinoGrabacion.Text & ".DAT".Replace(".", "_"), _cnxConexion, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+            clsRecordset.Open("SELECT count(*) FROM " & strGrabacion & ".DAT".Replace(".", "_"), _cnxConexion, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
 
             ' Pasamos los datos al progreso
             pgbActividad.Maximum = CInt(clsRecordset.Fields(0).Value)
@@ -375,7 +376,7 @@ Public Class frmHerramientasAccess
             clsRecordset.Close()
 
             ' Abrimos la tabla buffer
-            clsRecordset.Open("SELECT * FROM " & txtDestinoGrabacion.Text & ".BUF".Replace(".", "_"), _cnxConexion, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+            clsRecordset.Open("SELECT * FROM " & strGrabacion & ".BUF".Replace(".", "_"), _cnxConexion, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
             modoEntrada = clsRecordset.Fields("Modo").Value
             _strVersionBuffer = clsRecordset.Fields("Versión Buffer").Value
             fechaE = clsRecordset.Fields("Fecha").Value
@@ -397,7 +398,7 @@ Public Class frmHerramientasAccess
             PrintLine(intFichero, "[Datos]")
 
             ' Abrimos la tabla de datos
-            clsRecordset.Open("SELECT * FROM " & txtDestinoGrabacion.Text & ".DAT".Replace(".", "_") & " ORDER BY REGISTRO", _cnxConexion, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
+            clsRecordset.Open("SELECT * FROM " & strGrabacion & ".DAT".Replace(".", "_") & " ORDER BY REGISTRO", _cnxConexion, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
 
             ' The body runs before the EOF test, so an empty data table fails on the first field
             ' read and is reported by the Catch.
@@ -562,11 +563,11 @@ Public Class frmHerramientasAccess
             ' Every ".mdb" is removed and the match is case-sensitive.
             Me.txtOrigenBD.Text = dgFichero.FileName.Substring(dgFichero.FileName.LastIndexOf("\") + 1).Replace(CONST_BD_EXTENSION, "")
 
-            _cnxConexion = New ADODB.Connection
-            _cnxConexion.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _clsHerramientasFicheroDatos.proDirectorioDatos & "\" & Me.txtOrigenBD.Text & ".mdb;Persist Security Info=False")
-            _cnxConexion.CommandTimeout = 900
-
             Try
+
+                _cnxConexion = New ADODB.Connection
+                _cnxConexion.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _clsHerramientasFicheroDatos.proDirectorioDatos & "\" & Me.txtOrigenBD.Text & ".mdb;Persist Security Info=False")
+                _cnxConexion.CommandTimeout = 900
 
                 clsRecordset.Open("SELECT * FROM GRABACIONES", _cnxConexion, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockReadOnly)
                 ' The suggested output name is the stored recording name plus the temporary
@@ -583,7 +584,7 @@ Public Class frmHerramientasAccess
             ' holds.
             _clsHerramientasFicheroDatos.proFichero = txtDestinoGrabacion.Text & ".BUF"
             If clsRecordset.State <> ADODB.ObjectStateEnum.adStateClosed Then clsRecordset.Close()
-            _cnxConexion.Close()
+            If _cnxConexion.State <> ADODB.ObjectStateEnum.adStateClosed Then _cnxConexion.Close()
             Me.cmdEjecutar.Enabled = True
 
         Else
