@@ -143,6 +143,7 @@ Public Class frmHerramientasAnalisisDatosCompactarDatos
         Dim clsError As New clsError
 
         Dim intIndice As Integer
+        Dim intMuestrasPeriodo As Integer 'muestras acumuladas en el periodo
         Dim dtmSiguienteMuestra, dtmPeriodoMuestra, dtmFinEscritura As DateTime
 
         Dim intFicheroDatos As Integer
@@ -249,17 +250,17 @@ Public Class frmHerramientasAnalisisDatosCompactarDatos
                 'Poner a cero los datos.
                 '-----------------------------
                 clsRecorreBufferEntrada.subLeeDatoBuffer(clsError, udtDatInst)
-                clsRecorreBufferEntrada.subLeeDatoBuffer(clsError, udtDatComp)
+                udtDatComp.subReserva(clsRecorreBufferEntrada.proNumeroEntradasAnalogicas, clsRecorreBufferEntrada.proNumeroEntradasDigitales)
 
                 Do
 
+                    intMuestrasPeriodo += 1
                     Select Case Me._enuOperacionAnalogica
-                        ' Each new sample is averaged with the running result, so the latest
-                        ' sample always weighs half. Samples 4, 8, 12 give 4, 6, 9, not the
-                        ' arithmetic mean 8.
+                        ' A mean adds up the period like a sum and is divided by the sample count
+                        ' when the record is written: samples 4, 8, 12 give 8.
                         Case enuOperaciones.gMedia
                             For intIndice = 0 To clsRecorreBufferEntrada.proNumeroEntradasAnalogicas - 1
-                                udtDatComp.sngValores(intIndice) = (udtDatInst.sngValores(intIndice) + udtDatComp.sngValores(intIndice)) / 2
+                                udtDatComp.sngValores(intIndice) = udtDatInst.sngValores(intIndice) + udtDatComp.sngValores(intIndice)
                             Next
 
                         Case enuOperaciones.gSuma
@@ -271,7 +272,7 @@ Public Class frmHerramientasAnalisisDatosCompactarDatos
                     Select Case Me._enuOperacionDigital
                         Case enuOperaciones.gMedia
                             For intIndice = 0 To clsRecorreBufferEntrada.proNumeroEntradasDigitales - 1
-                                udtDatComp.shtValores(intIndice) = (udtDatInst.shtValores(intIndice) + udtDatComp.shtValores(intIndice)) / 2
+                                udtDatComp.shtValores(intIndice) = udtDatInst.shtValores(intIndice) + udtDatComp.shtValores(intIndice)
                             Next
 
                         Case enuOperaciones.gSuma
@@ -285,6 +286,16 @@ Public Class frmHerramientasAnalisisDatosCompactarDatos
                     '---------------------------------------
                     If udtDatInst.dtmFecha >= dtmSiguienteMuestra Then
                         udtDatComp.dtmFecha = dtmSiguienteMuestra
+                        If Me._enuOperacionAnalogica = enuOperaciones.gMedia Then
+                            For intIndice = 0 To clsRecorreBufferEntrada.proNumeroEntradasAnalogicas - 1
+                                udtDatComp.sngValores(intIndice) /= intMuestrasPeriodo
+                            Next
+                        End If
+                        If Me._enuOperacionDigital = enuOperaciones.gMedia Then
+                            For intIndice = 0 To clsRecorreBufferEntrada.proNumeroEntradasDigitales - 1
+                                udtDatComp.shtValores(intIndice) /= intMuestrasPeriodo
+                            Next
+                        End If
 
                         '  Escribir el valor.
                         '----------------------------------------------
@@ -298,15 +309,16 @@ Public Class frmHerramientasAnalisisDatosCompactarDatos
                         Exit Do
                     Else
                         ' udtDatInst still holds the sample just handled, so this is true exactly
-                        ' when a record was written above. The accumulator restarts from the next
+                        ' when a record was written above. The accumulator is emptied for the next
                         ' sample and the mark advances by one period only. After a gap longer than
                         ' a period, consecutive samples each write a record until the mark catches
                         ' up.
                         If udtDatInst.dtmFecha >= dtmSiguienteMuestra Then
 
-                            '   Leer el dato del buffer.
+                            '   Poner a cero los datos.
                             '-----------------------------
-                            clsRecorreBufferEntrada.subLeeDatoBuffer(clsError, udtDatComp)
+                            udtDatComp.subReserva(clsRecorreBufferEntrada.proNumeroEntradasAnalogicas, clsRecorreBufferEntrada.proNumeroEntradasDigitales)
+                            intMuestrasPeriodo = 0
                             ' dtmPeriodoMuestra is set only here and becomes the header's end
                             ' date. If the buffer ends before this runs, it keeps the default
                             ' DateTime value.
