@@ -686,6 +686,15 @@ Public Class frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion
 
 #Region "Eventos propios del Form"
 
+    ''' <summary>
+    ''' While a scan reads the buffer its exit button is disabled, and the close box waits as well:
+    ''' the Closed handler below releases that buffer.
+    ''' </summary>
+    Private Sub frmHerramientasComprobarSecuencia_Closing(ByVal sender As Object, _
+                                                          ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        e.Cancel = Not cmdSalir.Enabled
+    End Sub
+
     Private Sub frmHerramientasComprobarSecuencia_Closed(ByVal sender As Object, _
                                                          ByVal e As System.EventArgs) Handles MyBase.Closed
         '-------------------------------------------------------
@@ -836,6 +845,9 @@ Public Class frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion
                 Case 0  'El botón de Salir
                     Me.Close()
                 Case 2
+                    ' The current column is written back first, as going back or forward does.
+                    Call _clsRecorreBuffer.subFijoEscribeRegistro(clsError, _lngNumeroRegistro, _
+                                                                  strColocaGridLinea(CONST_REGISTROS_COLUMNA_DATO_ACTUAL))
                     subBusquedaRegistroInicial(clsError)
                 Case 3
                     subBusquedaRegistroAnterior(clsError)
@@ -983,6 +995,7 @@ Public Class frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion
             _strLineasAnteriores(0) = Me.strColocaGridLinea(CONST_REGISTROS_COLUMNA_DATO_ACTUAL)
         End If
 
+        cmdSalir.Enabled = False
         Do
             ' Right after a gap no new record is read, so the record that opened the gap is
             ' compared again against the new expected date.
@@ -1028,6 +1041,7 @@ Public Class frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion
             ' disabled on entry so this handler cannot start again inside itself.
             System.Windows.Forms.Application.DoEvents()
         Loop
+        cmdSalir.Enabled = True
 
         ' The current column shows the repeated record. Columns -1 to -3 show the pending line and
         ' the two before it, so the pending line carries the same date as the current one.
@@ -1192,6 +1206,7 @@ Public Class frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion
         txtSegundos.Enabled = False
         cmdBuscar.Enabled = False
         AxF1Book.Enabled = False
+        cmdSalir.Enabled = False
         pgbActividad.Visible = True
         tmrActividad.Enabled = True
 
@@ -1242,6 +1257,7 @@ Public Class frmHerramientasAnalisisDatosSecuenciaBusquedaModificacion
         txtSegundos.Enabled = True
         cmdBuscar.Enabled = True
         AxF1Book.Enabled = True
+        cmdSalir.Enabled = True
         pgbActividad.Visible = False
         tmrActividad.Enabled = False
 
