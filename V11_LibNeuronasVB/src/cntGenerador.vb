@@ -84,7 +84,7 @@ Partial Public Class cntGenerador
     Private _blnPropiedadesActivas As Boolean
     'Pulsos de gráfico
     Private _sngUnidadInicial As Single
-    Private _sngUnidadFinal As Single
+    Private _sngUnidadFinal As Single = 75 'el eje de tiempos que dibuja subReiniciaControl
     Private _blnReinicia As Boolean = True
     Private _intPulsosNumeroSegundo As Double
     Private _dblPulsosAnchoEnSg As Double
@@ -270,7 +270,7 @@ Partial Public Class cntGenerador
         With CntGraficoPagina1
             .proGrafico(0).proBufferMuestrasUnidad = 1000
             ' These fields hold only what was set through proEjeXUnidadInicial and
-            ' proEjeXUnidadFinal, the dialog or the file. Otherwise they still hold 0.
+            ' proEjeXUnidadFinal, the dialog or the file. Otherwise they still hold 0 and 75.
             .proGrafico(0).proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesX) = _sngUnidadInicial
             .proGrafico(0).proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesX) = _sngUnidadFinal
             .proGrafico(0).subBufferInicializa(clsError)

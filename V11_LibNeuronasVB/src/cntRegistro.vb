@@ -75,7 +75,7 @@ Public Class cntRegistro
     '
     ' Unidades
     Dim _sngUnidadInicial As Single
-    Dim _sngUnidadFinal As Single
+    Dim _sngUnidadFinal As Single = 75 'el eje de tiempos que dibuja subReiniciaControl
 
     '
     ' Inica si hay que reiniciar el control
@@ -615,8 +615,8 @@ Public Class cntRegistro
     Public Property proEjeXUnidadFinal() As Single
         '
         Get
-            ' Returns the field, not the chart. After subReiniciaControl the chart shows 75 while
-            ' this reads 0 until it is set.
+            ' Returns the field, not the chart. Until it is set it holds 75, the end that
+            ' subReiniciaControl draws.
             proEjeXUnidadFinal = _sngUnidadFinal
         End Get
         Set(ByVal Value As Single)

@@ -52,7 +52,7 @@ Public Class cntSinapsis
 
     'Todo esto es para propiedades útiles en este desarrollo
     Private _sngUnidadInicial As Single
-    Private _sngUnidadFinal As Single
+    Private _sngUnidadFinal As Single = 75 'el eje de tiempos que dibuja subReiniciaControl
 
     Private _blnReinicia As Boolean = True
 
