@@ -83,8 +83,13 @@ Public Class frmAxonPropiedades
 
     Public Property proGeneralUmbralEntrada() As Double
         Get
-            ' This box has no change guard, so non-numeric text throws here.
-            Return CDbl(Me.txtUmbralEntrada.Text)
+            ' This box has no change guard, since a negative value is typed starting with "-".
+            ' Text that does not convert gives the axon's default threshold, -74.
+            Try
+                Return CDbl(Me.txtUmbralEntrada.Text)
+            Catch exError As Exception
+                Return -74
+            End Try
         End Get
         Set(ByVal varGeneralUmbralEntrada As Double)
             Me.txtUmbralEntrada.Text = varGeneralUmbralEntrada.ToString
