@@ -108,6 +108,8 @@ Public Class NeuronasTests
         p.G(1).proPulsosTiempoRafagasActivas = False
         p.G(2).proPulsosTiempoRafagasActivas = False
         p.subInicia(1, 2)
+        ' Sin fijar el eje X, el inicio lo deja en 0..75 como lo dibuja el reinicio
+        Assert.Equal({75.0F, 75.0F, 75.0F}, {p.G(1).proEjeXUnidadFinal, p.PESP1.proEjeXUnidadFinal, p.Registro.proEjeXUnidadFinal})
         ' La carga empieza en el segundo flanco de bajada: V = -80 + A(1 - e^(-(t - t0)·600)), A = f/600·20
         Dim lstBajadas As New List(Of Double)
         Dim dblAnterior, dblT As Double
@@ -197,6 +199,9 @@ Public Class NeuronasTests
         Assert.Equal(200.0, p.PISP1.proConstanteMembranaBajada)
         Assert.Equal(90.0F, p.Registro.proEjeXUnidadFinal)
         Assert.Equal(-72.0, p.Axon.proGeneralUmbralEntrada)
+        ' Un umbral borrado vuelve al de defecto
+        subAceptaDialogo(AddressOf p.Axon.subPropiedades, Sub(f) f.Controls.Find("txtUmbralEntrada", True)(0).Text = "")
+        Assert.Equal(-74.0, p.Axon.proGeneralUmbralEntrada)
     End Sub
 
 End Class
