@@ -374,9 +374,9 @@ TerminaProc:
         End If
 
         ' The drag must run left to right and top to bottom. A zero-width selection is rejected,
-        ' while a zero-height one goes through.
-        If _intZoomAproximacionPunto1EjeX >= _intZoomAproximacionPunto2EjeX Then Exit Sub
-        If _intZoomAproximacionPunto1EjeY > _intZoomAproximacionPunto2EjeY Then Exit Sub
+        ' while a zero-height one goes through. A rejected drag ends like the checks above.
+        If _intZoomAproximacionPunto1EjeX >= _intZoomAproximacionPunto2EjeX Then _gpZoomMarco.Reset() : GoTo TerminaProc
+        If _intZoomAproximacionPunto1EjeY > _intZoomAproximacionPunto2EjeY Then _gpZoomMarco.Reset() : GoTo TerminaProc
 
         'Se establece el nuevo nivel de zoom
         ReDim Preserve _udtZoomAproximacionNiveles(_shtZoomAproximacionNivelesNumero)
