@@ -440,6 +440,7 @@ Public Class clsGraficoPaginaGrupo
     Public Sub subLee(ByRef clsError As clsError)
         Dim strFichero As String = String.Format("{0}\{1}{2}", _strDirectorio, proTitulo, CONST_FICHERO_DATOS_EXTENSION)
         Dim shtIndice As Short
+        Dim shtPaginasFichero As Short
         Dim strSeccion As String
 
         Try
@@ -453,15 +454,14 @@ Public Class clsGraficoPaginaGrupo
                 ' The title stored in the file replaces the current one, so a later subGuarda
                 ' writes to a file named after it.
                 proTitulo = fntLeeParametroFicheroINI(strSeccion, "General-Título", strFichero)
-                ' The page count comes from the file, but no pages are created here. Only
-                ' slots that already hold a page read their settings. An index past the array
-                ' raises an exception, which the Catch below logs.
-                _shtPaginaNumero = CType(fntLeeParametroFicheroINI(strSeccion, "General-Número Páginas", strFichero), Short)
+                ' No pages are created here, so the count stays that of the existing pages. Only
+                ' pages that exist both here and in the file read their settings.
+                shtPaginasFichero = CType(fntLeeParametroFicheroINI(strSeccion, "General-Número Páginas", strFichero), Short)
                 ' The value is read as Integer and narrowed to Short by the property setter. A
                 ' value outside the Short range throws, and the Catch below logs it.
                 proGraficosNumeroPaginaImpresa = CType(fntLeeParametroFicheroINI(strSeccion, "General-Número Gráficos Página Impresa", strFichero), Integer)
 
-                For shtIndice = 0 To _shtPaginaNumero - 1S
+                For shtIndice = 0 To Math.Min(shtPaginasFichero, _shtPaginaNumero) - 1S
 
                     If Not IsNothing(_clsGraficoPagina(shtIndice)) Then
 
@@ -477,6 +477,7 @@ Public Class clsGraficoPaginaGrupo
 
     Public Sub subLee(ByRef clsError As clsError, ByVal strFicheroDatos As String)
         Dim shtIndice As Short
+        Dim shtPaginasFichero As Short
         Dim strSeccion As String
 
         Try
@@ -488,10 +489,10 @@ Public Class clsGraficoPaginaGrupo
                 clsError.subAnadeMensaje(CONST_DESCRIPTOR_FORMULARIO & " subLee: " & "Versión no válida del archivo de datos")
             Else
                 proTitulo = fntLeeParametroFicheroINI(strSeccion, "General-Título", strFicheroDatos)
-                _shtPaginaNumero = CType(fntLeeParametroFicheroINI(strSeccion, "General-Número Páginas", strFicheroDatos), Short)
+                shtPaginasFichero = CType(fntLeeParametroFicheroINI(strSeccion, "General-Número Páginas", strFicheroDatos), Short)
                 proGraficosNumeroPaginaImpresa = CType(fntLeeParametroFicheroINI(strSeccion, "General-Número Gráficos Página Impresa", strFicheroDatos), Integer)
 
-                For shtIndice = 0 To _shtPaginaNumero - 1S
+                For shtIndice = 0 To Math.Min(shtPaginasFichero, _shtPaginaNumero) - 1S
 
                     If Not IsNothing(_clsGraficoPagina(shtIndice)) Then
 
