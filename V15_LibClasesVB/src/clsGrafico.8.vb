@@ -422,11 +422,18 @@ Partial Public Class clsGrafico
     Public Property proEjeFondoColor(ByVal udtGrupo As enuGrupoEjes, ByVal shtId As Short) As System.Drawing.Color
         Get
 
-            proMarcoColor = proFondoColor
+            Select Case udtGrupo
+                Case enuGrupoEjes.gEjesX
+                    proEjeFondoColor = _clsEjesX(shtId).proColorFondo
+                Case enuGrupoEjes.gEjesY
+                    proEjeFondoColor = _clsEjesY(shtId).proColorFondo
+            End Select
 
         End Get
         Set(ByVal value As System.Drawing.Color)
 
+            ' Every axis and the frame margins take the colour; the dark charts of the acquisition
+            ' and device test windows rely on it.
             proMarcoColor = value
 
         End Set
