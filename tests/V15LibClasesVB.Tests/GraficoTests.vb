@@ -107,6 +107,13 @@ Public Class GraficoTests
         Assert.Equal(5.0F, grf.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesX, 0))
         Assert.Equal(0.0F, grf.proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gEjesY, 0))
         Assert.Equal(5.0F, grf.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesY, 0))
+
+        ' Un arrastre hacia arriba y a la izquierda se descarta y el marco deja de seguir al ratón
+        subRaton(grf, "MouseDown", MouseButtons.Left, CInt(sngX2), CInt(sngY2))
+        subRaton(grf, "MouseUp", MouseButtons.Left, CInt(sngX1), CInt(sngY1))
+        subRaton(grf, "MouseMove", MouseButtons.None, CInt(sngX2) + 20, CInt(sngY2) + 20)
+        Assert.Equal(0, CType(GetType(clsGrafico).GetField("_gpZoomMarco", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(grf), Drawing2D.GraphicsPath).PointCount)
+        Assert.Equal(5.0F, grf.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gEjesX, 0))
         Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
         frm.Dispose()
     End Sub
@@ -180,6 +187,27 @@ Public Class GraficoTests
         pag2(0).subTrazoLeeMuestra(clsError, 0, 2, sngX, sngY)
         Assert.Equal(4.5F, sngX)
         Assert.Equal(0.75F, sngY)
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Grupo_LeidoDeOtroConMasPaginasConservaLasSuyas()
+        Dim clsError As New clsError
+        Dim frm As New Form With {.ClientSize = New Size(600, 400)}
+        Dim strCarpeta = IO.Path.Combine(IO.Path.GetTempPath(), "GraficoTests_" & Guid.NewGuid().ToString("N"))
+        Dim clsImagenes As New clsImagenes("sin-iconos", New clsError)
+
+        ' Un grupo de una página lee el fichero de otro de dos
+        Dim grp As New clsGraficoPaginaGrupo(clsError, clsImagenes, "Dos", strCarpeta)
+        grp.subPaginaAnade(clsError, frm, clsGraficoPagina.enuDistribucionGraficos.gManual)
+        grp.subPaginaAnade(clsError, frm, clsGraficoPagina.enuDistribucionGraficos.gManual)
+        grp.subGuarda(clsError)
+        Dim grp2 As New clsGraficoPaginaGrupo(clsError, clsImagenes, "Una", strCarpeta)
+        grp2.subPaginaAnade(clsError, frm, clsGraficoPagina.enuDistribucionGraficos.gManual)
+        grp2.subLee(clsError, strCarpeta & "\Dos.grupo")
+        grp2.subPintadoActualiza(clsError)
+        Assert.False(clsError.proHayErrores, clsError.proTextoMensajes)
+        Assert.Equal(1S, grp2.proPaginasNumero)
         frm.Dispose()
     End Sub
 
