@@ -218,7 +218,6 @@ Public Class HerramientasTests
         Dim tmrDialogos As New Timer With {.Interval = 20}
         AddHandler tmrDialogos.Tick, Sub()
                                          For Each frmAbierto As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                             If TypeOf frmAbierto Is frmMensaje Then frmAbierto.DialogResult = DialogResult.OK
                                              If TypeOf frmAbierto Is frmError Then lstErrores.Add(frmAbierto.Controls.OfType(Of TextBox)().First().Text) : frmAbierto.Close()
                                          Next
                                          Dim blnBuscar As Boolean = frmModifica.Controls.Find("cmdBuscar", True)(0).Enabled
